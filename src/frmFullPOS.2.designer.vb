@@ -1,0 +1,59 @@
+Partial Class frmFullPOS
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents grd As FlexCell.Grid
+Public WithEvents txtInvNo As System.Windows.Forms.TextBox
+    Public WithEvents cboMOP As System.Windows.Forms.ComboBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents lblCustomer As System.Windows.Forms.Label
+    Public WithEvents lblTaxAmt As System.Windows.Forms.Label
+    Public WithEvents lblQty As System.Windows.Forms.Label
+    Public WithEvents lblTaxableAmt As System.Windows.Forms.Label
+    Public WithEvents lblNonTaxAmt As System.Windows.Forms.Label
+    Public WithEvents lblItemDiscount As System.Windows.Forms.Label
+    Public WithEvents lblGrossAmt As System.Windows.Forms.Label
+    Public WithEvents cboSalesMan As System.Windows.Forms.ComboBox
+    Public WithEvents txtNarration As System.Windows.Forms.TextBox
+    Public WithEvents txtDiscount As System.Windows.Forms.TextBox
+    Public WithEvents lblDiscount As System.Windows.Forms.Label
+    Public WithEvents txtOtherExpense As System.Windows.Forms.TextBox
+    Public WithEvents lblOtherExpense As System.Windows.Forms.Label
+    Friend WithEvents lblFree1 As System.Windows.Forms.Label
+    Friend WithEvents lblNonTaxAmt1 As System.Windows.Forms.Label
+    Friend WithEvents lblTaxableAmt1 As System.Windows.Forms.Label
+    Friend WithEvents lblItemDiscount1 As System.Windows.Forms.Label
+    Friend WithEvents lblGrossAmt1 As System.Windows.Forms.Label
+    Friend WithEvents lblTaxAmt1 As System.Windows.Forms.Label
+    Friend WithEvents lblQty1 As System.Windows.Forms.Label
+    Public WithEvents lblNetAmt As System.Windows.Forms.Label
+    Friend WithEvents lblNetAmt1 As System.Windows.Forms.Label
+    Public WithEvents cboParty As System.Windows.Forms.ComboBox
+    Public WithEvents txtRoundOff As System.Windows.Forms.TextBox
+    Public WithEvents lblRoundOff As System.Windows.Forms.Label
+    Public WithEvents txtDisPer As System.Windows.Forms.TextBox
+    Friend WithEvents ToolTip As System.Windows.Forms.ToolTip
+    Public WithEvents chkAutoPrint As System.Windows.Forms.CheckBox
+    Friend WithEvents gbPOS As System.Windows.Forms.GroupBox
+    Public WithEvents cboPrintScheme As System.Windows.Forms.ComboBox
+    Public WithEvents btnPrintDesign As System.Windows.Forms.Button
+    Public WithEvents lblFree As System.Windows.Forms.Label
+    Public WithEvents lblAmount As System.Windows.Forms.Label
+    Friend WithEvents lblAmount1 As System.Windows.Forms.Label
+    Friend WithEvents grdMenu As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ResetMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents lblSOH As System.Windows.Forms.Label
+    Friend WithEvents lblSOH1 As System.Windows.Forms.Label
+    Public WithEvents lblPrinter As System.Windows.Forms.Label
+    Public WithEvents cboPrinter As System.Windows.Forms.ComboBox
+    Friend WithEvents tabDetails As System.Windows.Forms.TabControl
+    Friend WithEvents tabGeneral As System.Windows.Forms.TabPage
+    Friend WithEvents tabSettings As System.Windows.Forms.TabPage
+    Friend WithEvents txtItemCode As System.Windows.Forms.TextBox
+    Friend WithEvents tabMenu As System.Windows.Forms.TabPage
+    Friend WithEvents flpItem As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents flpCategory As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents btnPLUS As System.Windows.Forms.Button
+    Friend WithEvents btnMinus As System.Windows.Forms.Button
+    Friend WithEvents btnRemove As System.Windows.Forms.Button
+    Public WithEvents lblTotal As System.Windows.Forms.Label
+End Class

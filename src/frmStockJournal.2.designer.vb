@@ -1,0 +1,64 @@
+Partial Class frmStockJournal
+    Inherits System.Windows.Forms.Form
+
+
+    Friend WithEvents ToolStrip As System.Windows.Forms.ToolStrip
+    Friend WithEvents SaveToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents PrintToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents PrintPreviewToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents HelpToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents lblRoundOff As System.Windows.Forms.Label
+    Friend WithEvents txtRoundOff As System.Windows.Forms.TextBox
+    Friend WithEvents cboParty As System.Windows.Forms.ComboBox
+    Friend WithEvents lblTotal As System.Windows.Forms.Label
+    Friend WithEvents lblAmount1 As System.Windows.Forms.Label
+    Friend WithEvents lblAmount As System.Windows.Forms.Label
+    Friend WithEvents lblQtyIn1 As System.Windows.Forms.Label
+    Friend WithEvents lblItemDiscount1 As System.Windows.Forms.Label
+    Friend WithEvents lblTaxableAmt1 As System.Windows.Forms.Label
+    Friend WithEvents lblTaxAmt1 As System.Windows.Forms.Label
+    Friend WithEvents lblOtherExpense As System.Windows.Forms.Label
+    Friend WithEvents txtOtherExpense As System.Windows.Forms.TextBox
+    Friend WithEvents lblDiscount As System.Windows.Forms.Label
+    Friend WithEvents txtDiscount As System.Windows.Forms.TextBox
+    Friend WithEvents lblSalesMan As System.Windows.Forms.Label
+    Friend WithEvents lblNarration As System.Windows.Forms.Label
+    Friend WithEvents txtNarration As System.Windows.Forms.TextBox
+    Friend WithEvents cboSalesMan As System.Windows.Forms.ComboBox
+    Friend WithEvents lblTotal1 As System.Windows.Forms.Label
+    Friend WithEvents lblItemDiscount As System.Windows.Forms.Label
+    Friend WithEvents lblTaxAmt As System.Windows.Forms.Label
+    Friend WithEvents lblTaxableAmt As System.Windows.Forms.Label
+    Friend WithEvents lblQtyIn As System.Windows.Forms.Label
+    Friend WithEvents lblParty As System.Windows.Forms.Label
+    Friend WithEvents lblMOP As System.Windows.Forms.Label
+    Friend WithEvents lblTaxType As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents cboTaxType As System.Windows.Forms.ComboBox
+    Friend WithEvents cboMOP As System.Windows.Forms.ComboBox
+    Friend WithEvents txtVchNo As System.Windows.Forms.TextBox
+    Friend WithEvents dtpDate As System.Windows.Forms.DateTimePicker
+    Friend WithEvents grd As FlexCell.Grid
+    Friend WithEvents txtDiscountPer As System.Windows.Forms.TextBox
+    Friend WithEvents NewToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents lblGrossAmt1 As System.Windows.Forms.Label
+    Friend WithEvents lblGrossAmt As System.Windows.Forms.Label
+    Friend WithEvents lblNonTaxAmt1 As System.Windows.Forms.Label
+    Friend WithEvents lblNonTaxAmt As System.Windows.Forms.Label
+    Friend WithEvents lblNetAmt1 As System.Windows.Forms.Label
+    Friend WithEvents lblNetAmt As System.Windows.Forms.Label
+    Friend WithEvents lblFreeIn1 As System.Windows.Forms.Label
+    Friend WithEvents lblFreeIn As System.Windows.Forms.Label
+    Friend WithEvents lblFreeOut1 As System.Windows.Forms.Label
+    Friend WithEvents lblFreeOut As System.Windows.Forms.Label
+    Friend WithEvents lblQtyOut As System.Windows.Forms.Label
+    Friend WithEvents lblQtyOut1 As System.Windows.Forms.Label
+    Friend WithEvents lblSOH As System.Windows.Forms.Label
+    Friend WithEvents lblSOH1 As System.Windows.Forms.Label
+    Friend WithEvents txt As System.Windows.Forms.TextBox
+    Friend WithEvents btnPrev As System.Windows.Forms.Button
+    Friend WithEvents btnNext As System.Windows.Forms.Button
+End Class
