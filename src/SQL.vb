@@ -1,7 +1,7 @@
 Imports System.Data.SqlClient
 
 Friend NotInheritable Class SQLReg
-    Private Shared ConnectionString As String = "Data Source=203.0.113.10,1827;Initial Catalog=TSREG;User ID=sa;Password=<password>;Integrated Security=False;Connect Timeout=15;Encrypt=False;Packet Size=4096"
+    Private Shared ConnectionString As String = "Data Source=" & My.Settings.RegServer & ";Initial Catalog=TSREG;User ID=sa;Password=<password>;Integrated Security=False;Connect Timeout=15;Encrypt=False;Packet Size=4096"
     Public Shared Function Execute(ByVal Query As String, Optional ByVal ErrMsg As Boolean = True) As Integer
         Try
             Dim cnn As New SqlConnection(ConnectionString)
@@ -128,7 +128,7 @@ End Class
 
 
 Class SQLReg1
-    Dim cn As New SqlClient.SqlConnection("Data Source=203.0.113.10,1827;Initial Catalog=TSREG;User ID=sa;Password=<password>;Integrated Security=False;Connect Timeout=15;Encrypt=False;Packet Size=4096")
+    Dim cn As New SqlClient.SqlConnection("Data Source=" & My.Settings.RegServer & ";Initial Catalog=TSREG;User ID=sa;Password=<password>;Integrated Security=False;Connect Timeout=15;Encrypt=False;Packet Size=4096")
     ''' <summary>
     ''' open the connection.
     ''' </summary>

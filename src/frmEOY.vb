@@ -31,8 +31,8 @@ Public Class frmEOY
             Dim query As String
             ' CreateNewDB builds this name again from txtNewCompanyCode, so both places must keep
             ' the same prefix.
-            Dim DestDB As String = "TALDEVO" & txtNewCompanyCode.Text
-            Dim SourceDB As String = "TALDEVO" & GCompanyCode
+            Dim DestDB As String = "TVR" & txtNewCompanyCode.Text
+            Dim SourceDB As String = "TVR" & GCompanyCode
             If CreateNewDB(DestDB) = False Then Me.Cursor = Cursors.Arrow : MsgBox("Database creation Problem", MsgBoxStyle.Information) : Exit Sub
             UpdateDB(False, DestDB, False) 'Database created already updated so parameters set False,i.e DB_Excel,service installation 
             MigrateData(SourceDB, DestDB)
@@ -73,7 +73,7 @@ Public Class frmEOY
     Function CreateNewDB(ByVal DestDB As String) As Boolean
         Try
             Dim query As String
-            Dim DestDBCode As String = "TALDEVO" & txtNewCompanyCode.Text
+            Dim DestDBCode As String = "TVR" & txtNewCompanyCode.Text
             Dim BackupLocation As String = "C:\TSDATA\SQLData\TVRTEMP.mdf"
             Dim BackupLog As String = "C:\TSDATA\SQLData\TVRTEMP_log.ldf"
             Dim sourcelocation As String = Application.StartupPath & "\Resources"

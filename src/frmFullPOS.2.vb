@@ -5,7 +5,7 @@ Partial Public Class frmFullPOS
     ''' WithEvents applies to every button in this list, so Handles clauses can bind to each one.
     ''' Assigning a new button to one of these fields moves its handlers to that new button.
     ''' </summary>
-    Private WithEvents btnClear, btndot, btn0, btn9, btn8, btn7, btn6, btn5, btn4, btn3, btn2, btn1 As System.Windows.Forms.Button
+    Private WithEvents btnClear As System.Windows.Forms.Button
     Public WithEvents lblCardAmount As System.Windows.Forms.Label
     Public WithEvents lblBankLedger As System.Windows.Forms.Label
     Public WithEvents lblBalance As System.Windows.Forms.Label
@@ -13,7 +13,7 @@ Partial Public Class frmFullPOS
     Public WithEvents lblCounter As System.Windows.Forms.Label
     Public WithEvents cboCounter As System.Windows.Forms.ComboBox
 
-    Private WithEvents bClose, bClear, bDot, b0, b9, b8, b7, b6, b5, b4, b3, b2, b1 As System.Windows.Forms.Button
+    Private WithEvents bClose As System.Windows.Forms.Button
     Public WithEvents Label6 As System.Windows.Forms.Label
     Public WithEvents chkKOTAutoPrint As System.Windows.Forms.CheckBox
     Public WithEvents cboKOTPrinter As System.Windows.Forms.ComboBox

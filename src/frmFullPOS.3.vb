@@ -34,7 +34,7 @@ Partial Public Class frmFullPOS
     Private WithEvents btnCalculator As System.Windows.Forms.Button
     Public WithEvents cboCostCenter As System.Windows.Forms.ComboBox
     Public WithEvents Label3 As System.Windows.Forms.Label
-    Public WithEvents cboFDS As ComboBox
+    Public WithEvents cboFDS As System.Windows.Forms.ComboBox
 
     ''' <summary>
     ''' Runs for every close, including Escape; any path that does not set e.Cancel ends in

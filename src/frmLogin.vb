@@ -55,7 +55,7 @@ Public Class frmLogin
                 GCompanyGSTIN = row.Item("TRN").ToString
                 FyStartDate = CDate(row.Item("FyStartDate").ToString)
                 FyEndDate = CDate(row.Item("FyEndDate").ToString)
-                DataBaseName = "TALDEVO" & row.Item("CompanyCode").ToString
+                DataBaseName = "TVR" & row.Item("CompanyCode").ToString
                 frmMain.Text = frmMain.Text & " [" & row("CompanyName").ToString & "] From [" & FyStartDate.ToString("dd-MMM-yyyy") & "] To [" & FyEndDate.Date.ToString("dd-MMM-yyyy") & "]"
             Next
 
@@ -172,7 +172,7 @@ Public Class frmLogin
 
     Public Function LoginCheck() As Boolean
         Dim companyCode As String = CType(cboCompany.SelectedItem, ValueDescriptionPair).Value
-        Dim obj As New clsdbConnect("TALDEVO" & companyCode)
+        Dim obj As New clsdbConnect("TVR" & companyCode)
         Dim IsCorrect As Boolean = obj.isExist("SELECT [UserID] FROM [tblUser] WHERE [UserName]='" & txtUserName.Text.Replace("'", "''") & "' AND [Password]='" & txtPassword.Text.Replace("'", "''") & "' AND [Active]='True'")
         Return IsCorrect
     End Function

@@ -1,39 +1,6 @@
 Partial Public Class frmStockJournal
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' Grid column indexes shared by SetWindow and LoadData. Columns 1 to 6 and 16 have no constant
-    ''' and are used by literal number: 1 BatchId, 2 BatchCode, 3 ItemId, 4 ItemCode, 5 ItemName, 6
-    ''' Qty IN, 16 Gross Amount. Moving a column means changing both the constants and those
-    ''' literals.
-    ''' </summary>
-    Public Const QtyOut As Integer = 7
-    Public Const FreeIn As Integer = 8
-    Public Const FreeOut As Integer = 9
-    Public Const PRate As Integer = 10
-    Public Const CRat As Integer = 11
-    Public Const SRP As Integer = 12
-    Public Const SRate As Integer = 13
-    Public Const MEP As Integer = 14
-    Public Const MRP As Integer = 15
-
-
-    Public Const DisPer As Integer = 17
-    Public Const DisAmt As Integer = 18
-
-    Public Const EXD As Integer = 19
-    Public Const Amt As Integer = 20
-    Public Const txbl As Integer = 21
-    Public Const Ntxbl As Integer = 22
-
-    Public Const TaxAmt As Integer = 23
-    Public Const NetAmt As Integer = 24
-
-    Public Const PInc As Integer = 25
-    Public Const SInc As Integer = 26
-    Public Const BCT As Integer = 27
-    Public Const Exp As Integer = 28
-    Public Const TPer As Integer = 29
 
     ''' <summary>
     ''' The form gets these keys while a child control has focus only when KeyPreview is on. Escape

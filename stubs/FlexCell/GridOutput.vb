@@ -1,0 +1,213 @@
+' Stand-in for the FlexCell grid control, written for running Trader here: printing (through a
+' PrintDocument, with the ReportTitles above the cells and the caption row repeated on each page)
+' and export of the shown columns to a spreadsheet (SpreadsheetML) or a plain PDF file.
+Imports System.Drawing.Printing
+Imports System.IO
+Imports System.Security
+Imports System.Text
+
+Partial Public Class Grid
+
+    Private mPrintRow As Integer
+    Private mPrintPage As Integer
+
+    ''' <summary>Prints the grid on the default printer.</summary>
+    Public Sub Print()
+        Using doc As PrintDocument = NewDocument()
+            doc.Print()
+        End Using
+    End Sub
+
+    ''' <summary>Shows the printed pages in a preview window.</summary>
+    Public Sub PrintPreview()
+        Using doc As PrintDocument = NewDocument(), dlg As New PrintPreviewDialog
+            dlg.Document = doc
+            dlg.WindowState = FormWindowState.Maximized
+            dlg.ShowDialog(FindForm())
+        End Using
+    End Sub
+
+    Private Function NewDocument() As PrintDocument
+        EndEdit(True)
+        Dim doc As New PrintDocument
+        doc.DocumentName = If(FindForm() Is Nothing, Name, FindForm().Text)
+        If mPageSetup.PaperSize IsNot Nothing Then doc.DefaultPageSettings.PaperSize = mPageSetup.PaperSize
+        AddHandler doc.BeginPrint, Sub(s, e)
+                                       mPrintRow = 1
+                                       mPrintPage = 0
+                                   End Sub
+        AddHandler doc.PrintPage, AddressOf PrintPage
+        Return doc
+    End Function
+
+    ''' <summary>The columns that are printed and exported: the shown ones from column 1 on.</summary>
+    Private Function OutputCols() As List(Of Integer)
+        Dim list As New List(Of Integer)
+        For c As Integer = 1 To Cols - 1
+            If ColW(c) > 0 Then list.Add(c)
+        Next
+        Return list
+    End Function
+
+    Private Sub PrintPage(sender As Object, e As PrintPageEventArgs)
+        Dim g As Graphics = e.Graphics
+        Dim m As Rectangle = e.MarginBounds
+        Dim y As Single = m.Top
+        mPrintPage += 1
+        For Each t As ReportTitle In mTitles.List
+            If Not t.EveryPage AndAlso mPrintPage > 1 Then Continue For
+            Dim f As Font = If(t.Font, CellFont)
+            y += t.Gap
+            Using sf As New StringFormat, br As New SolidBrush(t.Color)
+                sf.Alignment = If(t.Align = HorizontalAlignment.Center, StringAlignment.Center, If(t.Align = HorizontalAlignment.Right, StringAlignment.Far, StringAlignment.Near))
+                g.DrawString(t.Text, f, br, New RectangleF(m.Left, y, m.Width, f.GetHeight(g) + 2), sf)
+            End Using
+            y += f.GetHeight(g) + 2
+        Next
+        If mTitles.List.Count > 0 Then y += 8
+        Dim cols As List(Of Integer) = OutputCols()
+        Dim total As Integer = 0
+        For Each c As Integer In cols : total += ColW(c) : Next
+        Dim scale As Single = If(total > m.Width, CSng(m.Width / total), 1.0F)
+        Dim x0 As Single = m.Left + If(mPageSetup.CenterHorizontally, (m.Width - total * scale) / 2, 0)
+        Dim h As Single = mRowHeight * Math.Max(scale, 0.75F)
+        Using f As New Font(CellFont.FontFamily, CellFont.Size * Math.Max(scale, 0.75F), CellFont.Style)
+            If mPageSetup.PrintFixedRow OrElse mPrintPage = 1 Then
+                PrintRow(g, 0, cols, x0, y, h, scale, f)
+                y += h
+            End If
+            While mPrintRow < Rows AndAlso y + h <= m.Bottom
+                PrintRow(g, mPrintRow, cols, x0, y, h, scale, f)
+                y += h
+                mPrintRow += 1
+            End While
+        End Using
+        e.HasMorePages = mPrintRow < Rows
+    End Sub
+
+    Private Sub PrintRow(g As Graphics, row As Integer, cols As List(Of Integer), x As Single, y As Single, h As Single, scale As Single, f As Font)
+        For Each c As Integer In cols
+            Dim w As Single = ColW(c) * scale
+            Dim rc As New Rectangle(CInt(x), CInt(y), CInt(w), CInt(h))
+            Dim d As CellData = mData(row)(c)
+            If row = 0 Then g.FillRectangle(Brushes.Gainsboro, rc)
+            If mPageSetup.PrintGridLines Then g.DrawRectangle(Pens.Gray, rc)
+            Dim align As AlignmentEnum = If(row = 0, AlignmentEnum.CenterAlways, mCols(c).Alignment)
+            If d IsNot Nothing AndAlso d.Alignment.HasValue Then align = d.Alignment.Value
+            Dim cf As Font = f
+            If d IsNot Nothing AndAlso (d.FontBold OrElse row = 0) Then cf = New Font(f, FontStyle.Bold)
+            Dim text As String = GetText(row, c)
+            If row > 0 AndAlso CellType(c) = CellTypeEnum.CheckBox Then text = If(IsChecked(text), "X", "")
+            DrawText(g, text, cf, Color.Black, rc, align)
+            If cf IsNot f Then cf.Dispose()
+            If d IsNot Nothing Then DrawBorders(g, rc, d.Borders)
+            x += w
+        Next
+    End Sub
+
+    ''' <summary>Writes the shown columns as an Excel spreadsheet (SpreadsheetML, which Excel and
+    ''' LibreOffice open); exportFixedRow includes the caption row, exportFixedCol column 0.</summary>
+    Public Sub ExportToExcel(fileName As String, exportFixedRow As Boolean, exportFixedCol As Boolean)
+        EndEdit(True)
+        Dim cols As List(Of Integer) = OutputCols()
+        If exportFixedCol Then cols.Insert(0, 0)
+        Dim sb As New StringBuilder
+        sb.AppendLine("<?xml version=""1.0""?>")
+        sb.AppendLine("<?mso-application progid=""Excel.Sheet""?>")
+        sb.AppendLine("<Workbook xmlns=""urn:schemas-microsoft-com:office:spreadsheet"" xmlns:ss=""urn:schemas-microsoft-com:office:spreadsheet"">")
+        sb.AppendLine("<Styles><Style ss:ID=""h""><Font ss:Bold=""1""/></Style></Styles>")
+        sb.AppendLine("<Worksheet ss:Name=""Sheet1""><Table>")
+        For Each c As Integer In cols
+            sb.AppendFormat("<Column ss:Width=""{0}""/>", Math.Max(20, ColW(c) * 3 \ 4)).AppendLine()
+        Next
+        For r As Integer = If(exportFixedRow, 0, 1) To Rows - 1
+            sb.Append("<Row>")
+            For Each c As Integer In cols
+                Dim t As String = GetText(r, c)
+                If c = 0 AndAlso r > 0 AndAlso t = "" AndAlso mRowNumber Then t = r.ToString(Globalization.CultureInfo.InvariantCulture)
+                Dim d As CellData = mData(r)(c)
+                Dim bold As Boolean = r = 0 OrElse (d IsNot Nothing AndAlso d.FontBold)
+                Dim num As Decimal
+                Dim isNum As Boolean = r > 0 AndAlso t.Trim() <> "" AndAlso Decimal.TryParse(t, Globalization.NumberStyles.Number, Globalization.CultureInfo.InvariantCulture, num)
+                sb.Append("<Cell").Append(If(bold, " ss:StyleID=""h""", "")).Append("><Data ss:Type=""")
+                sb.Append(If(isNum, "Number", "String")).Append(""">").Append(SecurityElement.Escape(If(isNum, num.ToString(Globalization.CultureInfo.InvariantCulture), t)))
+                sb.Append("</Data></Cell>")
+            Next
+            sb.AppendLine("</Row>")
+        Next
+        sb.AppendLine("</Table></Worksheet></Workbook>")
+        File.WriteAllText(fileName, sb.ToString(), New UTF8Encoding(False))
+    End Sub
+
+    ''' <summary>Writes the titles and the shown cells as lines of text in a PDF file (A4, Courier).</summary>
+    Public Sub ExportToPDF(fileName As String)
+        EndEdit(True)
+        Dim cols As List(Of Integer) = OutputCols()
+        Dim widths As New List(Of Integer)
+        Dim lineLen As Integer = 0
+        For Each c As Integer In cols
+            widths.Add(Math.Max(3, Math.Min(40, ColW(c) \ 7)))
+            lineLen += widths(widths.Count - 1) + 1
+        Next
+        Dim landscape As Boolean = lineLen > 130
+        Dim pageW As Integer = If(landscape, 842, 595), pageH As Integer = If(landscape, 595, 842)
+        Dim fontSize As Double = Math.Min(9.0, (pageW - 60) / (Math.Max(lineLen, 1) * 0.6))
+        Dim lines As New List(Of String)
+        For Each t As ReportTitle In mTitles.List
+            lines.Add(New String(" "c, Math.Max(0, (lineLen - t.Text.Length) \ 2)) & t.Text)
+        Next
+        If lines.Count > 0 Then lines.Add("")
+        For r As Integer = 0 To Rows - 1
+            Dim sb As New StringBuilder
+            For i As Integer = 0 To cols.Count - 1
+                Dim t As String = GetText(r, cols(i)).Replace(vbCr, " ").Replace(vbLf, " ")
+                If t.Length > widths(i) Then t = t.Substring(0, widths(i))
+                Dim right As Boolean = r > 0 AndAlso mCols(cols(i)).Alignment <> AlignmentEnum.LeftCenter
+                sb.Append(If(right, t.PadLeft(widths(i)), t.PadRight(widths(i)))).Append(" "c)
+            Next
+            lines.Add(sb.ToString().TrimEnd())
+            If r = 0 Then lines.Add(New String("-"c, Math.Max(0, lineLen - 1)))
+        Next
+        Dim perPage As Integer = Math.Max(1, CInt(Math.Floor((pageH - 60) / (fontSize * 1.25))))
+        Dim pages As New List(Of String)
+        For start As Integer = 0 To Math.Max(0, lines.Count - 1) Step perPage
+            Dim s As New StringBuilder
+            s.AppendFormat(Globalization.CultureInfo.InvariantCulture, "BT /F1 {0:0.##} Tf {1:0.##} TL 30 {2} Td", fontSize, fontSize * 1.25, pageH - 30 - CInt(fontSize)).Append(vbLf)
+            For i As Integer = start To Math.Min(lines.Count, start + perPage) - 1
+                s.Append("(").Append(PdfText(lines(i))).Append(") Tj T*").Append(vbLf)
+            Next
+            s.Append("ET")
+            pages.Add(s.ToString())
+        Next
+        Dim objs As New List(Of String)
+        objs.Add("<< /Type /Catalog /Pages 2 0 R >>")
+        Dim kids As New StringBuilder
+        For i As Integer = 0 To pages.Count - 1 : kids.AppendFormat("{0} 0 R ", 4 + i * 2) : Next
+        objs.Add("<< /Type /Pages /Kids [" & kids.ToString() & "] /Count " & pages.Count & " >>")
+        objs.Add("<< /Type /Font /Subtype /Type1 /BaseFont /Courier /Encoding /WinAnsiEncoding >>")
+        For Each content As String In pages
+            objs.Add("<< /Type /Page /Parent 2 0 R /MediaBox [0 0 " & pageW & " " & pageH & "] /Resources << /Font << /F1 3 0 R >> >> /Contents " & (objs.Count + 2) & " 0 R >>")
+            objs.Add("<< /Length " & Encoding.GetEncoding(1252).GetByteCount(content) & " >>" & vbLf & "stream" & vbLf & content & vbLf & "endstream")
+        Next
+        Dim enc As Encoding = Encoding.GetEncoding(1252)
+        Using fs As New FileStream(fileName, FileMode.Create), w As New BinaryWriter(fs)
+            Dim offsets As New List(Of Long)
+            w.Write(enc.GetBytes("%PDF-1.4" & vbLf))
+            For i As Integer = 0 To objs.Count - 1
+                w.Flush() : offsets.Add(fs.Position)
+                w.Write(enc.GetBytes((i + 1) & " 0 obj" & vbLf & objs(i) & vbLf & "endobj" & vbLf))
+            Next
+            w.Flush()
+            Dim xref As Long = fs.Position
+            Dim sb As New StringBuilder
+            sb.Append("xref" & vbLf & "0 " & (objs.Count + 1) & vbLf & "0000000000 65535 f " & vbLf)
+            For Each o As Long In offsets : sb.Append(o.ToString("0000000000") & " 00000 n " & vbLf) : Next
+            sb.Append("trailer" & vbLf & "<< /Size " & (objs.Count + 1) & " /Root 1 0 R >>" & vbLf & "startxref" & vbLf & xref & vbLf & "%%EOF" & vbLf)
+            w.Write(enc.GetBytes(sb.ToString()))
+        End Using
+    End Sub
+
+    Private Shared Function PdfText(s As String) As String
+        Return s.Replace("\", "\\").Replace("(", "\(").Replace(")", "\)")
+    End Function
+End Class
