@@ -91,6 +91,7 @@ Partial Public Class Grid
     Private mTypedChar As Boolean
     Private mSizingCol As Integer = -1
     Private mSizingX As Integer
+    Private mRowCut As Boolean
 
     ''' <summary>The in-cell text editor; it lets the grid see Enter, Escape and the arrows.</summary>
     Private Class EditBox
@@ -132,7 +133,12 @@ Partial Public Class Grid
             While mData.Count > value : mData.RemoveAt(mData.Count - 1) : End While
             While mData.Count < value : mData.Add(New CellData(mCols.Count - 1) {}) : End While
             mMerges.RemoveAll(Function(m) m(2) >= value)
-            If mRow >= value Then mRow = Math.Max(0, Math.Min(1, value - 1))
+            If mRow >= value Then
+                mRow = Math.Max(0, value - 1)
+                mRowCut = True
+            End If
+            If mRowCut AndAlso mRow = 0 AndAlso value > 1 Then mRow = 1
+            If mRow > 0 Then mRowCut = False
             LayoutChanged()
         End Set
     End Property
@@ -545,6 +551,7 @@ Partial Public Class Grid
 
     Friend Sub LayoutChanged()
         If mEditor IsNot Nothing AndAlso Not mCols(mEditCol).Visible Then EndEdit(True)
+        If mEditor Is Nothing AndAlso mRow > 0 AndAlso mRow < Rows AndAlso mCol < Cols Then mCol = ShownCol(mCol)
         UpdateScrollBars()
         PlaceEditor()
         Invalidate()
@@ -656,7 +663,7 @@ Partial Public Class Grid
             For Each c As Integer In shownCols : DrawCell(g, r, c) : Next
         Next
         For Each m As Integer() In mMerges : DrawMerge(g, m) : Next
-        If mRow >= mTop AndAlso mCol > 0 AndAlso mRow < Rows AndAlso mCol < Cols AndAlso ColW(mCol) > 0 AndAlso mEditor Is Nothing Then
+        If mRow >= mTop AndAlso mCol > 0 AndAlso mRow < Rows AndAlso mCol < Cols AndAlso ColW(mCol) > 0 AndAlso mEditor Is Nothing AndAlso FindMerge(mRow, mCol) Is Nothing Then
             Dim rc As Rectangle = CellRect(mRow, mCol)
             Using p As New Pen(If(ContainsFocus, SystemColors.Highlight, SystemColors.ControlDark), 2)
                 g.DrawRectangle(p, rc.X + 1, rc.Y + 1, rc.Width - 2, rc.Height - 2)

@@ -12,6 +12,7 @@ Partial Public Class Grid
     ''' <summary>Makes (row, col) the active cell, committing any edit elsewhere.</summary>
     Friend Sub SetActive(row As Integer, col As Integer, focus As Boolean)
         CheckCell(row, col)
+        If row > 0 AndAlso ColW(col) = 0 OrElse row > 0 AndAlso col = 0 Then col = ShownCol(col)
         If mEditor IsNot Nothing AndAlso (row <> mEditRow OrElse col <> mEditCol) Then EndEdit(True)
         If row >= Rows OrElse col >= Cols Then Return
         mRow = row : mCol = col
@@ -20,6 +21,15 @@ Partial Public Class Grid
         PlaceEditor()
         Invalidate()
     End Sub
+
+    ''' <summary>A shown data column at or next to col (the fixed column and hidden ones cannot be
+    ''' active on a data row).</summary>
+    Private Function ShownCol(col As Integer) As Integer
+        If col > 0 AndAlso ColW(col) > 0 Then Return col
+        Dim c As Integer = StepCol(col, 1)
+        If c < 0 Then c = StepCol(col, -1)
+        Return Math.Max(c, 0)
+    End Function
 
     Private Function StepCol(col As Integer, dir As Integer) As Integer
         Dim c As Integer = col + dir
@@ -53,9 +63,13 @@ Partial Public Class Grid
         Return MyBase.IsInputKey(keyData)
     End Function
 
+    Protected Overrides Function IsInputChar(charCode As Char) As Boolean
+        Return True
+    End Function
+
     Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
         MyBase.OnKeyDown(e)
-        If e.Handled OrElse Rows = 0 Then Return
+        If e.Handled OrElse e.SuppressKeyPress OrElse Rows = 0 Then Return
         Dim handled As Boolean = True
         If mEditor IsNot Nothing Then
             Dim cbo As Global.FlexCell.ComboBox = TryCast(mEditor, Global.FlexCell.ComboBox)
@@ -378,6 +392,7 @@ Partial Public Class Grid
 
     Protected Overrides Sub OnGotFocus(e As EventArgs)
         MyBase.OnGotFocus(e)
+        If mRow > 0 AndAlso mRow < Rows AndAlso mCol < Cols Then mCol = ShownCol(mCol)
         Invalidate()
     End Sub
 

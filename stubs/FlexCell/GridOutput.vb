@@ -18,13 +18,46 @@ Partial Public Class Grid
         End Using
     End Sub
 
-    ''' <summary>Shows the printed pages in a preview window.</summary>
+    ''' <summary>Shows the printed pages in a preview window (drawn on bitmaps when the machine has
+    ''' no printer, where the PrintPreviewDialog cannot run).</summary>
     Public Sub PrintPreview()
+        If PrinterSettings.InstalledPrinters.Count = 0 Then
+            PreviewWithoutPrinter()
+            Return
+        End If
         Using doc As PrintDocument = NewDocument(), dlg As New PrintPreviewDialog
             dlg.Document = doc
             dlg.WindowState = FormWindowState.Maximized
             dlg.ShowDialog(FindForm())
         End Using
+    End Sub
+
+    Private Sub PreviewWithoutPrinter()
+        EndEdit(True)
+        Dim size As PaperSize = If(mPageSetup.PaperSize, New PaperSize("A4", 827, 1169))
+        Dim settings As New PageSettings(New PrinterSettings)
+        Dim pages As New List(Of Bitmap)
+        Dim more As Boolean
+        mPrintRow = 1 : mPrintPage = 0
+        Do
+            Dim bmp As New Bitmap(size.Width, size.Height)
+            Using g As Graphics = Graphics.FromImage(bmp)
+                g.Clear(Color.White)
+                Dim e As New PrintPageEventArgs(g, New Rectangle(50, 50, size.Width - 100, size.Height - 100), New Rectangle(0, 0, size.Width, size.Height), settings)
+                PrintPage(Me, e)
+                more = e.HasMorePages
+            End Using
+            pages.Add(bmp)
+        Loop While more AndAlso pages.Count < 500
+        Using f As New Form With {.Text = "Print preview", .Size = New Size(size.Width + 60, 700), .StartPosition = FormStartPosition.CenterScreen}
+            Dim panel As New FlowLayoutPanel With {.Dock = DockStyle.Fill, .AutoScroll = True, .FlowDirection = FlowDirection.TopDown, .WrapContents = False, .BackColor = Color.Gray}
+            For Each b As Bitmap In pages
+                panel.Controls.Add(New PictureBox With {.Image = b, .Size = b.Size, .Margin = New Padding(10)})
+            Next
+            f.Controls.Add(panel)
+            f.ShowDialog(FindForm())
+        End Using
+        For Each b As Bitmap In pages : b.Dispose() : Next
     End Sub
 
     Private Function NewDocument() As PrintDocument
@@ -146,7 +179,9 @@ Partial Public Class Grid
         Dim widths As New List(Of Integer)
         Dim lineLen As Integer = 0
         For Each c As Integer In cols
-            widths.Add(Math.Max(3, Math.Min(40, ColW(c) \ 7)))
+            Dim w As Integer = 3
+            For r As Integer = 0 To Rows - 1 : w = Math.Max(w, GetText(r, c).Length) : Next
+            widths.Add(Math.Min(40, w))
             lineLen += widths(widths.Count - 1) + 1
         Next
         Dim landscape As Boolean = lineLen > 130

@@ -1,0 +1,14 @@
+#!/bin/bash
+# Builds Trader, starts the SQL Server stand-in on 127.0.0.1:1433 (data kept in ./data) and then
+# the program. On the first run, answer the server dialog with 127.0.0.1,1433 and SERVER.
+set -e
+cd "$(dirname "$0")"
+dotnet build stubs/SqlServer/SqlServer.vbproj -v q -nologo
+dotnet build src/Trader.vbproj -v q -nologo
+mkdir -p data
+dotnet stubs/SqlServer/bin/Debug/net10.0/SqlServer.dll 1433 "$PWD/data" > data/server.log 2>&1 &
+SERVER=$!
+trap 'kill $SERVER 2>/dev/null' EXIT
+for i in $(seq 1 60); do grep -q listening data/server.log && break; sleep 0.5; done
+cd src/bin/Debug/net48
+MONO_IOMAP=all mono Trader.exe

@@ -1,0 +1,63 @@
+Imports System.IO
+
+' Runs the program's own start-up against the SQL Server stand-in that tests/run.sh started
+' (TRADER_SQL), closes the message boxes the code shows and keeps their texts.
+Public Module TestApp
+    Public Messages As New List(Of String)
+    Private Started As Boolean
+    Private WithEvents Closer As Timer
+
+    Public ReadOnly Property Server As String
+        Get
+            Return Environment.GetEnvironmentVariable("TRADER_SQL")
+        End Get
+    End Property
+
+    Public Function ResourcePath(ByVal Name As String) As String
+        Return Path.Combine(Application.StartupPath, "Resources", Name)
+    End Function
+
+    ' First run: ServerName.ini names the stand-in; StartUp restores TVRSETUP and TVRDEMO.
+    Public Sub Start()
+        WatchMessages()
+        If Started Then Exit Sub
+        File.WriteAllLines(ResourcePath("ServerName.ini"), {Server, "SERVER"})
+        File.Delete(ResourcePath("dbLog.txt"))
+        mdlStartUp.StartUp()
+        Started = True
+    End Sub
+
+    ' Logs in to DEMO as admin through frmLogin, as the user does.
+    Public Sub Login(Optional ByVal User As String = "admin", Optional ByVal Pwd As String = "admin")
+        Start()
+        Dim f As New frmLogin
+        f.Show()
+        f.cboCompany.SelectedIndex = 0
+        f.txtUserName.Text = User
+        f.txtPassword.Text = Pwd
+        f.btnLogin.PerformClick()
+        f.Dispose()
+    End Sub
+
+    Public Sub WatchMessages()
+        Messages.Clear()
+        If Closer IsNot Nothing Then Exit Sub
+        Closer = New Timer With {.Interval = 50}
+        Closer.Start()
+    End Sub
+
+    Private Sub Closer_Tick(sender As Object, e As EventArgs) Handles Closer.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+            If f.GetType.Name = "MessageBoxForm" Then
+                Dim fi = f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                Messages.Add(If(fi Is Nothing, f.Text, CStr(fi.GetValue(f))))
+                f.DialogResult = DialogResult.OK
+                f.Close()
+            End If
+        Next
+    End Sub
+
+    Public Function Scalar(ByVal Query As String) As Object
+        Return New clsdbConnect("").GetDataTable(Query).Rows(0)(0)
+    End Function
+End Module

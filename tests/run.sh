@@ -1,0 +1,16 @@
+#!/bin/bash
+# Builds the program, its stand-ins and the tests, starts the SQL Server stand-in on a fresh data
+# folder, and runs the tests under Mono and Xvfb.
+set -e
+cd "$(dirname "$0")/.."
+dotnet build stubs/SqlServer/SqlServer.vbproj -v q -nologo
+dotnet build tests/Trader.Tests/Trader.Tests.vbproj -v q -nologo
+PORT=${TRADER_TEST_PORT:-14330}
+DATA=$(mktemp -d)
+dotnet stubs/SqlServer/bin/Debug/net10.0/SqlServer.dll $PORT "$DATA" > "$DATA/server.log" 2>&1 &
+SERVER=$!
+trap 'kill $SERVER 2>/dev/null; rm -rf "$DATA"' EXIT
+for i in $(seq 1 60); do grep -q listening "$DATA/server.log" && break; sleep 0.5; done
+cd tests/Trader.Tests/bin/Debug/net48
+export TRADER_SQL="127.0.0.1,$PORT" MONO_IOMAP=all
+xvfb-run -a -s "-screen 0 1366x768x24" mono xunit.console.exe Trader.Tests.dll -noappdomain -parallel none "$@"
