@@ -55,7 +55,7 @@ Public Class frmCounter
                 End If
             End If
 
-            If Not Saved Then
+            If Saved Then
                 If tp Then
                     ' objItem is late-bound and must expose IsDisposed and cboCategory at run
                     ' time.

@@ -360,7 +360,8 @@ Public Class Db
         If Not st.Any(Function(x) x.K = "S"c) Then Return st
         Dim refs As New List(Of TInfo), byName As New Dictionary(Of String, TInfo)(StringComparer.OrdinalIgnoreCase), n = st.Count
         For j = 0 To n - 1
-            If Not st(j).IsName OrElse (j + 1 < n AndAlso st(j + 1).Iss("(", ".")) Then Continue For
+            If Not st(j).IsName OrElse (j + 1 < n AndAlso st(j + 1).Iss(".")) Then Continue For
+            If j + 1 < n AndAlso st(j + 1).Iss("(") AndAlso st(j).K = "W"c AndAlso Not (j > 0 AndAlso st(j - 1).U = "INTO") Then Continue For
             Dim al = "main"
             If j >= 2 AndAlso st(j - 1).Iss(".") Then
                 If st(j - 2).K = "I"c AndAlso Att.ContainsValue(st(j - 2).T) Then al = st(j - 2).T Else Continue For
