@@ -150,7 +150,7 @@ Partial Public Class frmPurchase
                     Sql = "DELETE FROM [tblAccounts] WHERE [TrType]='" & VchType & "' AND [VchID]=" & VchID
                     If obj.ExecuteQuery(Sql) = 0 Then ErrFlag = True
                 End If
-                ErrFlag = VoucherInsert(VchID)
+                If VoucherInsert(VchID) Then ErrFlag = True
             End If
 
             If BarCode = True Then

@@ -354,7 +354,7 @@ Partial Public Class frmPurchase
         SaveSetting("TALDEVO", "PurchaseWindow", "Printer", cboPrinter.Text)
     End Sub
 
-    Private Sub chkAutoPrint_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkAutoPrint_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkAutoPrint.CheckedChanged
         ' Stored through CStr so GetWindow's CBool can read it back.
         SaveSetting("TALDEVO", "PurchaseWindow", "AutoPrint", CStr(Me.chkAutoPrint.Checked))
     End Sub

@@ -542,7 +542,7 @@ Public Class Db
             If ty = "DOUBLE" AndAlso j < it.Count AndAlso it(j).U = "PRECISION" Then j += 1
             If j < it.Count AndAlso it(j).Iss("(") Then
                 Dim e = Close(it, j)
-                ty &= "(" & String.Join(",", it.Skip(j + 1).Take(e - j - 1).Where(Function(x) Not x.Iss(",")).Select(Function(x) x.T.ToUpperInvariant())) & ")"
+                ty &= "(" & String.Join(",", it.Skip(j + 1).Take(e - j - 1).Where(Function(x) Not x.Iss(",")).Select(Function(x) If(x.U = "MAX", "-1", x.T.ToUpperInvariant()))) & ")"
                 j = e + 1
             End If
         End If
@@ -784,7 +784,7 @@ Public Class Db
                 Dim pks = t.Cols.Where(Function(c) c.Pk > 0).ToList(), defs As New List(Of String)
                 For Each c In t.Cols
                     Dim ident = (c.Type = "INTEGER" AndAlso pks.Count = 1 AndAlso c.Pk = 1) OrElse trig.Contains("identity_" & t.Name & "_" & c.Name)
-                    Dim s = "[" & c.Name & "] " & If(c.Type = "INTEGER" AndAlso ident, "INT", If(c.Type = "", "NVARCHAR(MAX)", c.Type)) & If(ident, " IDENTITY(1,1)", "") & If(c.NotNull OrElse c.Pk > 0, " NOT NULL", " NULL")
+                    Dim s = "[" & c.Name & "] " & If(c.Type = "INTEGER" AndAlso ident, "INT", If(c.Type = "", "NVARCHAR(MAX)", c.Type.Replace("(-1)", "(MAX)"))) & If(ident, " IDENTITY(1,1)", "") & If(c.NotNull OrElse c.Pk > 0, " NOT NULL", " NULL")
                     If pks.Count = 1 AndAlso c.Pk = 1 Then s &= " PRIMARY KEY"
                     If c.Dflt IsNot Nothing Then s &= " DEFAULT " & c.Dflt.Replace("datetime('now','localtime')", "GETDATE()")
                     defs.Add(s)

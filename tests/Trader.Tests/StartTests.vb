@@ -1,7 +1,7 @@
 Imports System.IO
 
 Public Class StartTests
-    ' Job 1-2: the start reads ServerName.ini, restores the databases on the first run, and the
+    ' Jobs 1-3: the start reads ServerName.ini, restores the databases on the first run, and the
     ' main window opens with the login window inside it.
     <Fact>
     Public Sub StartReadsServerNameAndShowsLogin()
@@ -9,10 +9,11 @@ Public Class StartTests
         Assert.Equal(TestApp.Server, mdlMain.DataSource)
         Assert.Equal("SERVER", mdlMain.ServerModel)
         Assert.True(File.Exists(TestApp.ResourcePath("dbLog.txt")))
-        frmMain.Show()
-        Assert.True(frmLogin.Visible)
-        Assert.Same(frmMain, frmLogin.MdiParent)
-        Assert.True(frmLogin.cboCompany.Items.Count > 0)
-        frmMain.Hide()
+        Dim Main = Forms.frmMain, Login = Forms.frmLogin
+        Main.Show()
+        Assert.True(Login.Visible)
+        Assert.Same(Main, Login.MdiParent)
+        Assert.True(Login.cboCompany.Items.Count > 0)
+        Main.Hide()
     End Sub
 End Class

@@ -4,6 +4,11 @@ Imports System.IO
 ' (TRADER_SQL), closes the message boxes the code shows and keeps their texts.
 Public Module TestApp
     Public Messages As New List(Of String)
+    Friend ReadOnly Property Forms As Trader.My.MyProject.MyForms
+        Get
+            Return Trader.My.MyProject.Forms
+        End Get
+    End Property
     Private Started As Boolean
     Private WithEvents Closer As Timer
 
