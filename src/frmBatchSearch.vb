@@ -105,11 +105,11 @@ Public Class frmBatchSearch
         End Try
     End Sub
 
-    Private Sub btnSearch_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnSearch_Click(sender As System.Object, e As System.EventArgs) Handles btnSearch.Click
         BatchSearch()
     End Sub
 
-    Private Sub dgv_CellDoubleClick(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub dgv_CellDoubleClick(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgv.CellDoubleClick
 
     End Sub
 

@@ -400,4 +400,184 @@ Partial Public Class frmFullPOS
 
   Private Sub grdKOT_MouseDown(Sender As Object, e As MouseEventArgs) Handles grdKOT.MouseDown
   End Sub
+
+  Private Sub btnKOT_Click(sender As Object, e As EventArgs) Handles btnKOT.Click
+    isKOT = Not isKOT
+    KOTColor()
+    Summation()
+  End Sub
+
+  Private Sub btnKOTPrintDesign_Click(sender As Object, e As EventArgs) Handles btnKOTPrintDesign.Click
+    SetSettings("KOT_KOT_CURRENT PRINTSCHEME", cboKOTPrintScheme.Text)
+    If cboKOTPrintScheme.Text = "Order Print" Then
+      frmOrderPrint.MdiParent = frmMain
+      frmOrderPrint.LoadWindow(Me)
+      frmOrderPrint.Show()
+      frmOrderPrint.Activate()
+      Me.WindowState = FormWindowState.Minimized
+    End If
+  End Sub
+
+  Private Sub btnPendingBill_Click(sender As Object, e As EventArgs) Handles btnPendingBill.Click
+    Dim ofrmCloseBill As New frmCloseBill
+    ofrmCloseBill.ShowDialog()
+  End Sub
+
+  ''' <summary>
+  ''' +1 / -1 on the quantity of the selected line of the grid on show; it stays at least 1.
+  ''' </summary>
+  Private Sub btnPLUS_Click(sender As Object, e As EventArgs) Handles btnPLUS.Click, btnMinus.Click
+    Dim g As FlexCell.Grid = grd, c As Integer = Qty
+    If isKOT Then g = grdKOT : c = KQty
+    Dim r As Integer = g.ActiveCell.Row
+    If r < 1 Or r > g.Rows - 2 Then Exit Sub
+    If sender Is btnPLUS Then
+      g.Cell(r, c).Text = Val(g.Cell(r, c).Text) + 1
+    ElseIf Val(g.Cell(r, c).Text) > 1 Then
+      g.Cell(r, c).Text = Val(g.Cell(r, c).Text) - 1
+    End If
+    Calculation(r)
+  End Sub
+
+  Private Sub btnRemove_Click(sender As Object, e As EventArgs) Handles btnRemove.Click
+    Dim g As FlexCell.Grid = grd
+    If isKOT Then g = grdKOT
+    Dim r As Integer = g.ActiveCell.Row
+    If r < 1 Or r > g.Rows - 2 Then Exit Sub
+    g.Row(r).Delete()
+    Summation()
+  End Sub
+
+  ''' <summary>
+  ''' The plCal keypad types into the last box touched (Ctrl); touching a box enables the pad.
+  ''' </summary>
+  Private Sub txt_MouseClick(sender As Object, e As MouseEventArgs) Handles txtDeliveryCharge.MouseClick, txtDisPer.MouseClick, txtDiscount.MouseClick, txtExtraCharge.MouseClick, txtItemCode.MouseClick, txtRoundOff.MouseClick
+    Ctrl = CType(sender, Control)
+    plCal.Enabled = True
+  End Sub
+
+  Private Sub btn0_Click(sender As Object, e As EventArgs) Handles btn0.Click, btn1.Click, btn2.Click, btn3.Click, btn4.Click, btn5.Click, btn6.Click, btn7.Click, btn8.Click, btn9.Click, btndot.Click
+    Ctrl.Text &= CType(sender, Button).Text
+  End Sub
+
+  Private Sub btnClear_Click(sender As Object, e As EventArgs) Handles btnClear.Click
+    Ctrl.Text = ""
+  End Sub
+
+  ''' <summary>
+  ''' A double click picks the line (for a modifier, C and the cell keypad) and shows the cell
+  ''' keypad on the cells that may be typed: quantity, or rate when it is not locked.
+  ''' </summary>
+  Private Sub grd_MouseDoubleClick(sender As Object, e As MouseEventArgs) Handles grd.MouseDoubleClick
+    rIndex = grd.ActiveCell.Row
+    cIndex = grd.ActiveCell.Col
+    plCellNumKb.Visible = (cIndex = Qty Or (GLockSaleRate = False And cIndex = Rat))
+  End Sub
+
+  Private Sub grdKOT_MouseDoubleClick(sender As Object, e As MouseEventArgs) Handles grdKOT.MouseDoubleClick
+    rKIndex = grdKOT.ActiveCell.Row
+    cKIndex = grdKOT.ActiveCell.Col
+    plCellNumKb.Visible = (cKIndex = KQty Or (GEditKOTRate And cKIndex = KRat))
+  End Sub
+
+  Private Sub b0_Click(sender As Object, e As EventArgs) Handles b0.Click, b1.Click, b2.Click, b3.Click, b4.Click, b5.Click, b6.Click, b7.Click, b8.Click, b9.Click, bDot.Click, bClear.Click
+    Dim g As FlexCell.Grid = grd, r As Integer = rIndex, c As Integer = cIndex
+    If isKOT Then g = grdKOT : r = rKIndex : c = cKIndex
+    If r < 1 Or r > g.Rows - 2 Then Exit Sub
+    If sender Is bClear Then g.Cell(r, c).Text = "" Else g.Cell(r, c).Text &= CType(sender, Button).Text
+    Calculation(r)
+  End Sub
+
+  Private Sub bClose_Click(sender As Object, e As EventArgs) Handles bClose.Click
+    plCellNumKb.Visible = False
+  End Sub
+
+  Private Sub cboTable_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboTable.SelectedIndexChanged
+    KOTLoad()
+  End Sub
+
+  Private Sub cboPrinter_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboPrinter.SelectedIndexChanged
+    SetRegValue("FullPOS", "Printer", cboPrinter.Text)
+  End Sub
+
+  Private Sub cboParty_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboParty.SelectedIndexChanged
+    If cboParty.SelectedItem Is Nothing Then Exit Sub
+    Dim dt As DataTable = obj.GetDataTable("SELECT [Address],[MobileNo],[TRN] FROM [tblLedger] WHERE [LedgerID]=" & CType(cboParty.SelectedItem, ValueDescriptionPair).Value)
+    For Each r As DataRow In dt.Rows
+      txtAddress.Text = r.Item("Address").ToString
+      txtMobileNo.Text = r.Item("MobileNo").ToString
+      txtPartyGSTIN.Text = r.Item("TRN").ToString
+      PartyGSTIN = r.Item("TRN").ToString
+    Next
+  End Sub
+
+  ''' <summary>
+  ''' Checking a KOT adds its lines to the bill, tagged with the OrderId in column KOT (BillSave then
+  ''' marks that order processed); unchecking removes them. ItemCheck fires before the state changes,
+  ''' hence e.NewValue.
+  ''' </summary>
+  Private Sub clbKOT_ItemCheck(sender As Object, e As ItemCheckEventArgs) Handles clbKOT.ItemCheck
+    Dim OrderId As Integer = Val(DirectCast(clbKOT.Items(e.Index), ValueDescriptionPair).Value)
+    If e.NewValue = CheckState.Checked Then
+      Dim dt As DataTable = obj.GetDataTable("SELECT [tblOrderDetails].[ItemId],[tblOrderDetails].[Qty],[tblOrderDetails].[Rate],[tblOrderDetails].[Description],[tblItemMaster].[ItemCode],[tblItemMaster].[ItemName],[tblItemMaster].[MRP],[tblItemMaster].[SIncl],[tblItemMaster].[PRate],[tblItemMaster].[CRate],[tblItemMaster].[VAT] FROM [tblOrderDetails],[tblItemMaster] WHERE [tblOrderDetails].[ItemId]=[tblItemMaster].[ItemID] AND [tblOrderDetails].[OrderId]=" & OrderId & " ORDER BY [tblOrderDetails].[SlNo]")
+      For Each r As DataRow In dt.Rows
+        Dim i As Integer = grd.Rows - 1
+        grd.Cell(i, KOT).Text = OrderId
+        grd.Cell(i, 3).Text = r.Item("ItemId").ToString
+        grd.Cell(i, 4).Text = r.Item("ItemCode").ToString
+        grd.Cell(i, 5).Text = r.Item("ItemName").ToString
+        grd.Cell(i, 6).Text = r.Item("MRP").ToString
+        grd.Cell(i, 7).Text = r.Item("Qty").ToString
+        grd.Cell(i, 9).Text = r.Item("PRate").ToString
+        grd.Cell(i, Rat).Text = r.Item("Rate").ToString
+        grd.Cell(i, CRat).Text = r.Item("CRate").ToString
+        grd.Cell(i, taxInc).Text = r.Item("SIncl").ToString
+        grd.Cell(i, TPer).Text = 0
+        If TaxType = "GST" Then grd.Cell(i, TPer).Text = r.Item("VAT").ToString
+        grd.Cell(i, Des).Text = r.Item("Description").ToString
+        grd.Rows = grd.Rows + 1
+        Calculation(i)
+      Next
+    Else
+      Dim rCount As Integer = grd.Rows - 2
+      For J As Integer = 1 To grd.Rows - 2
+        If J > rCount Then Exit For
+        If Val(grd.Cell(J, KOT).Text) = OrderId Then
+          grd.Row(J).Delete()
+          rCount = rCount - 1
+          J = J - 1
+        End If
+      Next
+    End If
+    Summation()
+  End Sub
+
+  Private Sub txtItemCode_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtItemCode.KeyPress
+    If AdvancedSearch And Char.IsLetterOrDigit(e.KeyChar) Then
+      frmItemSearch.MdiParent = MdiParent
+      frmItemSearch.Search(e.KeyChar, Me, "POS")
+      frmItemSearch.Show()
+      frmItemSearch.Activate()
+      e.Handled = True
+    End If
+    If e.KeyChar = Chr(13) Then ItemCodeLoad(txtItemCode.Text)
+  End Sub
+
+  ''' <summary>
+  ''' A space opens the batch search; Enter (a scanner's end of code) loads the batch's item.
+  ''' </summary>
+  Private Sub txtBatchCode_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtBatchCode.KeyPress
+    If e.KeyChar = " " Then
+      frmBatchSearch.MdiParent = MdiParent
+      frmBatchSearch.Search(e.KeyChar, Me, "FullPOS")
+      frmBatchSearch.Show()
+      frmBatchSearch.Activate()
+      e.Handled = True
+    End If
+    If e.KeyChar = Chr(13) Then BatchSearchLoad(txtBatchCode.Text)
+  End Sub
+
+  Private Sub txtBatchCode_TextChanged(sender As Object, e As EventArgs) Handles txtBatchCode.TextChanged
+    If chkCodeSearch.Checked Then BatchSearchLoad(txtBatchCode.Text)
+  End Sub
 End Class

@@ -175,6 +175,19 @@ Partial Public Class frmFullPOS
         End Try
     End Sub
 
+    Public Sub BatchSearchLoad(ByVal BatchCode As String)
+        ItemLoad(obj.GetID("SELECT [ItemID] FROM [tblBatch] WHERE [BatchCode]='" & Replace(BatchCode, "'", "''") & "'"))
+    End Sub
+
+    ''' <summary>
+    ''' Lists the table's open KOTs (neither processed nor cancelled) in clbKOT, to be billed.
+    ''' </summary>
+    Public Sub KOTLoad()
+        clbKOT.Items.Clear()
+        If cboTable.SelectedItem Is Nothing Then Exit Sub
+        FillItemData(clbKOT, "SELECT [OrderId],[OrderNo] FROM [tblOrder] WHERE [Processed]='False' AND [Cancelled]='False' AND [TableId]=" & CType(cboTable.SelectedItem, ValueDescriptionPair).Value & " ORDER BY [OrderId]")
+    End Sub
+
     Sub PriceListLoad(ByVal index As Integer, ByVal ItemID As Integer)
         Dim Qry As String = ""
 

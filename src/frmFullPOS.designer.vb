@@ -1317,7 +1317,7 @@ Partial Class frmFullPOS
         '
         Me.cboKOTPrintScheme.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboKOTPrintScheme.FormattingEnabled = True
-        Me.cboKOTPrintScheme.Items.AddRange(New Object() {"Order Print"})
+        Me.cboKOTPrintScheme.Items.AddRange(New Object() {"Order Print", "KOTWindowsPrint"})
         Me.cboKOTPrintScheme.Location = New System.Drawing.Point(100, 22)
         Me.cboKOTPrintScheme.Name = "cboKOTPrintScheme"
         Me.cboKOTPrintScheme.Size = New System.Drawing.Size(146, 21)

@@ -38,7 +38,7 @@ Partial Public Class frmMain
         Me.Close()
     End Sub
 
-    Private Sub SalesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SalesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SalesToolStripMenuItem.Click, btnSales.Click
         ' Sales-type windows are new instances, so several can be open at once. LoadWindow runs
         ' before Show so the form opens already in its mode.
         Dim frm As New frmSales
@@ -57,7 +57,7 @@ Partial Public Class frmMain
         frm.Activate()
     End Sub
 
-    Private Sub ItemMasterToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ItemMasterToolStripMenuItem.Click
+    Private Sub ItemMasterToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ItemMasterToolStripMenuItem.Click, btnItem.Click
         Dim frm As New frmItem
         frm.MdiParent = Me
         frm.LoadWindow(False, 0, False, Nothing)
@@ -82,7 +82,7 @@ Partial Public Class frmMain
         frmAccountGroup.Activate()
     End Sub
 
-    Private Sub LedgerToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LedgerToolStripMenuItem.Click
+    Private Sub LedgerToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LedgerToolStripMenuItem.Click, btnLedger.Click
         frmLedger.MdiParent = Me
         frmLedger.Show()
         frmLedger.Activate()
@@ -283,7 +283,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub PurchaseToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PurchaseToolStripMenuItem.Click
+    Private Sub PurchaseToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PurchaseToolStripMenuItem.Click, btnPurchase.Click
         Dim frm As New frmPurchase
         frm.MdiParent = Me
         frm.LoadWindow("Purchase", False, 0)
@@ -329,7 +329,7 @@ Partial Public Class frmMain
         btnMenu.Left = Me.Width - plMenu.Width - 12
     End Sub
 
-    Private Sub RecieptToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RecieptToolStripMenuItem.Click
+    Private Sub RecieptToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RecieptToolStripMenuItem.Click, btnReceipt.Click
         ' frmAccounts is a default instance shared by Receipt and Payment. Choosing one reloads
         ' the open window in the other mode instead of opening a second window. Credit and debit
         ' notes create new instances.
@@ -339,14 +339,14 @@ Partial Public Class frmMain
         frmAccounts.Activate()
     End Sub
 
-    Private Sub PaymentToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PaymentToolStripMenuItem.Click
+    Private Sub PaymentToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PaymentToolStripMenuItem.Click, btnPayment.Click
         frmAccounts.MdiParent = Me
         frmAccounts.LoadWindow("Payment", False, 0)
         frmAccounts.Show()
         frmAccounts.Activate()
     End Sub
 
-    Private Sub CustomerToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CustomerToolStripMenuItem.Click
+    Private Sub CustomerToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CustomerToolStripMenuItem.Click, btnCustomer.Click
         ' frmParty is shared the same way between Customer and Supplier.
         frmParty.MdiParent = Me
         frmParty.LoadWindow("Customer", False, 0, False, Nothing)
@@ -354,26 +354,26 @@ Partial Public Class frmMain
         frmParty.Activate()
     End Sub
 
-    Private Sub SupplierToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SupplierToolStripMenuItem.Click
+    Private Sub SupplierToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SupplierToolStripMenuItem.Click, btnSupplier.Click
         frmParty.MdiParent = Me
         frmParty.LoadWindow("Supplier", False, 0, False, Nothing)
         frmParty.Show()
         frmParty.Activate()
     End Sub
 
-    Private Sub EditWindowToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditWindowToolStripMenuItem.Click
+    Private Sub EditWindowToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditWindowToolStripMenuItem.Click, btnAnalysis.Click
         frmEditWindow.MdiParent = Me
         frmEditWindow.Show()
         frmEditWindow.Activate()
     End Sub
 
-    Private Sub StockReportsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StockReportsToolStripMenuItem.Click
+    Private Sub StockReportsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StockReportsToolStripMenuItem.Click, btnStockReport.Click
         frmStockReports.MdiParent = Me
         frmStockReports.Show()
         frmStockReports.Activate()
     End Sub
 
-    Private Sub SalesRepToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SalesRepToolStripMenuItem.Click
+    Private Sub SalesRepToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SalesRepToolStripMenuItem.Click, btnSalesReport.Click
         frmSalesReport.MdiParent = Me
         frmSalesReport.Show()
         frmSalesReport.Activate()
@@ -405,7 +405,7 @@ Partial Public Class frmMain
         frmFinance.Activate()
     End Sub
 
-    Private Sub AccountsReportsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AccountsReportsToolStripMenuItem.Click
+    Private Sub AccountsReportsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AccountsReportsToolStripMenuItem.Click, btnAccountReport.Click
         frmAccountsReports.MdiParent = Me
         frmAccountsReports.Show()
         frmAccountsReports.Activate()
@@ -475,7 +475,7 @@ Partial Public Class frmMain
         Application.Restart()
     End Sub
 
-    Private Sub ToolStripMenuPettySales_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuPettySales_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PettySalesToolStripMenuItem.Click
         Dim frm1 As New frmSales
         frm1.MdiParent = Me
         frm1.LoadWindow("PettySales", False, 0)
@@ -569,7 +569,7 @@ Partial Public Class frmMain
         frmFinance.Activate()
     End Sub
 
-    Private Sub ServiceToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ServiceToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ServiceToolStripMenuItem.Click
         frmService.MdiParent = Me
         frmService.Show()
         frmService.Activate()

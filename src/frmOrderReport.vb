@@ -27,6 +27,7 @@ Public Class frmOrderReport
             ' trvMain_AfterSelect tests the same names. Renaming a node silently drops it from
             ' both places. If no node is selected, SelectedNode is Nothing and the Catch below
             ' reports the error.
+            frmReports.SetWindow("", "")
             Select Case trvMain.SelectedNode.Name
                 Case "PartyWise"
                     If cboParty.Text = "<ALL>" Then
@@ -58,6 +59,7 @@ Public Class frmOrderReport
                     ' The grid column is hidden before LoadWindow runs. The first selected column
                     ' is the row id (InvId or VchId).
                     frmReports.grd.Column(1).Visible = False            'Hiding VchId Column
+                    frmReports.SetWindow("Order", cboOrderType.Text)
                     frmReports.LoadWindow(strSql, strTitle, "5", "")
 
                 Case "SalesMan"
@@ -76,6 +78,7 @@ Public Class frmOrderReport
                         strSql = "SELECT [VchId],[VchDate] AS [Date],[VchNo],[MOP],[Party] AS [Supplier],[TaxType],[GrossAmt] AS [Gross Amount],[ItemDiscount] AS [Item Discount],[TaxableAmt] AS [Taxable],[TaxAmt] AS [Tax Amount],[NetAmt] AS [Net Amount],[OtherExp] as [Other Expense],[Discount],[RoundOff],[BillAmount] as [Bill Amount] FROM  [tblPurchase] WHERE [VchDate] BETWEEN '" & dtfDate & "' AND '" & dtfLastDate & "'" & strCondition2 & strCondition
                     End If
                     frmReports.grd.Column(1).Visible = False            'Hiding VchId Column
+                    frmReports.SetWindow("Order", cboOrderType.Text)
                     frmReports.LoadWindow(strSql, strTitle, "5", "")
                 Case "Item"
                     ' Item, Category and Manufacturer have no "<ALL>" entry, so a value is

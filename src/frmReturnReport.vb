@@ -19,6 +19,7 @@ Public Class frmReturnReport
         Try
             ' The report is chosen by the Name of the selected tree node. These names come from
             ' the designer and must match the Case labels exactly.
+            frmReports.SetWindow("", "")
             Select Case trvMain.SelectedNode.Name
                 Case "DayBookParty"
                     ' "<ALL>" is the text inserted at index 0 on load. Matching it adds no party
@@ -59,6 +60,7 @@ Public Class frmReturnReport
                     strQuery = "SELECT [VchId],[VchNo],[VchDate] AS [Date],[TaxType],[Party]," & inFqty & ",[GrossAmt] AS [Gross Amount],[ItemDiscount] AS [Item Discount],[TaxableAmt] AS [Taxable],[TaxAmt] AS [Tax Amount],[NetAmt] AS [Net Amount],[SalesMan],[OtherExp] AS [Other Expense],[Discount],[RoundOff],[BillAmount] AS [Bill Amount] FROM [tblStockJournal] WHERE [VchDate] BETWEEN '" & Todate & "' AND '" & FromDate & "'" & strVchTypeCriteria & strSubCriteria & strModeCriteria & " ORDER BY  [VchDate]"
                     ' One grid column in frmReports is hidden before the new data is loaded.
                     frmReports.grd.Column(1).Visible = False
+                    frmReports.SetWindow("Return", cboVchType.Text)
                     frmReports.LoadWindow(strQuery, strCriteria, "5", "")
                 Case "DayBookSalesMan"
                     If cboSalesMan.Text = "<ALL>" Then
@@ -88,6 +90,7 @@ Public Class frmReturnReport
                     End If
                     strQuery = "SELECT [VchId],[VchNo],[VchDate] AS [Date],[TaxType],[Party]," & inFqty & ",[GrossAmt] AS [Gross Amount],[ItemDiscount] AS [Item Discount],[TaxableAmt] AS [Taxable],[TaxAmt] AS [Tax Amount],[NetAmt] AS [Net Amount],[SalesMan],[OtherExp] AS [Other Expense],[Discount],[RoundOff],[BillAmount] AS [Bill Amount] FROM [tblStockJournal] WHERE [VchDate] BETWEEN '" & Todate & "' AND '" & FromDate & "'" & strVchTypeCriteria & strSubCriteria & strModeCriteria & " ORDER BY  [VchDate]"
                     frmReports.grd.Column(1).Visible = False
+                    frmReports.SetWindow("Return", cboVchType.Text)
                     frmReports.LoadWindow(strQuery, strCriteria, "5", "")
                 Case "DayBookItem"
                     ' cboItem has no "<ALL>" entry, so this report always needs one specific item.

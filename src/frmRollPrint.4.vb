@@ -97,4 +97,68 @@ Partial Public Class frmRollPrint
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Writes the bill on frm into the layout's labels ("Caption : value") and returns a one-page
+    ''' document as wide as the layout and long enough for every line (pd_PrintPage draws one page).
+    ''' </summary>
+    Function PreparePrintDocument() As PrintDocument
+        SetCaption(InvoiceNo, frm.txtInvNo.Text)
+        SetCaption(InvoiceDate, frm.dtpDate.Text)
+        SetCaption(Time, Date.Now.ToString("hh:mm tt"))
+        MOP.Text = frm.cboMOP.Text
+        SetCaption(PartyName, frm.cboParty.Text)
+        PartyAddress.Text = frm.txtAddress.Text
+        PartyMobileNo.Text = frm.txtMobileNo.Text
+        SetCaption(PartyGSTIN, frm.txtPartyGSTIN.Text)
+        SetCaption(TableList1, frm.cboTable.Text)
+        SetCaption(TableList, frm.txtTableList.Text)
+        SetCaption(SalesMan1, frm.cboSalesMan.Text)
+        SetCaption(SalesMan, frm.cboSalesMan.Text)
+        SetCaption(FDS, frm.cboFDS.Text)
+        PriceList.Text = frm.cboPriceList.Text
+        SetCaption(TokenNo, frm.lblTokenNo.Text)
+        SetCaption(OrderList, frm.txtOrderList.Text)
+        SetCaption(Narration, frm.txtNarration.Text)
+        SetCaption(ExtraCharge, frm.txtExtraCharge.Text)
+        SetCaption(DeliveryCharge, frm.txtDeliveryCharge.Text)
+        SetCaption(ServiceCharge, frm.txtServiceCharge.Text)
+        SetCaption(OtherExpense, frm.txtOtherExpense.Text)
+        SetCaption(Discount, frm.txtDiscount.Text)
+        SetCaption(Roundoff, frm.txtRoundOff.Text)
+        SetCaption(Cash, frm.lblCash.Text)
+        SetCaption(CardAmt, frm.lblCardAmount.Text)
+        SetCaption(Balance, frm.lblBalance.Text)
+        SetCaption(Taxable, frm.lblTaxableAmt.Text)
+        SetCaption(FTaxAmt, frm.lblTaxAmt.Text)
+        SetCaption(AAmtTotal, (Val(frm.lblTaxableAmt.Text) + Val(frm.lblNonTaxAmt.Text)).ToString("0.00"))
+        SetCaption(BillAmount, frm.lblTotal.Text)
+        BillAmountInWords.Text = InWords(frm.lblTotal.Text)
+        Dim Saved As Double = 0
+        For i As Integer = 1 To frm.grd.Rows - 2
+            Saved = Saved + (Val(frm.grd.Cell(i, frm.MRP).Text) - Val(frm.grd.Cell(i, frm.Rat).Text)) * Val(frm.grd.Cell(i, frm.Qty).Text)
+        Next
+        SetCaption(Savings, Saved.ToString("0.00"))
+
+        Lines = 0
+        LineCount = 0
+        Dim pd As New PrintDocument
+        Dim ps As New PageSettings
+        Dim m As Integer = CInt(txtMargin.Text)
+        ps.Margins = New Margins(m, m, m, m)
+        Dim RowHeight As Integer = New Font(cboItemFont.Text, CSng(txtItemSize.Text)).Height + 5
+        ps.PaperSize = New PaperSize("Custom", CInt(txtPaperWidth.Text), pl.Height + frm.grd.Rows * RowHeight * 2)
+        pd.DefaultPageSettings = ps
+        If Printer <> "" Then
+            pd.PrinterSettings.PrinterName = Printer
+        ElseIf frm.cboPrinter.Text <> "" Then
+            pd.PrinterSettings.PrinterName = frm.cboPrinter.Text
+        End If
+        AddHandler pd.PrintPage, AddressOf pd_PrintPage
+        Return pd
+    End Function
+
+    Private Sub SetCaption(ByVal lbl As Label, ByVal Value As String)
+        lbl.Text = lbl.Text.Split(":")(0) & ": " & Value
+    End Sub
+
 End Class

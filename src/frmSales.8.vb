@@ -397,7 +397,7 @@ Partial Public Class frmSales
         End If
     End Sub
 
-    Private Sub cboDeliveryNote_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cboDeliveryNote_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboDeliveryNote.SelectedIndexChanged
 
     End Sub
 

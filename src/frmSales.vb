@@ -30,6 +30,8 @@ Partial Public Class frmSales
     Friend WithEvents Label12 As System.Windows.Forms.Label
     Friend WithEvents cboDeliveryNote As System.Windows.Forms.ComboBox
     Friend WithEvents Label5 As System.Windows.Forms.Label
+    ' The print forms read these GST members of the caller; this form has no GST split, so they stay blank.
+    Public cboBillType As New ComboBox, lblIGSTAmt As New Label, lblCGSTAmt As New Label, lblSGSTAmt As New Label, lblCessAmt As New Label, lblFloodCessAmt As New Label
 
     ''' <summary>
     ''' These constants run from 0 through 26 with no gaps, 27 values in all, so anything sized from

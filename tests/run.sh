@@ -9,7 +9,7 @@ PORT=${TRADER_TEST_PORT:-14330}
 DATA=$(mktemp -d)
 dotnet stubs/SqlServer/bin/Debug/net10.0/SqlServer.dll $PORT "$DATA" > "$DATA/server.log" 2>&1 &
 SERVER=$!
-trap 'kill $SERVER 2>/dev/null; rm -rf "$DATA"' EXIT
+trap 'kill -INT $SERVER 2>/dev/null; wait $SERVER 2>/dev/null; rm -rf "$DATA"' EXIT
 for i in $(seq 1 60); do grep -q listening "$DATA/server.log" && break; sleep 0.5; done
 cd tests/Trader.Tests/bin/Debug/net48
 export TRADER_SQL="127.0.0.1,$PORT" MONO_IOMAP=all

@@ -227,6 +227,7 @@ Public Class Db
         If m.Contains("syntax error") OrElse m.Contains("incomplete input") Then Return New SqlErr(102, "Incorrect syntax near the end of the statement.", True, 15)
         g = Regex.Match(m, "no such function: (.+)$")
         If g.Success Then Return New SqlErr(195, "'" & g.Groups(1).Value & "' is not a recognized built-in function name.", True, 15)
+        If m.Contains("interrupted") Then Return New SqlErr(3617, "The query was cancelled.", True, 25)
         If m.Contains("Conversion failed") Then Return New SqlErr(241, "Conversion failed when converting date and/or time from character string.")
         If m.Contains("database is locked") OrElse m.Contains("busy") Then Return New SqlErr(1222, "Lock request time out period exceeded.")
         Return New SqlErr(50000, m, True)

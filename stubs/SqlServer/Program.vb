@@ -230,9 +230,22 @@ Public Class Session
         Dim o = SkipHeaders(msg)
         Dim text = Encoding.Unicode.GetString(msg, o, msg.Length - o)
         Dim w As New TokW()
-        WriteResults(w, Db.Run(text), &HFD)
+        WriteResults(w, Watched(Function() Db.Run(text)), &HFD)
         Send(w)
     End Sub
+
+    ''' <summary>Runs a batch; if the client sends anything meanwhile (an ATTENTION) or goes away, SQLite is interrupted.</summary>
+    Private Function Watched(f As Func(Of List(Of Result))) As List(Of Result)
+        Dim h = Db.Cn.Handle
+        Using t As New Timer(Sub(x)
+                                 Try
+                                     If Cl.Client.Poll(0, SelectMode.SelectRead) Then SQLitePCL.raw.sqlite3_interrupt(h)
+                                 Catch
+                                 End Try
+                             End Sub, Nothing, 200, 200)
+            Return f()
+        End Using
+    End Function
 
     Private Sub WriteResults(w As TokW, res As List(Of Result), doneTok As Byte)
         If res.Count = 0 Then Done(w, doneTok, If(doneTok = &HFD, 0, 1), 0, 0)
@@ -359,7 +372,7 @@ Public Class Session
         For k = 2 To vals.Count - 1
             prm(vals(k).Key.ToUpperInvariant()) = ParamTok(vals(k).Value)
         Next
-        WriteResults(w, Db.Run(CStr(vals(0).Value), prm), &HFF)
+        WriteResults(w, Watched(Function() Db.Run(CStr(vals(0).Value), prm)), &HFF)
         w.B(&H79) : w.I32(0)
         Done(w, &HFE, 0, 0, 0)
         Send(w)
