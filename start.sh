@@ -6,7 +6,8 @@ cd "$(dirname "$0")"
 dotnet build stubs/SqlServer/SqlServer.vbproj -v q -nologo
 dotnet build src/Trader.vbproj -v q -nologo
 mkdir -p data
-dotnet stubs/SqlServer/bin/Debug/net10.0/SqlServer.dll 1433 "$PWD/data" > data/server.log 2>&1 &
+# The stand-in runs in the program's folder: data files named by RESTORE ... MOVE go there.
+(cd src/bin/Debug/net48 && exec dotnet ../../../../stubs/SqlServer/bin/Debug/net10.0/SqlServer.dll 1433 "$OLDPWD/data" > "$OLDPWD/data/server.log" 2>&1) &
 SERVER=$!
 trap 'kill $SERVER 2>/dev/null' EXIT
 for i in $(seq 1 60); do grep -q listening data/server.log && break; sleep 0.5; done

@@ -19,7 +19,7 @@ Public Class frmAccountGroup
             End If
 
             ' Single quotes are doubled so a name such as O'BRIEN stays inside the SQL literal.
-            If obj.isExist("SELECT [AccountGroup] FROM [tblAccountGroup] WHERE [AccountGroup] ='" & txtAccountGroup.Text.Replace("'", "''") & "'") = True Then
+            If EditMode = False AndAlso obj.isExist("SELECT [AccountGroup] FROM [tblAccountGroup] WHERE [AccountGroup] ='" & txtAccountGroup.Text.Replace("'", "''") & "'") = True Then
                 MsgBox("Account Group already Exist")
                 Exit Sub
             End If

@@ -38,7 +38,11 @@ Public Class frmAccounts
         FillItemData(grd.ComboBox(LNa), "SELECT [LedgerID],[LedgerName] FROM [tblLedger] WHERE [Active]='True' ORDER BY [LedgerName]", False)
         Bind()
         NewEntry()
-        If EditMode Then LoadData(RefId)
+        If EditMode Then
+            For i As Integer = 0 To dt.Rows.Count - 2
+                If Val(dt.Rows(i).Item(0).ToString) = RefId Then ShowVoucher(i)
+            Next
+        End If
         IsLoaded = True
     End Sub
 
@@ -49,7 +53,7 @@ Public Class frmAccounts
             Case "CreditNote" : Me.Text = "Credit Note" : lblLedger.Text = "Account :"
             Case "DebitNote" : Me.Text = "Debit Note" : lblLedger.Text = "Account :"
         End Select
-        Dim BillWise As Boolean = (VchType = "Receipt" Or VchType = "Payment")
+        Dim BillCols As Boolean = (VchType = "Receipt" Or VchType = "Payment")
         With grd
             .Cols = 8
             .Cell(0, SNo).Text = "SlNo"
@@ -60,9 +64,9 @@ Public Class frmAccounts
             .Cell(0, Amt).Text = "Amount"
             .Column(LId).Visible = False
             .Column(RId).Visible = False
-            .Column(BNo).Visible = BillWise
-            .Column(BAmt).Visible = BillWise
-            .Column(Bal).Visible = BillWise
+            .Column(BNo).Visible = BillCols
+            .Column(BAmt).Visible = BillCols
+            .Column(Bal).Visible = BillCols
             .Column(LNa).Width = 300
             .Column(BNo).Width = 100
             .Column(BAmt).Width = 120

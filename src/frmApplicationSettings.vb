@@ -600,7 +600,7 @@ Public Class frmApplicationSettings
         Me.Top = (frmMain.Size.Height / 2) - (Me.Size.Height / 2) - 65
     End Sub
 
-    Private Sub btnBackupPath_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnBackupPath_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBackupPath.Click
         ' The default backup folder is created first, so the dialog can open at the stored path
         ' when it is that default.
         If System.IO.Directory.Exists("C:\TSDATA\TALDEVO\Backup") = False Then System.IO.Directory.CreateDirectory("C:\TSDATA\TALDEVO\Backup")
@@ -610,7 +610,7 @@ Public Class frmApplicationSettings
         If cd.ShowDialog = Windows.Forms.DialogResult.OK Then Me.txtBackupPath.Text = cd.SelectedPath
     End Sub
 
-    Private Sub chkAutoBackup_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkAutoBackup_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkAutoBackup.CheckedChanged
         ' Ticking or clearing the box makes sure the default backup folder exists; the chosen path
         ' itself is not created here.
         If System.IO.Directory.Exists("C:\TSDATA\TALDEVO\Backup") = False Then System.IO.Directory.CreateDirectory("C:\TSDATA\TALDEVO\Backup")

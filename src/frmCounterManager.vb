@@ -272,6 +272,8 @@ Public Class frmCounterManager
             Dim printButton As New ToolStripButton()
             ' Relies on the dialog's own ToolStrip being Controls(1) with its print button at item
             ' 0. A different layout makes the CType or RemoveAt fail into the Catch.
+            ' Under Mono the dialog has a ToolBar, not a ToolStrip, and keeps its own print button.
+            If TypeOf PrintPreviewDialog1.Controls(1) Is ToolStrip Then
             printButton.Image = CType(PrintPreviewDialog1.Controls(1), ToolStrip).ImageList.Images(0)
             printButton.ToolTipText = "Print"
             printButton.DisplayStyle = ToolStripItemDisplayStyle.Image
@@ -281,6 +283,7 @@ Public Class frmCounterManager
 
             CType(PrintPreviewDialog1.Controls(1), ToolStrip).Items.RemoveAt(0)
             CType(PrintPreviewDialog1.Controls(1), ToolStrip).Items.Insert(0, printButton)
+            End If
 
             Dim printDoc As New PrintDocument
             If cboType.Text = "ITEM" Then

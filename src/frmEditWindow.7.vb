@@ -44,6 +44,7 @@ Partial Public Class frmEditWindow
                     ' click reuses the same single window, and Activate brings it to the front if
                     ' it is already open.
                     frmAccountGroup.MdiParent = frmMain
+                    frmAccountGroup.LoadWindow(False)
                     frmAccountGroup.Show()
                     frmAccountGroup.Activate()
 

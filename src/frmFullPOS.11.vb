@@ -480,12 +480,20 @@ Partial Public Class frmFullPOS
     plCellNumKb.Visible = (cKIndex = KQty Or (GEditKOTRate And cKIndex = KRat))
   End Sub
 
-  Private Sub b0_Click(sender As Object, e As EventArgs) Handles b0.Click, b1.Click, b2.Click, b3.Click, b4.Click, b5.Click, b6.Click, b7.Click, b8.Click, b9.Click, bDot.Click, bClear.Click
+  ''' <summary>
+  ''' As in frmCloseBill, a dot waits in bDot.Tag for the next digit and Val drops leading zeros.
+  ''' </summary>
+  Private Sub b0_Click(sender As Object, e As EventArgs) Handles b0.Click, b1.Click, b2.Click, b3.Click, b4.Click, b5.Click, b6.Click, b7.Click, b8.Click, b9.Click, bClear.Click
     Dim g As FlexCell.Grid = grd, r As Integer = rIndex, c As Integer = cIndex
     If isKOT Then g = grdKOT : r = rKIndex : c = cKIndex
     If r < 1 Or r > g.Rows - 2 Then Exit Sub
-    If sender Is bClear Then g.Cell(r, c).Text = "" Else g.Cell(r, c).Text &= CType(sender, Button).Text
+    If sender Is bClear Then g.Cell(r, c).Text = "" Else g.Cell(r, c).Text = Val(g.Cell(r, c).Text & bDot.Tag & CType(sender, Button).Text)
+    bDot.Tag = ""
     Calculation(r)
+  End Sub
+
+  Private Sub bDot_Click(sender As Object, e As EventArgs) Handles bDot.Click
+    bDot.Tag = "."
   End Sub
 
   Private Sub bClose_Click(sender As Object, e As EventArgs) Handles bClose.Click

@@ -129,7 +129,7 @@ Partial Public Class frmFullPOS
     Public Const KPrn As Integer = 7
     Public Const KDes As Integer = 8
     Public Const KCId As Integer = 9
-    Dim obj As clsdbConnect
+    Dim obj As New clsdbConnect("")
     Dim RowCount As Integer
     Dim strSql As String
     Dim strKSql As String

@@ -28,26 +28,26 @@ Public Class frmKOTWSPrint
         Dim f As New Font(txtFont.Text, CSng(txtFontSize.Text))
         Dim fb As New Font(f, FontStyle.Bold)
         Dim L As Integer = e.MarginBounds.Left, R As Integer = e.MarginBounds.Right, Y As Integer = e.MarginBounds.Top
-        Dim Center As New StringFormat With {.Alignment = StringAlignment.Center}
-        Dim Right As New StringFormat With {.Alignment = StringAlignment.Far}
-        e.Graphics.DrawString(GCompanyName, fb, Brushes.Black, (L + R) / 2, Y, Center) : Y += fb.Height
-        e.Graphics.DrawString("KOT", fb, Brushes.Black, (L + R) / 2, Y, Center) : Y += fb.Height
+        Dim sfC As New StringFormat With {.Alignment = StringAlignment.Center}
+        Dim sfR As New StringFormat With {.Alignment = StringAlignment.Far}
+        e.Graphics.DrawString(GCompanyName, fb, Brushes.Black, (L + R) / 2, Y, sfC) : Y += fb.Height
+        e.Graphics.DrawString("KOT", fb, Brushes.Black, (L + R) / 2, Y, sfC) : Y += fb.Height
         e.Graphics.DrawString("KOT No : " & frm.txtInvNoK.Text, fb, Brushes.Black, L, Y)
-        e.Graphics.DrawString(CDate(frm.dtpDate.Value).ToString("dd-MMM-yyyy") & " " & Date.Now.ToString("hh:mm tt"), f, Brushes.Black, R, Y, Right) : Y += fb.Height
+        e.Graphics.DrawString(CDate(frm.dtpDate.Value).ToString("dd-MMM-yyyy") & " " & Date.Now.ToString("hh:mm tt"), f, Brushes.Black, R, Y, sfR) : Y += fb.Height
         e.Graphics.DrawString("Table : " & frm.cboTable.Text, fb, Brushes.Black, L, Y)
-        e.Graphics.DrawString("Waiter : " & frm.cboSalesMan.Text, f, Brushes.Black, R, Y, Right) : Y += fb.Height
+        e.Graphics.DrawString("Waiter : " & frm.cboSalesMan.Text, f, Brushes.Black, R, Y, sfR) : Y += fb.Height
         If frm.cboFDS.Text <> "DINE IN" Then e.Graphics.DrawString(frm.cboFDS.Text, fb, Brushes.Black, L, Y) : Y += fb.Height
         e.Graphics.DrawLine(Pens.Black, L, Y, R, Y) : Y += 2
         e.Graphics.DrawString("Item", fb, Brushes.Black, L, Y)
-        e.Graphics.DrawString("Qty", fb, Brushes.Black, R, Y, Right) : Y += fb.Height
+        e.Graphics.DrawString("Qty", fb, Brushes.Black, R, Y, sfR) : Y += fb.Height
         e.Graphics.DrawLine(Pens.Black, L, Y, R, Y) : Y += 2
         For i As Integer = 1 To frm.grdKOT.Rows - 2
             e.Graphics.DrawString(frm.grdKOT.Cell(i, frm.KINa).Text, f, Brushes.Black, L, Y)
-            e.Graphics.DrawString(frm.grdKOT.Cell(i, frm.KQty).Text, fb, Brushes.Black, R, Y, Right) : Y += f.Height
+            e.Graphics.DrawString(frm.grdKOT.Cell(i, frm.KQty).Text, fb, Brushes.Black, R, Y, sfR) : Y += f.Height
             If frm.grdKOT.Cell(i, frm.KDes).Text <> "" Then e.Graphics.DrawString("   " & frm.grdKOT.Cell(i, frm.KDes).Text, f, Brushes.Black, L, Y) : Y += f.Height
         Next
         e.Graphics.DrawLine(Pens.Black, L, Y, R, Y) : Y += 2
-        e.Graphics.DrawString("Total Qty : " & frm.lblQty.Text, fb, Brushes.Black, R, Y, Right) : Y += fb.Height
+        e.Graphics.DrawString("Total Qty : " & frm.lblQty.Text, fb, Brushes.Black, R, Y, sfR) : Y += fb.Height
         If frm.txtNarration.Text <> "" Then e.Graphics.DrawString(frm.txtNarration.Text, f, Brushes.Black, L, Y)
     End Sub
 

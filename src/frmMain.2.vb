@@ -12,6 +12,14 @@ Partial Public Class frmMain
 
 #Region "Software Update"
 
+    Private Sub SoftwareUpdateToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SoftwareUpdateToolStripMenuItem.Click
+        Try
+            Shell(Application.StartupPath & "\Update.exe", vbNormalFocus)
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Information)
+        End Try
+    End Sub
+
 #End Region
 
     Private Sub OpenFile(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -77,7 +85,7 @@ Partial Public Class frmMain
         ' Default-instance forms are reused, so a second click brings the existing window forward
         ' rather than opening another one.
         frmAccountGroup.MdiParent = Me
-
+        frmAccountGroup.LoadWindow(False)
         frmAccountGroup.Show()
         frmAccountGroup.Activate()
     End Sub
@@ -275,6 +283,8 @@ Partial Public Class frmMain
             ' throws, because this line has no Try. An empty value keeps the designer default.
             plMenu.Visible = ShortDateformat
         End If
+        ' Under Mono the font scaling moves the panel after the first Resize, so it is laid out again.
+        frmMain_Resize(sender, e)
 
         If plMenu.Visible = True Then
             btnMenu.Text = "Menu >>"
@@ -685,6 +695,365 @@ Partial Public Class frmMain
         frmF.Show()
         frmF.Activate()
 
+    End Sub
+
+    Private Sub SubcategoryToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SubcategoryToolStripMenuItem.Click
+        Dim frm As New frmSubcategory
+        frm.MdiParent = Me
+        frm.LoadWindow(False, 0)
+        frm.Show()
+        frm.Activate()
+    End Sub
+
+    Private Sub PriceListToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PriceListToolStripMenuItem.Click
+        frmPriceList.MdiParent = Me
+        frmPriceList.Show()
+        frmPriceList.Activate()
+    End Sub
+
+    Private Sub TableToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TableToolStripMenuItem.Click, btnTable.Click
+        Dim frm As New frmTable
+        frm.MdiParent = Me
+        frm.LoadWindow(False, 0, False, Nothing)
+        frm.Show()
+        frm.Activate()
+    End Sub
+
+    Private Sub CostCenterToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CostCenterToolStripMenuItem.Click
+        Dim frm As New frmCostCenter
+        frm.MdiParent = Me
+        frm.LoadWindow(False, 0)
+        frm.Show()
+        frm.Activate()
+    End Sub
+
+    Private Sub CounterToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CounterToolStripMenuItem.Click
+        Dim frm As New frmCounter
+        frm.MdiParent = Me
+        frm.LoadWindow(False, 0, False, Nothing)
+        frm.Show()
+        frm.Activate()
+    End Sub
+
+    Private Sub RecipeManagerToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RecipeManagerToolStripMenuItem.Click
+        Dim frm As New frmPack
+        frm.MdiParent = Me
+        frm.LoadWindow(False, 0)
+        frm.Show()
+        frm.Activate()
+    End Sub
+
+    Private Sub ModifierToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ModifierToolStripMenuItem.Click
+        Dim frm As New frmModifier
+        frm.MdiParent = Me
+        frm.LoadWindow(False, 0, False, Nothing)
+        frm.Show()
+        frm.Activate()
+    End Sub
+
+    Private Sub FoodDeliveryServiceToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FoodDeliveryServiceToolStripMenuItem.Click
+        Dim frm As New frmFDS
+        frm.MdiParent = Me
+        frm.LoadWindow(False, 0, False, Nothing)
+        frm.Show()
+        frm.Activate()
+    End Sub
+
+    Private Sub MastersToolStripMenuItem_EnabledChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MastersToolStripMenuItem.EnabledChanged
+        Me.CounterToolStripMenuItem.Visible = mdlMain.GCounter
+        Me.FoodDeliveryServiceToolStripMenuItem.Visible = mdlMain.GFoodDeliveryService
+    End Sub
+
+    Private Sub POSToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles POSToolStripMenuItem.Click, btnPOS.Click
+        Dim frm As New frmFullPOS
+        frm.LoadWindow("POS", False, 0, False)
+        frm.Show()
+        frm.Activate()
+    End Sub
+
+    Private Sub KOTToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KOTToolStripMenuItem.Click
+        Dim frm As New frmKOT
+        frm.MdiParent = Me
+        frm.LoadWindow("KOT", False, 0)
+        frm.Show()
+        frm.Activate()
+    End Sub
+
+    Private Sub PurchaseOrderToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PurchaseOrderToolStripMenuItem.Click
+        Dim frm As New frmPurchase
+        frm.MdiParent = Me
+        frm.LoadWindow("PurchaseOrder", False, 0)
+        frm.Show()
+        frm.Activate()
+    End Sub
+
+    Private Sub DeliveryNoteToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeliveryNoteToolStripMenuItem.Click
+        Dim frm As New frmSales
+        frm.MdiParent = Me
+        frm.LoadWindow("DeliveryNote", False, 0)
+        frm.Show()
+        frm.Activate()
+    End Sub
+
+    Private Sub ReceiptNoteToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReceiptNoteToolStripMenuItem.Click
+        Dim frm As New frmPurchase
+        frm.MdiParent = Me
+        frm.LoadWindow("ReceiptNote", False, 0)
+        frm.Show()
+        frm.Activate()
+    End Sub
+
+    Private Sub PhysicalStockRegisterToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PhysicalStockRegisterToolStripMenuItem.Click
+        Dim frm As New frmStockJournal
+        frm.MdiParent = Me
+        frm.LoadWindow("PhysicalStock", False, 0)
+        frm.Show()
+        frm.Activate()
+    End Sub
+
+    Private Sub ProductionToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ProductionToolStripMenuItem.Click
+        Dim frm As New frmProduction
+        frm.MdiParent = Me
+        frm.LoadWindow("Production", False, 0)
+        frm.Show()
+        frm.Activate()
+    End Sub
+
+    Private Sub StockTransferToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StockTransferToolStripMenuItem.Click
+        Dim frm As New frmStockTransfer
+        frm.MdiParent = Me
+        frm.LoadWindow(False, 0)
+        frm.Show()
+        frm.Activate()
+    End Sub
+
+    Private Sub OrderReportsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OrderReportsToolStripMenuItem.Click
+        frmOrderReport.MdiParent = Me
+        frmOrderReport.Show()
+        frmOrderReport.Activate()
+    End Sub
+
+    Private Sub ReturnReportsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReturnReportsToolStripMenuItem.Click
+        frmReturnReport.MdiParent = Me
+        frmReturnReport.Show()
+        frmReturnReport.Activate()
+    End Sub
+
+    Private Sub VoucherReportsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VoucherReportsToolStripMenuItem.Click
+        frmVoucherReport.MdiParent = Me
+        frmVoucherReport.Show()
+        frmVoucherReport.Activate()
+    End Sub
+
+    Private Sub VATReportsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VATReportsToolStripMenuItem.Click
+        frmVATReport.MdiParent = Me
+        frmVATReport.Show()
+        frmVATReport.Activate()
+    End Sub
+
+    Private Sub StockHistoryToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StockHistoryToolStripMenuItem.Click
+        frmStockHistory.MdiParent = Me
+        frmStockHistory.Show()
+        frmStockHistory.Activate()
+    End Sub
+
+    Private Sub LogWindowToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LogWindowToolStripMenuItem.Click
+        frmLogWindow.MdiParent = Me
+        frmLogWindow.Show()
+        frmLogWindow.Activate()
+    End Sub
+
+    Private Sub ItemSearchToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ItemSearchToolStripMenuItem.Click
+        frmItemSearch.MdiParent = Me
+        frmItemSearch.Show()
+        frmItemSearch.Activate()
+    End Sub
+
+    Private Sub CustomerSearchToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CustomerSearchToolStripMenuItem.Click
+        frmPartySearch.MdiParent = Me
+        frmPartySearch.LoadWindow("Customer")
+        frmPartySearch.Show()
+        frmPartySearch.Activate()
+    End Sub
+
+    Private Sub SupplierSearchToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SupplierSearchToolStripMenuItem.Click
+        frmPartySearch.MdiParent = Me
+        frmPartySearch.LoadWindow("Supplier")
+        frmPartySearch.Show()
+        frmPartySearch.Activate()
+    End Sub
+
+    Private Sub BatchCodeSearchToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BatchCodeSearchToolStripMenuItem.Click
+        frmBatchSearch.MdiParent = Me
+        frmBatchSearch.Show()
+        frmBatchSearch.Activate()
+    End Sub
+
+    Private Sub MigrationReportToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MigrationReportToolStripMenuItem.Click, btnKOTManager.Click
+        frmOrderList.MdiParent = Me
+        frmOrderList.Show()
+        frmOrderList.Activate()
+    End Sub
+
+    Private Sub PrinterCategoryToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrinterCategoryToolStripMenuItem.Click
+        frmKOTPrint.MdiParent = Me
+        frmKOTPrint.Show()
+        frmKOTPrint.Activate()
+    End Sub
+
+    Private Sub CloseAllFormsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseAllFormsToolStripMenuItem.Click, btnCloseAll.Click
+        ' The hidden login form is an MDI child too; closing it would end the program.
+        For Each frm As Form In Me.MdiChildren
+            If frm IsNot frmLogin Then frm.Close()
+        Next
+    End Sub
+
+    Private Sub DataMigrationMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DataMigrationMenuItem.Click
+        ' Brings every company database up to this build, as login does for the open one.
+        Dim dt As DataTable = New clsdbConnect("TVRSETUP").GetDataTable("SELECT [CompanyCode] FROM [tblCompany]")
+        frmProgressEvent.ShowProgress(dt.Rows.Count, "Data Migration")
+        For i As Integer = 0 To dt.Rows.Count - 1
+            UpdateDB(False, "TVR" & dt.Rows(i)("CompanyCode").ToString, False)
+            frmProgressEvent.Progress("TVR" & dt.Rows(i)("CompanyCode").ToString, i + 1)
+        Next
+        Dim db As New clsdbConnect("")
+        MsgBox("Data Migration Completed", MsgBoxStyle.Information)
+    End Sub
+
+    Private Sub QueryAnalyserToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles QueryAnalyserToolStripMenuItem.Click
+        Dim Query As String = InputBox("Query", "Query Analyser")
+        If Query = "" Then Exit Sub
+        Dim frm As New frmReports
+        frm.MdiParent = Me
+        frm.Show()
+        frm.Activate()
+        frm.LoadWindow(Query, "Query Analyser")
+    End Sub
+
+    Private Sub PrintManagerToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintManagerToolStripMenuItem.Click
+        Try
+            Shell("control printers", vbNormalFocus)
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Information)
+        End Try
+    End Sub
+
+    Private Sub CounterManagerToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CounterManagerToolStripMenuItem.Click
+        Dim frm As New frmCounterManager
+        frm.MdiParent = Me
+        frm.LoadWindow(False, 0, False, Nothing)
+        frm.Show()
+        frm.Activate()
+    End Sub
+
+    Private Sub LiveAppToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LiveAppToolStripMenuItem.Click
+        frmWebAPI.MdiParent = Me
+        frmWebAPI.Show()
+        frmWebAPI.Activate()
+    End Sub
+
+    Private Sub MessageToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MessageToolStripMenuItem.Click
+        frmMsg.MdiParent = Me
+        frmMsg.Show()
+        frmMsg.Activate()
+    End Sub
+
+    Private Sub AnyDeskToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AnyDeskToolStripMenuItem.Click
+        Try
+            Shell(Application.StartupPath & "\AnyDesk.exe", vbNormalFocus)
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Information)
+        End Try
+    End Sub
+
+    Private Sub ProductInfoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ProductInfoToolStripMenuItem.Click
+        frmAboutBox.MdiParent = Me
+        frmAboutBox.Show()
+        frmAboutBox.Activate()
+    End Sub
+
+    Private Sub RegisterToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RegisterToolStripMenuItem.Click
+        frmRegister.MdiParent = Me
+        frmRegister.Show()
+        frmRegister.Activate()
+    End Sub
+
+    Private Sub ToolStripStatusUrl_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripStatusUrl.Click
+        Try
+            Process.Start(ToolStripStatusUrl.Text)
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Information)
+        End Try
+    End Sub
+
+    Private Sub btnItemMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnItemMenu.Click
+        frmItemMenu.MdiParent = Me
+        frmItemMenu.Show()
+        frmItemMenu.Activate()
+    End Sub
+
+    Private Sub btnKeyboard_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnKeyboard.Click
+        Try
+            System.Diagnostics.Process.Start("C:\Windows\System32\osk.exe")
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Information)
+        End Try
+    End Sub
+
+    Private Sub btnMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMenu.Click
+        plMenu.Visible = Not plMenu.Visible
+        If plMenu.Visible = True Then
+            btnMenu.Text = "Menu >>"
+        Else
+            btnMenu.Text = "Menu <<"
+        End If
+        SetRegValue("MainWindow", "SideMenu", plMenu.Visible)
+    End Sub
+
+    ''' <summary>
+    ''' Login enables the panel after the settings are read; the first side button follows the
+    ''' Sales voucher switch as the settings window sets it.
+    ''' </summary>
+    Private Sub plMenu_EnabledChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles plMenu.EnabledChanged
+        btnSales.Visible = GSales
+        btnPOS.Visible = Not GSales
+    End Sub
+
+    ''' <summary>
+    ''' Started at login: the first tick loads the item and ledger lists the voucher windows read.
+    ''' </summary>
+    Private Sub tmMain_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tmMain.Tick
+        Tick = Tick + 1
+        If IL = False And bwItem.IsBusy = False Then bwItem.RunWorkerAsync()
+    End Sub
+
+    Private Sub bwItem_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bwItem.DoWork
+        Dim dt As DataTable = SQL.GetDataTable("SELECT [ItemID],[ItemCode],[ItemName] FROM [tblItemMaster] WHERE [Active]='True' ORDER BY [ItemName]")
+        Dim acs As New AutoCompleteStringCollection
+        For Each dr As DataRow In dt.Rows
+            acs.Add(dr("ItemName").ToString)
+        Next
+        dtIM = dt
+        acsItem = acs
+        dtLedger = SQL.GetDataTable("SELECT [LedgerID],[LedgerName],[AliasName],[AccountGroupID],[AccountGroup] FROM [tblLedger]")
+    End Sub
+
+    Private Sub bwItem_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bwItem.RunWorkerCompleted
+        IL = True
+    End Sub
+
+    Private Sub bwReg_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bwReg.DoWork
+        e.Result = SQLReg.GetRegStatus()
+    End Sub
+
+    ''' <summary>
+    ''' 2 is a key the licence server has made inactive; 0 (no answer or no row) changes nothing.
+    ''' </summary>
+    Private Sub bwReg_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bwReg.RunWorkerCompleted
+        If e.Result = 2 Then
+            IsRegistered = False
+            lblTrial.Visible = True
+        End If
     End Sub
 
 End Class

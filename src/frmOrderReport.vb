@@ -23,11 +23,11 @@ Public Class frmOrderReport
         dtfLastDate = dtfLastDate.AddSeconds(59)
 
         Try
+            frmReports.SetWindow("", "")
             ' These names must match the TreeNode names set in the designer, and
             ' trvMain_AfterSelect tests the same names. Renaming a node silently drops it from
             ' both places. If no node is selected, SelectedNode is Nothing and the Catch below
             ' reports the error.
-            frmReports.SetWindow("", "")
             Select Case trvMain.SelectedNode.Name
                 Case "PartyWise"
                     If cboParty.Text = "<ALL>" Then

@@ -267,6 +267,7 @@ Public Class frmRegister
     End Sub
 
     Private Sub GetHardDiskInfo()
+        Try
         Dim mc As ManagementClass = New ManagementClass("Win32_DiskDrive")
         Dim moc As ManagementObjectCollection = mc.GetInstances()
         Dim mo As ManagementObject
@@ -279,10 +280,13 @@ Public Class frmRegister
             Catch
             End Try
         Next
+        Catch
+        End Try
     End Sub
 
     Private Sub GetProcessorInfo()
         Dim cpuInfo As String = String.Empty
+        Try
         Dim mc As ManagementClass = New ManagementClass("Win32_Processor")
         Dim moc As ManagementObjectCollection = mc.GetInstances()
         For Each mo As ManagementObject In moc
@@ -292,6 +296,8 @@ Public Class frmRegister
             Catch
             End Try
         Next
+        Catch
+        End Try
     End Sub
 
     Private Sub GetMemoryInfo()

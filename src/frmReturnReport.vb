@@ -17,9 +17,9 @@ Public Class frmReturnReport
         FromDate = FromDate.AddMinutes(59)
         FromDate = FromDate.AddSeconds(59)
         Try
+            frmReports.SetWindow("", "")
             ' The report is chosen by the Name of the selected tree node. These names come from
             ' the designer and must match the Case labels exactly.
-            frmReports.SetWindow("", "")
             Select Case trvMain.SelectedNode.Name
                 Case "DayBookParty"
                     ' "<ALL>" is the text inserted at index 0 on load. Matching it adds no party

@@ -45,6 +45,8 @@ Partial Public Class frmRollPrint
 
             ' The dialog's own print button image is read before that button is removed, so the
             ' replacement looks the same.
+            ' Under Mono the dialog has a ToolBar, not a ToolStrip, and keeps its own print button.
+            If TypeOf d.Controls(1) Is ToolStrip Then
             btn.Image = CType(d.Controls(1), ToolStrip).ImageList.Images(0)
             btn.ToolTipText = "Print"
             btn.DisplayStyle = ToolStripItemDisplayStyle.Image
@@ -53,6 +55,7 @@ Partial Public Class frmRollPrint
             ' Print(), which builds a fresh document and can open the cash drawer.
             CType(d.Controls(1), ToolStrip).Items.RemoveAt(0)
             CType(d.Controls(1), ToolStrip).Items.Insert(0, btn)
+            End If
 
             Dim pd As New PrintDocument
             pd = PreparePrintDocument()

@@ -630,7 +630,7 @@ Partial Public Class frmSales
         '
         Me.cboPrintScheme.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboPrintScheme.FormattingEnabled = True
-        Me.cboPrintScheme.Items.AddRange(New Object() {"Thermal Print", "Line Print"})
+        Me.cboPrintScheme.Items.AddRange(New Object() {"Thermal Print", "Line Print", "A4 PRINT"})
         Me.cboPrintScheme.Location = New System.Drawing.Point(102, 35)
         Me.cboPrintScheme.Name = "cboPrintScheme"
         Me.cboPrintScheme.Size = New System.Drawing.Size(146, NetAmt)

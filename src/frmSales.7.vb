@@ -263,7 +263,7 @@ Partial Public Class frmSales
             End If
 
 
-            If cboTaxType.Text = "GST" Then
+            If cboTaxType.Text = "VAT" Then
                 If Val(lblTaxAmt.Text) > 0 Then
                     strParticulars = "GST COLLECTED"
 

@@ -200,7 +200,10 @@ Partial Public Class frmSales
                 grd.Cell(grd.ActiveCell.Row, Qty).Text = Val(Wt)
                 ' The cell is overwritten with the extracted batch code, replacing the full
                 ' 12-character scale barcode.
+                ' flgLoad keeps CellChange from looking the new text up again, which would reset the weight.
+                flgLoad = True
                 grd.Cell(grd.ActiveCell.Row, 2).Text = BatchCode
+                flgLoad = False
             End If
             ' The grid keeps one empty row at the bottom. Filling the last row adds a fresh one,
             ' which is why loops elsewhere run from 1 to Rows - 2.

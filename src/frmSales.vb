@@ -30,8 +30,10 @@ Partial Public Class frmSales
     Friend WithEvents Label12 As System.Windows.Forms.Label
     Friend WithEvents cboDeliveryNote As System.Windows.Forms.ComboBox
     Friend WithEvents Label5 As System.Windows.Forms.Label
-    ' The print forms read these GST members of the caller; this form has no GST split, so they stay blank.
+    ' The print forms read these members of their caller; this form has no GST split and no POS
+    ' charges, so they stay blank.
     Public cboBillType As New ComboBox, lblIGSTAmt As New Label, lblCGSTAmt As New Label, lblSGSTAmt As New Label, lblCessAmt As New Label, lblFloodCessAmt As New Label
+    Public cboFDS As New ComboBox, txtExtraCharge As New TextBox, txtDeliveryCharge As New TextBox, txtServiceCharge As New TextBox
 
     ''' <summary>
     ''' These constants run from 0 through 26 with no gaps, 27 values in all, so anything sized from
@@ -70,7 +72,7 @@ Partial Public Class frmSales
     ''' At class level Dim means Private, so obj and dt are visible only inside this form, like the
     ''' Private fields below.
     ''' </summary>
-    Dim obj As clsdbConnect
+    Dim obj As New clsdbConnect("")
     Private RowCount As Integer
     ''' <summary>
     ''' These are plain public fields, not properties, so any code holding the form can change them

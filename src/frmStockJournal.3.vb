@@ -353,7 +353,10 @@ Partial Public Class frmStockJournal
             If WMFlag Then
                 grd.Cell(grd.ActiveCell.Row, Qty).Text = CStr(Val(Wt))
                 ' Shows the lookup code in the code column instead of the raw scanned text.
+                ' flgLoad keeps CellChange from looking the new text up again, which would reset the weight.
+                flgLoad = True
                 grd.Cell(grd.ActiveCell.Row, 2).Text = BatchCode
+                flgLoad = False
             End If
             If cboTaxType.Text = "VAT" Then
                 grd.Cell(grd.ActiveCell.Row, TPer).Text = dr("VAT").ToString

@@ -7,7 +7,8 @@ dotnet build stubs/SqlServer/SqlServer.vbproj -v q -nologo
 dotnet build tests/Trader.Tests/Trader.Tests.vbproj -v q -nologo
 PORT=${TRADER_TEST_PORT:-14330}
 DATA=$(mktemp -d)
-dotnet stubs/SqlServer/bin/Debug/net10.0/SqlServer.dll $PORT "$DATA" > "$DATA/server.log" 2>&1 &
+# The stand-in runs in the program's folder: data files named by RESTORE ... MOVE go there.
+(cd tests/Trader.Tests/bin/Debug/net48 && exec dotnet ../../../../../stubs/SqlServer/bin/Debug/net10.0/SqlServer.dll $PORT "$DATA" > "$DATA/server.log" 2>&1) &
 SERVER=$!
 trap 'kill -INT $SERVER 2>/dev/null; wait $SERVER 2>/dev/null; rm -rf "$DATA"' EXIT
 for i in $(seq 1 60); do grep -q listening "$DATA/server.log" && break; sleep 0.5; done

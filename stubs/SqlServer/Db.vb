@@ -764,6 +764,14 @@ Public Class Db
                 End Try
             End Using
         End SyncLock
+        ' WITH MOVE 'logical' TO 'file': the data files are made where they are named, taken as the
+        ' client names them, relative to the folder the stand-in runs in (the program's).
+        For i = 0 To st.Count - 3
+            If st(i).U = "TO" AndAlso st(i + 1).K = "S"c AndAlso i > 2 AndAlso st(i - 2).U = "MOVE" Then
+                Try : If Not File.Exists(st(i + 1).T) Then File.WriteAllBytes(st(i + 1).T, New Byte() {})
+                Catch : End Try
+            End If
+        Next
         Return New Result()
     End Function
 

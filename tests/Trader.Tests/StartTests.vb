@@ -17,3 +17,23 @@ Public Class StartTests
         Main.Hide()
     End Sub
 End Class
+
+Public Class FirstRunTests
+    ' Job 1: with no ServerName.ini the server dialog comes first and writes it.
+    <Fact>
+    Public Sub ServerDialogWritesServerName()
+        TestApp.Start()
+        File.Delete(TestApp.ResourcePath("ServerName.ini"))
+        TestApp.Answer = Sub(f)
+                             Dim s = DirectCast(f, frmServer)
+                             s.txtServerName.Text = TestApp.Server
+                             s.cboServerModel.Text = "CLIENT"
+                             s.btnSave.PerformClick()
+                         End Sub
+        mdlStartUp.StartUp()
+        Assert.Equal({TestApp.Server, "CLIENT"}, File.ReadAllLines(TestApp.ResourcePath("ServerName.ini")))
+        Assert.Equal("CLIENT", mdlMain.ServerModel)
+        File.WriteAllLines(TestApp.ResourcePath("ServerName.ini"), {TestApp.Server, "SERVER"})
+        mdlMain.ServerModel = "SERVER"
+    End Sub
+End Class

@@ -10,6 +10,8 @@ Public Module TestApp
         End Get
     End Property
     Private Started As Boolean
+    ' Answers the next dialog the code opens (other than a message box) when it shows.
+    Public Answer As Action(Of Form)
     Private WithEvents Closer As Timer
 
     Public ReadOnly Property Server As String
@@ -58,6 +60,10 @@ Public Module TestApp
                 Messages.Add(If(fi Is Nothing, f.Text, CStr(fi.GetValue(f))))
                 f.DialogResult = DialogResult.OK
                 f.Close()
+            ElseIf Answer IsNot Nothing AndAlso f.Modal Then
+                Dim a = Answer
+                Answer = Nothing
+                a(f)
             End If
         Next
     End Sub
