@@ -6,6 +6,9 @@ cd "$(dirname "$0")"
 dotnet build stubs/SqlServer/SqlServer.vbproj -v q -nologo
 dotnet build src/Trader.vbproj -v q -nologo
 mkdir -p data
+# Mono 6.8 maps backslashes (MONO_IOMAP=all) only when it opens a file, so the folders the
+# program writes its print files into must stand under its folder already.
+(cd src/bin/Debug/net48 && mkdir -p C:/TSDATA/Temp C:/TSDATA/Data C:/TELRIZO/Data)
 # The stand-in runs in the program's folder: data files named by RESTORE ... MOVE go there.
 (cd src/bin/Debug/net48 && exec dotnet ../../../../stubs/SqlServer/bin/Debug/net10.0/SqlServer.dll 1433 "$OLDPWD/data" > "$OLDPWD/data/server.log" 2>&1) &
 SERVER=$!

@@ -115,6 +115,7 @@ Public Class frmLogin
                 If row.Item("KeyName").ToString = "FullPOS" Then GFullPOS = CBool(row.Item("KeyValue").ToString)
                 If row.Item("KeyName").ToString = "POSKOT" Then GPOSKOT = CBool(row.Item("KeyValue").ToString)
                 If row.Item("KeyName").ToString = "StockTransfer" Then GStockTransfer = CBool(row.Item("KeyValue").ToString)
+                If row.Item("KeyName").ToString = "ServiceReceipt" Then GServiceReceipt = CBool(row.Item("KeyValue").ToString)
                 If row.Item("KeyName").ToString = "PRICELIST" Then GPriceList = CBool(row.Item("KeyValue").ToString)
                 If row.Item("KeyName").ToString = "ItemDiscount" Then GItemDiscount = CBool(row.Item("KeyValue").ToString)
                 If row.Item("KeyName").ToString = "ADVANCEDSEARCH" Then AdvancedSearch = CBool(row.Item("KeyValue").ToString)

@@ -103,7 +103,7 @@ Public Class frmProduction
                 grd.Cell(r, INa).Text = dr("ItemName").ToString
                 grd.Cell(r, IIf(tbl = "tblPurchaseItem", QtyIn, QtyOut)).Text = dr("Qty").ToString
                 grd.Cell(r, Rate).Text = dr("Rate").ToString
-                grd.Cell(r, Amt).Text = Val(grd.Cell(r, Amt).Text) + Val(dr("Amount").ToString)
+                grd.Cell(r, Amt).Text = (Val(grd.Cell(r, Amt).Text) + Val(dr("Amount").ToString)).ToString("0.00")
             Next
         Next
         ' The stock rows were written one a line, in grid order; they keep the batch.

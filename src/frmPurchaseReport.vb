@@ -152,15 +152,15 @@ Public Class frmPurchaseReport
     Private Sub frmPurchaseReport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' "<ALL>" is inserted at index 0 after the fill, so it sits above the database rows and is
         ' selected by default.
-        FillItemData(cboSupplier, "SELECT [LedgerID],[LedgerName] FROM [tblLedger] WHERE [AccountGroup]='SUPPLIER'", True)
+        FillItemData(cboSupplier, "SELECT [LedgerID],[LedgerName] FROM [tblLedger] WHERE [AccountGroup]='SUPPLIER'", False)
         cboSupplier.Items.Insert(0, "<ALL>")
         cboSupplier.SelectedIndex = 0
 
-        FillItemData(cboSalesMan, "SELECT [EmpID],[EmpCode] FROM [tblEmployeeMaster] WHERE [Designation]='SALES MAN'", True)
+        FillItemData(cboSalesMan, "SELECT [EmpID],[EmpCode] FROM [tblEmployeeMaster] WHERE [Designation]='SALES MAN'", False)
         cboSalesMan.Items.Insert(0, "<ALL>")
         cboSalesMan.SelectedIndex = 0
 
-        FillItemData(cboItem, "SELECT [ItemID],[ItemCode] FROM [tblItemMaster] WHERE [Active]='True'", True)
+        FillItemData(cboItem, "SELECT [ItemID],[ItemCode] FROM [tblItemMaster] WHERE [Active]='True'", False)
         cboItem.Items.Insert(0, "<ALL>")
         cboItem.SelectedIndex = 0
 

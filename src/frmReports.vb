@@ -52,6 +52,7 @@ Public Class frmReports
             pb.Visible = True
             lblStatus.Visible = True
             pb.Maximum = RowCount
+            pb.Value = 0
             grd.Rows = 2
             grd.Rows = grd.Rows + RowCount
             Dim Count As Integer = 0

@@ -219,14 +219,14 @@ Public Class frmReturnReport
     Private Sub frmReturnReport_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         ' Both customers and suppliers are listed, because a party can appear on a sales return or
         ' on a purchase return.
-        FillItemData(cboCustomer, "SELECT [LedgerID],[LedgerName] FROM [tblLedger] WHERE [AccountGroup]='CUSTOMER' OR [AccountGroup]='SUPPLIER'", True)
+        FillItemData(cboCustomer, "SELECT [LedgerID],[LedgerName] FROM [tblLedger] WHERE [AccountGroup]='CUSTOMER' OR [AccountGroup]='SUPPLIER'", False)
         ' "<ALL>" is inserted after the fill so that it sits at index 0 and becomes the default.
         ' The Show handler compares against this exact text.
         cboCustomer.Items.Insert(0, "<ALL>")
         cboCustomer.SelectedIndex = 0
 
 
-        FillItemData(cboSalesMan, "SELECT [EmpID],[EmpCode] FROM [tblEmployeeMaster] WHERE [Designation]='SALES MAN'", True)
+        FillItemData(cboSalesMan, "SELECT [EmpID],[EmpCode] FROM [tblEmployeeMaster] WHERE [Designation]='SALES MAN'", False)
         cboSalesMan.Items.Insert(0, "<ALL>")
         cboSalesMan.SelectedIndex = 0
 

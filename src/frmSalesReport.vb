@@ -83,19 +83,19 @@ Public Class frmSalesReport
     End Sub
 
     Private Sub frmSalesReport_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
-        FillItemData(cboCustomer, "SELECT [LedgerID],[LedgerName] FROM [tblLedger] WHERE [AccountGroup]='CUSTOMER'", True)
+        FillItemData(cboCustomer, "SELECT [LedgerID],[LedgerName] FROM [tblLedger] WHERE [AccountGroup]='CUSTOMER'", False)
         cboCustomer.Items.Insert(0, "<ALL>")
         cboCustomer.SelectedIndex = 0
 
-        FillItemData(cboSalesMan, "SELECT [EmpID],[EmpCode] FROM [tblEmployeeMaster] WHERE [Designation]='SALES MAN'", True)
+        FillItemData(cboSalesMan, "SELECT [EmpID],[EmpCode] FROM [tblEmployeeMaster] WHERE [Designation]='SALES MAN'", False)
         cboSalesMan.Items.Insert(0, "<ALL>")
         cboSalesMan.SelectedIndex = 0
 
-        FillItemData(cboCounter, "SELECT [CounterID],[Counter] FROM [tblCounter] ORDER BY [CounterID]", True)
+        FillItemData(cboCounter, "SELECT [CounterID],[Counter] FROM [tblCounter] ORDER BY [CounterID]", False)
         cboCounter.Items.Insert(0, "<ALL>")
         cboCounter.SelectedIndex = 0
 
-        FillItemData(cboItem, "SELECT [ItemID],[ItemCode] FROM [tblItemMaster] WHERE [Active]='True'", True)
+        FillItemData(cboItem, "SELECT [ItemID],[ItemCode] FROM [tblItemMaster] WHERE [Active]='True'", False)
         cboItem.Items.Insert(0, "<ALL>")
         cboItem.SelectedIndex = 0
 

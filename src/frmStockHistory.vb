@@ -229,7 +229,7 @@ Public Class frmStockHistory
         If BarCode = False Then Exit Sub
         If cboItemCode.Text = "<Item Code>" Then Exit Sub
         Dim SelIndex As Integer = CType(cboItemCode.SelectedItem, ValueDescriptionPair).Value
-        FillItemData(cboBatchCode, "SELECT [BatchId],[BatchCode] FROM [tblBatch] WHERE [ItemID]=" & SelIndex, True)
+        FillItemData(cboBatchCode, "SELECT [BatchId],[BatchCode] FROM [tblBatch] WHERE [ItemID]=" & SelIndex, False)
         ' The placeholder goes back at index 0 so the "<Batch Code>" test in btnShow_Click still
         ' means no batch.
         cboBatchCode.Items.Insert(0, "<Batch Code>")

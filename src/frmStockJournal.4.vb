@@ -40,18 +40,22 @@ Partial Public Class frmStockJournal
         lblItemDiscount1.Visible = grd.Column(DisAmt).Visible
         lblAmount.Visible = grd.Column(Amt).Visible
         lblAmount1.Visible = grd.Column(Amt).Visible
+        ' The type may already have hidden a free label; a hidden free column hides it too.
+        lblFreeIn.Visible = lblFreeIn.Visible And grd.Column(FreeIn).Visible
+        lblFreeIn1.Visible = lblFreeIn.Visible
+        lblFreeOut.Visible = lblFreeOut.Visible And grd.Column(FreeOut).Visible
+        lblFreeOut1.Visible = lblFreeOut.Visible
         Dim x As Integer = 2
         For Each l As Label() In New Label()() {New Label() {lblQtyIn, lblQtyIn1}, New Label() {lblQtyOut, lblQtyOut1}, New Label() {lblFreeIn, lblFreeIn1}, New Label() {lblFreeOut, lblFreeOut1}, New Label() {lblGrossAmt, lblGrossAmt1}, New Label() {lblItemDiscount, lblItemDiscount1}, New Label() {lblAmount, lblAmount1}, New Label() {lblTaxableAmt, lblTaxableAmt1}, New Label() {lblNonTaxAmt, lblNonTaxAmt1}, New Label() {lblTaxAmt, lblTaxAmt1}, New Label() {lblNetAmt, lblNetAmt1}}
             If l(0).Visible Then
                 l(0).Location = New Point(x, 12)
                 l(1).Location = New Point(CInt(x + l(0).Width / 2 - l(1).Width / 2), 6)
+                l(1).BringToFront()
                 x = x + l(0).Width + 1
             End If
         Next
         lblSOH.Location = New Point(x, 12)
         lblSOH1.Location = New Point(x + 5, 17)
-        lblGrossAmt1.BringToFront()
-        lblAmount1.BringToFront()
     End Sub
 
     Public Sub Calculation(ByVal e As Integer)

@@ -7,6 +7,9 @@ dotnet build stubs/SqlServer/SqlServer.vbproj -v q -nologo
 dotnet build tests/Trader.Tests/Trader.Tests.vbproj -v q -nologo
 PORT=${TRADER_TEST_PORT:-14330}
 DATA=$(mktemp -d)
+# Mono 6.8 maps backslashes (MONO_IOMAP=all) only when it opens a file, so the folders the
+# program writes its print files into must stand under its folder already.
+(cd tests/Trader.Tests/bin/Debug/net48 && mkdir -p C:/TSDATA/Temp C:/TSDATA/Data C:/TELRIZO/Data)
 # The stand-in runs in the program's folder: data files named by RESTORE ... MOVE go there.
 (cd tests/Trader.Tests/bin/Debug/net48 && exec dotnet ../../../../../stubs/SqlServer/bin/Debug/net10.0/SqlServer.dll $PORT "$DATA" > "$DATA/server.log" 2>&1) &
 SERVER=$!

@@ -69,7 +69,7 @@ Partial Public Class Grid
 
     Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
         MyBase.OnKeyDown(e)
-        If e.Handled OrElse e.SuppressKeyPress OrElse Rows = 0 Then Return
+        If IsDisposed OrElse e.Handled OrElse e.SuppressKeyPress OrElse Rows = 0 Then Return
         Dim handled As Boolean = True
         If mEditor IsNot Nothing Then
             Dim cbo As Global.FlexCell.ComboBox = TryCast(mEditor, Global.FlexCell.ComboBox)
@@ -135,7 +135,7 @@ Partial Public Class Grid
 
     Protected Overrides Sub OnKeyPress(e As KeyPressEventArgs)
         MyBase.OnKeyPress(e)
-        If e.Handled OrElse Rows = 0 Then Return
+        If IsDisposed OrElse e.Handled OrElse Rows = 0 Then Return
         If mEditor IsNot Nothing Then
             If mEditor Is mText AndAlso Not Char.IsControl(e.KeyChar) Then
                 If Not Accepts(mCols(mEditCol), mText.Text, mText.SelectionStart, mText.SelectionLength, e.KeyChar) Then e.Handled = True
