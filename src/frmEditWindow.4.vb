@@ -279,7 +279,7 @@ Partial Public Class frmEditWindow
                     If CheckPermission("FDS", 3, True) = False Then Exit Sub
 
                     Dim FdsId As Integer = Val(grd.Cell(grd.ActiveCell.Row, 1).Text)
-                    If obj.isDuplicate("SELECT Count(*) FROM [tblFDS] WHERE [FdsId]=" & FdsId) Then
+                    If obj.isDuplicate("SELECT Count(*) FROM [tblSales] WHERE [FDS]=(SELECT [FDS] FROM [tblFDS] WHERE [FdsId]=" & FdsId & ")") Then
                         IsRefExist = True
                     End If
                     If IsRefExist = False Then

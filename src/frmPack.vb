@@ -36,12 +36,14 @@ Public Class frmPack
 
             Call SetWindow()
             FillItemData(grd.ComboBox(2), "SELECT [ItemID],[ItemCode] FROM [tblItemMaster] WHERE [Active]='True'", True)
+            flgLoad = True
             FillItemData(cboCategory, "SELECT [CategoryID],[Category] FROM [tblCategories] WHERE [SalesItem]='True'")
             cboCategory.Items.Insert(0, "-- Category --")
             cboCategory.SelectedIndex = 0
             FillItemData(cboItem, "SELECT [ItemID],[ItemCode] FROM [tblItemMaster] WHERE [Active]='True'")
             cboItem.Items.Insert(0, "-- Item --")
             cboItem.SelectedIndex = 0
+            flgLoad = False
             ' The grid is cleared first. In edit mode LoadData then fills it from the saved pack.
             Call NewEntry()
             '-- if it's in an EditMode Loading a old Entry --

@@ -323,7 +323,7 @@ Public Class Session
             Case "float" : w.B(8) : w.B(BitConverter.GetBytes(Num(v)))
             Case "money"
                 Dim m = CLng(Math.Round(CDec(Num(v)) * 10000D))
-                w.B(8) : w.I32(CInt(m >> 32)) : w.I32(CInt(m And &HFFFFFFFFL))
+                w.B(8) : w.I32(CInt(m >> 32)) : w.B(BitConverter.GetBytes(CUInt(m And &HFFFFFFFFL)))
             Case "bit" : w.B(1, CByte(If(Num(v) <> 0, 1, 0)))
             Case "datetime"
                 Dim d = dt.Value, days = CInt((d.Date - New DateTime(1900, 1, 1)).TotalDays)

@@ -44,6 +44,12 @@ Public Module TestApp
         f.txtPassword.Text = Pwd
         f.btnLogin.PerformClick()
         f.Dispose()
+        ' The main window's timer then loads the item and ledger lists in the background.
+        Dim Until As Date = Now.AddSeconds(15)
+        While (mdlMain.dtLedger Is Nothing Or mdlMain.dtIM Is Nothing) And Now < Until
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
     End Sub
 
     Public Sub WatchMessages()
