@@ -3,6 +3,8 @@
 # the program. On the first run, answer the server dialog with 127.0.0.1,1433 and SERVER.
 set -e
 cd "$(dirname "$0")"
+# The printer stand-in (CUPS with a PDF printer and a raw queue) needs root.
+[ "$(id -u)" = 0 ] && bash stubs/Printers/setup.sh
 dotnet build stubs/SqlServer/SqlServer.vbproj -v q -nologo
 dotnet build src/Trader.vbproj -v q -nologo
 mkdir -p data

@@ -107,6 +107,7 @@ Public Class frmBatchSearch
 
     Private Sub btnSearch_Click(sender As System.Object, e As System.EventArgs) Handles btnSearch.Click
         BatchSearch()
+        dgv.DataSource = dt
     End Sub
 
     Private Sub dgv_CellDoubleClick(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgv.CellDoubleClick

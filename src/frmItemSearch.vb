@@ -80,6 +80,7 @@ Public Class frmItemSearch
               ByVal e As System.EventArgs) Handles btnSearch.Click
 
         ItemSearch()
+        dgv.DataSource = dt
     End Sub
 
     Private Sub frmItemSearch_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize

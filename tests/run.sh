@@ -3,6 +3,8 @@
 # folder, and runs the tests under Mono and Xvfb.
 set -e
 cd "$(dirname "$0")/.."
+# The printer stand-in (CUPS with a PDF printer and a raw queue) needs root.
+[ "$(id -u)" = 0 ] && bash stubs/Printers/setup.sh
 dotnet build stubs/SqlServer/SqlServer.vbproj -v q -nologo
 dotnet build tests/Trader.Tests/Trader.Tests.vbproj -v q -nologo
 PORT=${TRADER_TEST_PORT:-14330}
