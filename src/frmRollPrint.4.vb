@@ -106,7 +106,7 @@ Partial Public Class frmRollPrint
     ''' </summary>
     Function PreparePrintDocument() As PrintDocument
         SetCaption(InvoiceNo, frm.txtInvNo.Text)
-        SetCaption(InvoiceDate, frm.dtpDate.Text)
+        SetCaption(InvoiceDate, CDate(frm.dtpDate.Value).ToString("dd-MMM-yyyy"))
         SetCaption(Time, Date.Now.ToString("hh:mm tt"))
         MOP.Text = frm.cboMOP.Text
         SetCaption(PartyName, frm.cboParty.Text)

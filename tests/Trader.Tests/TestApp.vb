@@ -74,6 +74,11 @@ Public Module TestApp
         Next
     End Sub
 
+    ' A control of a form by its name, for the ones the form keeps private.
+    Public Function Ctl(ByVal f As Form, ByVal Name As String) As Control
+        Return f.Controls.Find(Name, True)(0)
+    End Function
+
     Public Function Scalar(ByVal Query As String) As Object
         Return New clsdbConnect("").GetDataTable(Query).Rows(0)(0)
     End Function
