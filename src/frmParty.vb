@@ -221,6 +221,7 @@ Public Class frmParty
                         "' WHERE [LedgerID]=" & RefId
             End If
             Dim ctr As Integer = obj.ExecuteQuery(Qry1)
+            If EditMode = True Then obj.ExecuteQuery("DELETE FROM [tblAccounts] WHERE [TrType]='OpeningBalance' AND [VchId]=" & RefId)
             ' CDbl throws on text that is not a number, unlike Val in the queries above. It runs
             ' after the ledger row is written, and the Catch reports the error. Entries are posted
             ' only for a balance above zero.
