@@ -164,13 +164,15 @@ Public Class frmAccountsReports
         Dim tbl As String
         tbl = "tblLedger"
         FillItemData(cboSalesMan, "SELECT [EmpID],[EmpCode] FROM [tblEmployeeMaster] WHERE [Designation]='SALES MAN'", True)
-        FillItemData(cboSupplier, "SELECT [LedgerID],[LedgerName] FROM [tblLedger] WHERE [AccountGroup]='SUPPLIER'", True)
+        FillItemData(cboSupplier, "SELECT [LedgerID],[LedgerName] FROM [tblLedger] WHERE [AccountGroup]='SUPPLIER'", False)
         ' "<ALL>" is inserted after filling so it is always item 0. The Show handler relies on
         ' this exact text.
         cboSupplier.Items.Insert(0, "<ALL>")
+        cboSupplier.SelectedIndex = 0
 
-        FillItemData(cboCustomer, "SELECT [LedgerID],[LedgerName] FROM [tblLedger] WHERE [AccountGroup]='CUSTOMER'", True)
+        FillItemData(cboCustomer, "SELECT [LedgerID],[LedgerName] FROM [tblLedger] WHERE [AccountGroup]='CUSTOMER'", False)
         cboCustomer.Items.Insert(0, "<ALL>")
+        cboCustomer.SelectedIndex = 0
 
         FillItemData(cboLedger, "SELECT [LedgerID],[LedgerName] FROM [" & tbl & "]", True)
 

@@ -157,14 +157,16 @@ Public Class frmOrderReport
     End Sub
 
     Private Sub frmOrderReport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        FillItemData(cboParty, "SELECT [LedgerID],[LedgerName] FROM [tblLedger] WHERE [AccountGroup]='CUSTOMER' OR [AccountGroup]='SUPPLIER'", True)
+        FillItemData(cboParty, "SELECT [LedgerID],[LedgerName] FROM [tblLedger] WHERE [AccountGroup]='CUSTOMER' OR [AccountGroup]='SUPPLIER'", False)
         ' "<ALL>" is inserted after the fill so that it sits at index 0. btnShow_Click matches it
         ' by text, not by index.
         cboParty.Items.Insert(0, "<ALL>")
+        cboParty.SelectedIndex = 0
 
-        FillItemData(cboSalesMan, "SELECT [EmpID],[EmpCode] FROM [tblEmployeeMaster] WHERE [Designation]='SALES MAN'", True)
+        FillItemData(cboSalesMan, "SELECT [EmpID],[EmpCode] FROM [tblEmployeeMaster] WHERE [Designation]='SALES MAN'", False)
         ' Like the party list, the salesman list gets "<ALL>" at index 0 after filling.
         cboSalesMan.Items.Insert(0, "<ALL>")
+        cboSalesMan.SelectedIndex = 0
 
         FillItemData(cboItem, "SELECT [ItemID],[ItemCode] FROM [tblItemMaster] WHERE [Active]='True'", True)
 

@@ -89,9 +89,10 @@ Public Class frmVoucherReport
         ' Starting on the first entry means the voucher type is always one of the four handled
         ' values, so a query is always built.
         cboVchType.SelectedIndex = 0
-        FillItemData(cboSalesMan, "SELECT [EmpID],[EmpCode] FROM [tblEmployeeMaster] WHERE [Designation]='SALES MAN'", True)
+        FillItemData(cboSalesMan, "SELECT [EmpID],[EmpCode] FROM [tblEmployeeMaster] WHERE [Designation]='SALES MAN'", False)
         ' Inserted after the fill so "<ALL>" is listed first.
         cboSalesMan.Items.Insert(0, "<ALL>")
+        cboSalesMan.SelectedIndex = 0
         trvMain.ExpandAll()
 
         dtpFrom.Value = FyStartDate
