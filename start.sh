@@ -17,4 +17,4 @@ SERVER=$!
 trap 'kill $SERVER 2>/dev/null' EXIT
 for i in $(seq 1 60); do grep -q listening data/server.log && break; sleep 0.5; done
 cd src/bin/Debug/net48
-MONO_IOMAP=all mono Trader.exe
+LANG=en_IN.UTF-8 MONO_IOMAP=all mono Trader.exe

@@ -18,5 +18,5 @@ SERVER=$!
 trap 'kill -INT $SERVER 2>/dev/null; wait $SERVER 2>/dev/null; rm -rf "$DATA"' EXIT
 for i in $(seq 1 60); do grep -q listening "$DATA/server.log" && break; sleep 0.5; done
 cd tests/Trader.Tests/bin/Debug/net48
-export TRADER_SQL="127.0.0.1,$PORT" MONO_IOMAP=all
+export TRADER_SQL="127.0.0.1,$PORT" MONO_IOMAP=all LANG=en_IN.UTF-8
 xvfb-run -a -s "-screen 0 1366x768x24" mono xunit.console.exe Trader.Tests.dll -noappdomain -parallel none "$@"

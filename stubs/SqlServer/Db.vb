@@ -238,7 +238,7 @@ Public Class Db
         st = Resolve(st)
         Dim u1 = If(st.Count > 1, st(1).U, "")
         Select Case st(0).U
-            Case "SELECT" : Return Query(Emit(FixLiterals(st)))
+            Case "SELECT" : Return Query(Emit(FixLiterals(st)), AggTypes(st))
             Case "INSERT", "UPDATE", "DELETE" : Return Dml(st)
             Case "CREATE"
                 If u1 = "TABLE" Then Return CreateTable(st)
@@ -465,7 +465,42 @@ Public Class Db
     End Function
 
     ' ------------------------------------------------------------------ SELECT / DML
-    Function Query(sql As String) As Result
+    ' SUM/MIN/MAX/AVG of one column keep that column's type, as SQL Server's do (SQLite gives
+    ' integers for whole sums). One entry per select-list item; "" where there is no hint.
+    Function AggTypes(st As List(Of Tok)) As List(Of String)
+        Dim res As New List(Of String), item As New List(Of Tok), depth = 0
+        For Each t In st.Skip(1)
+            If t.K = "P"c AndAlso t.T = "(" Then depth += 1
+            If t.K = "P"c AndAlso t.T = ")" Then depth -= 1
+            If depth = 0 AndAlso (t.U = "FROM" OrElse (t.K = "P"c AndAlso t.T = ",")) Then
+                res.Add(AggType(item)) : item.Clear()
+                If t.U = "FROM" Then Return res
+            Else
+                item.Add(t)
+            End If
+        Next
+        res.Add(AggType(item))
+        Return res
+    End Function
+
+    Private Function AggType(item As List(Of Tok)) As String
+        If item.Count < 4 OrElse Not item(0).Iss("SUM", "MIN", "MAX", "AVG") OrElse item(1).T <> "(" Then Return ""
+        Dim close = item.FindIndex(Function(t) t.K = "P"c AndAlso t.T = ")")
+        If close < 3 OrElse Not item.Skip(2).Take(close - 2).All(Function(t) t.IsName OrElse t.T = ".") Then Return ""
+        For Each t In Schema().Values
+            Dim ci As CInfo = Nothing
+            If t.ByName.TryGetValue(item(close - 1).T, ci) Then
+                Select Case BaseType(ci.Type)
+                    Case "MONEY", "SMALLMONEY" : Return "MONEY"
+                    Case "FLOAT", "REAL", "DECIMAL", "NUMERIC" : Return "FLOAT"
+                End Select
+                Return ""
+            End If
+        Next
+        Return ""
+    End Function
+
+    Function Query(sql As String, Optional hints As List(Of String) = Nothing) As Result
         Dim res As New Result With {.Cols = New List(Of Col), .Rows = New List(Of Object()), .Cmd = &HC1}
         Dim decl As New List(Of String)
         Using c = Cn.CreateCommand()
@@ -483,6 +518,7 @@ Public Class Db
             End Using
         End Using
         For i = 0 To res.Cols.Count - 1
+            If hints IsNot Nothing AndAlso hints.Count = res.Cols.Count AndAlso hints(i) <> "" Then decl(i) = hints(i)
             TypeCol(res.Cols(i), decl(i), res.Rows, i)
         Next
         res.Count = res.Rows.Count
