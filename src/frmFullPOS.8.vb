@@ -38,7 +38,7 @@ Partial Public Class frmFullPOS
                 Exit Sub
             End If
             If isTable Then
-                If cboTable.Text = "'<NONE>'" Then
+                If cboTable.Text = "<NONE>" Then
                     MsgBox("You should select a Table", MsgBoxStyle.Information)
                     Savings = False
                     Exit Sub
@@ -350,7 +350,7 @@ Partial Public Class frmFullPOS
 
 
             If isTable Then
-                If cboTable.Text = "'<NONE>'" Then
+                If cboTable.Text = "<NONE>" Then
                     MsgBox("You should select a Table", MsgBoxStyle.Information)
                     Savings = False
                     Exit Sub

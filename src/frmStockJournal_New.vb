@@ -107,7 +107,7 @@ Partial Public Class frmStockJournal
                             _Query = "DELETE FROM [tblAccounts] WHERE [TrType]='" & VchType & "' AND [VchID]=" & RefID
                             If obj.ExecuteQuery(_Query) = 0 Then Err = True
                         End If
-                        Err = VoucherInsert(SID)
+                        If VoucherInsert(SID) Then Err = True
                     End If
                     If EditMode Then
                         obj.Log("EDIT", VchType & " VchNo : " & txtVchNo.Text)

@@ -2,7 +2,7 @@ Imports System.IO
 
 Public Class PosTests
     ' Opens the touch POS as its callers do and waits for its background load (tables, KOTs,
-    ' printers); the bill is closed and nothing prints on save.
+    ' printers); the bill is closed, on table T1, and nothing prints on save.
     Private Shared Function OpenPos(Optional ByVal Kot As Boolean = False) As frmFullPOS
         Dim f As New frmFullPOS
         f.LoadWindow("POS", False, 0, Kot)
@@ -16,6 +16,7 @@ Public Class PosTests
         f.chkAutoPrint.Checked = False
         f.chkKOTAutoPrint.Checked = False
         f.chkClosedBill.Checked = True
+        PickTable(f, "T1")
         Return f
     End Function
 
@@ -77,14 +78,18 @@ Public Class PosTests
         Assert.Equal(9.0, CDbl(TestApp.Scalar("SELECT SUM([AmountC]) FROM [tblAccounts] WHERE [TrType]='POS' AND [VchId]=" & Id & " AND [DrLID]=5 AND [CrLID]=3")))
     End Sub
 
-    ' Job 40: a bill with no items is refused.
+    ' Job 40: a bill with no items, or on no table, is refused.
     <Fact>
     Public Sub EmptyPosBillIsRefused()
         TestApp.Login()
         Dim f = OpenPos()
         Dim Id = SaveBill(f)
-        f.Close()
         Assert.Contains("Please Enter Items to Save", TestApp.Messages)
+        f.ItemLoad(1)
+        PickTable(f, "<NONE>")
+        SaveBill(f)
+        f.Close()
+        Assert.Contains("You should select a Table", TestApp.Messages)
         Assert.Equal(0, CInt(TestApp.Scalar("SELECT COUNT(*) FROM [tblSales] WHERE [InvId]=" & Id)))
     End Sub
 
