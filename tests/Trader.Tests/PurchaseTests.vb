@@ -3,6 +3,10 @@ Public Class PurchaseTests
         Return Val(TestApp.Scalar("SELECT SUM([QtyIN]-[QtyOut]) FROM [tblStockHistory] WHERE [ItemID]=" & Item & If(Center > 0, " AND [CostCenterId]=" & Center, "")) & "")
     End Function
 
+    Private Shared Function Posted(ByVal TrType As String, ByVal Id As Integer) As Integer
+        Return CInt(TestApp.Scalar("SELECT COUNT(*) FROM [tblAccounts] WHERE [TrType]='" & TrType & "' AND [VchId]=" & Id))
+    End Function
+
     ' Job 32: a purchase of two items saves its lines, stock and accounts, and reopens.
     <Fact>
     Public Sub PurchaseSavesLinesStockAndAccounts()
@@ -78,5 +82,75 @@ Public Class PurchaseTests
         f.Close()
         Assert.Equal(Sandwich + 5, Stock(3))
         Assert.Equal(Tea - 2, Stock(1))
+    End Sub
+
+    ' Jobs 31 and 33: a purchase order saves its lines with no stock; a receipt note takes the
+    ' stock in. Neither posts to the accounts.
+    <Theory>
+    <InlineData("PurchaseOrder", 0.0)>
+    <InlineData("ReceiptNote", 4.0)>
+    Public Sub OrderAndReceiptNotePostNothing(ByVal VchType As String, ByVal StockIn As Double)
+        TestApp.Login()
+        Dim Before As Double = Stock(2)
+        Dim f As New frmPurchase
+        f.LoadWindow(VchType, False, 0)
+        f.Show()
+        f.cboParty.SelectedIndex = f.cboParty.FindStringExact("<GENERAL SUPPLIER>")
+        f.grd.Cell(1, frmPurchase.ICo).SetFocus()
+        f.ItemLoad(2)
+        f.grd.Cell(1, frmPurchase.Qty).Text = 4
+        f.Calculation(1)
+        Dim Id As Integer = New clsdbConnect("").GetMaxID("VchID", "tblPurchase")
+        f.SaveToolStripButton.PerformClick()
+        f.Close()
+        Assert.Equal(VchType, TestApp.Scalar("SELECT [VchType] FROM [tblPurchase] WHERE [VchID]=" & Id))
+        Assert.Equal(4.0, CDbl(TestApp.Scalar("SELECT [Qty] FROM [tblPurchaseDetails] WHERE [VchID]=" & Id & " AND [ItemID]=2")))
+        Assert.Equal(Before + StockIn, Stock(2))
+        Assert.Equal(0, Posted(VchType, Id))
+    End Sub
+
+    ' Job 34: a purchase return takes the stock out and credits purchases with the return.
+    <Fact>
+    Public Sub PurchaseReturnTakesStockOut()
+        TestApp.Login()
+        Dim Before As Double = Stock(2)
+        Dim f As New frmStockJournal
+        f.LoadWindow("PurchaseReturn")
+        f.Show()
+        f.grd.Cell(1, frmStockJournal.ICo).SetFocus()
+        f.ItemLoad(2)
+        f.grd.Cell(1, frmStockJournal.QtyOut).Text = 3
+        f.Calculation(1)
+        Dim Id As Integer = New clsdbConnect("").GetMaxID("VchID", "tblStockJournal")
+        f.SaveToolStripButton.PerformClick()
+        f.Close()
+        Assert.Equal(Before - 3, Stock(2))
+        Assert.Equal(7.5, Math.Round(CDbl(TestApp.Scalar("SELECT SUM([AmountC]) FROM [tblAccounts] WHERE [TrType]='PurchaseReturn' AND [VchId]=" & Id & " AND [DrLID]=8")), 2))
+    End Sub
+
+    ' Job 36: the physical stock register adds the excess counted and takes out the shortage,
+    ' with no postings.
+    <Fact>
+    Public Sub PhysicalStockAdjustsBothWays()
+        TestApp.Login()
+        Dim Tea As Double = Stock(1), Sandwich As Double = Stock(3)
+        Dim f As New frmStockJournal
+        f.LoadWindow("PhysicalStock")
+        f.Show()
+        f.grd.Cell(1, frmStockJournal.ICo).SetFocus()
+        f.ItemLoad(1)
+        f.grd.Cell(1, frmStockJournal.QtyIn).Text = 2
+        f.Calculation(1)
+        f.grd.Cell(2, frmStockJournal.ICo).SetFocus()
+        f.ItemLoad(3)
+        f.grd.Cell(2, frmStockJournal.QtyOut).Text = 1
+        f.Calculation(2)
+        Dim Id As Integer = New clsdbConnect("").GetMaxID("VchID", "tblStockJournal")
+        f.SaveToolStripButton.PerformClick()
+        f.Close()
+        Assert.Equal("PhysicalStock", TestApp.Scalar("SELECT [VchType] FROM [tblStockJournal] WHERE [VchID]=" & Id))
+        Assert.Equal(Tea + 2, Stock(1))
+        Assert.Equal(Sandwich - 1, Stock(3))
+        Assert.Equal(0, Posted("PhysicalStock", Id))
     End Sub
 End Class

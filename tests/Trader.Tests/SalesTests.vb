@@ -1,3 +1,8 @@
+Imports System.Drawing
+Imports System.Drawing.Imaging
+Imports System.Drawing.Printing
+Imports System.IO
+
 Public Class SalesTests
     Friend Shared Function Stock(ByVal Item As Integer) As Double
         Return Val(TestApp.Scalar("SELECT SUM([QtyIN]-[QtyOut]) FROM [tblStockHistory] WHERE [ItemID]=" & Item) & "")
@@ -92,5 +97,252 @@ Public Class SalesTests
         f.SaveToolStripButton.PerformClick()
         f.Close()
         Assert.Equal(Before + Qty, Stock(2))
+    End Sub
+
+    ' Jobs 26 and 29: petty sales take the stock out and post like a sale; a delivery note takes
+    ' the stock out and posts nothing.
+    <Theory>
+    <InlineData("PettySales", 6.0)>
+    <InlineData("DeliveryNote", 0.0)>
+    Public Sub SalesModesTakeStockOut(ByVal VchType As String, ByVal SalesCredit As Double)
+        TestApp.Login()
+        Dim Before As Double = Stock(4)
+        Dim Id As Integer = New clsdbConnect("").GetMaxID("InvId", "tblSales")
+        Dim f = NewSale(VchType, 4, 2)
+        f.SaveToolStripButton.PerformClick()
+        f.Close()
+        Assert.Equal(VchType, TestApp.Scalar("SELECT [VchType] FROM [tblSales] WHERE [InvId]=" & Id))
+        Assert.Equal(Before - 2, Stock(4))
+        Assert.Equal(SalesCredit, Val(TestApp.Scalar("SELECT SUM([AmountC]) FROM [tblAccounts] WHERE [TrType]='" & VchType & "' AND [VchId]=" & Id & " AND [DrLID]=5") & ""))
+    End Sub
+
+    ' Job 28: a sales order moves no stock; with order processing on, the sales window lists it
+    ' for its party, the sale takes its lines and the order is marked processed.
+    <Fact>
+    Public Sub SaleTakesUpSalesOrder()
+        TestApp.Login()
+        Dim Processing As Boolean = mdlMain.GOrderProcessing
+        mdlMain.GOrderProcessing = True
+        Try
+            Dim Before As Double = Stock(3)
+            Dim Order As Integer = New clsdbConnect("").GetMaxID("InvId", "tblSales")
+            Dim o As New frmSales
+            o.LoadWindow("SalesOrder")
+            o.Show()
+            o.cboParty.SelectedIndex = o.cboParty.FindStringExact("<GENERAL CUSTOMER>")
+            o.grd.Cell(1, frmSales.ICo).SetFocus()
+            o.ItemLoad(3)
+            o.grd.Cell(1, frmSales.Qty).Text = 2
+            o.Calculation(1)
+            o.SaveToolStripButton.PerformClick()
+            o.Close()
+            Assert.Equal("SalesOrder", TestApp.Scalar("SELECT [VchType] FROM [tblSales] WHERE [InvId]=" & Order))
+            Assert.Equal(Before, Stock(3))
+
+            Dim Id As Integer = New clsdbConnect("").GetMaxID("InvId", "tblSales")
+            Dim f As New frmSales
+            f.LoadWindow("Sales")
+            f.Show()
+            f.cboParty.SelectedIndex = f.cboParty.FindStringExact("<GENERAL CUSTOMER>")
+            Dim Listed = f.cboSalesOrder.Items.Cast(Of mdlMain.ValueDescriptionPair).FirstOrDefault(Function(v) CStr(v.Value) = CStr(Order))
+            Assert.NotNull(Listed)
+            f.cboSalesOrder.SelectedItem = Listed
+            Assert.Equal("SANDWICH", f.grd.Cell(1, frmSales.INa).Text)
+            f.SaveToolStripButton.PerformClick()
+            f.Close()
+            Assert.Equal(2.0, CDbl(TestApp.Scalar("SELECT [Qty] FROM [tblSalesDetails] WHERE [InvId]=" & Id & " AND [ItemId]=3")))
+            Assert.Equal(Before - 2, Stock(3))
+            Assert.True(CBool(TestApp.Scalar("SELECT [Processed] FROM [tblSales] WHERE [InvId]=" & Order)))
+            Assert.Equal(Order, CInt(TestApp.Scalar("SELECT [RefId] FROM [tblSales] WHERE [InvId]=" & Id)))
+            Assert.Equal("SalesOrder", TestApp.Scalar("SELECT [RefVch] FROM [tblSales] WHERE [InvId]=" & Id))
+        Finally
+            mdlMain.GOrderProcessing = Processing
+        End Try
+    End Sub
+
+    ' Job 25: a tax-inclusive rate holds the tax (6.00 at 5% is 5.71 + 0.29); an exclusive rate
+    ' has it added (6.00 + 0.30).
+    <Theory>
+    <InlineData("True", 0.29, 5.71, 6.0)>
+    <InlineData("False", 0.3, 6.0, 6.3)>
+    Public Sub LineTaxInclusiveOrExclusive(ByVal Inclusive As String, ByVal Tax As Double, ByVal Taxable As Double, ByVal Net As Double)
+        TestApp.Login()
+        Dim f = NewSale("Sales", 4, 2)
+        f.grd.Cell(1, frmSales.taxInc).Text = Inclusive
+        f.Calculation(1)
+        Assert.Equal(Tax, Val(f.grd.Cell(1, frmSales.TaxAmt).Text))
+        Assert.Equal(Taxable, Val(f.grd.Cell(1, frmSales.txbl).Text))
+        Assert.Equal(Net, Val(f.grd.Cell(1, frmSales.NetAmt).Text))
+        Assert.Equal(Net, Val(f.lblTotal.Text))
+        f.Close()
+    End Sub
+
+    ' Job 25: an unregistered copy saves 100 vouchers of a type and refuses the next one.
+    <Fact>
+    Public Sub TrialCopyRefusesVoucherOverTheLimit()
+        TestApp.Login()
+        Assert.False(mdlMain.IsRegistered)
+        Dim Db As New clsdbConnect("")
+        Dim First As Integer = Db.GetMaxID("InvId", "tblSales")
+        Dim AN As Integer = Db.GetVchID("AN", "tblSales", "DeliveryNote")
+        Dim Earlier As Integer = 99 - CInt(TestApp.Scalar("SELECT COUNT(*) FROM [tblSales] WHERE [VchType]='DeliveryNote'"))
+        Try
+            For i As Integer = 0 To Earlier - 1
+                Db.ExecuteQuery("INSERT INTO [tblSales] ([InvId],[InvNo],[AN],[InvDate],[VchType],[LedgerId],[Party],[Cancelled],[Processed]) VALUES (" & First + i & ",'" & AN + i & "'," & AN + i & ",'" & mdlMain.LoginDate.Date & "','DeliveryNote',100,'<GENERAL CUSTOMER>','False','False')")
+            Next
+            Dim Hundredth = NewSale("DeliveryNote", 1, 1)
+            Hundredth.SaveToolStripButton.PerformClick()
+            Hundredth.Close()
+            Assert.Equal(100, CInt(TestApp.Scalar("SELECT COUNT(*) FROM [tblSales] WHERE [VchType]='DeliveryNote'")))
+            Assert.DoesNotContain("Product expired", TestApp.Messages)
+            Dim Next1 = NewSale("DeliveryNote", 1, 1)
+            Next1.SaveToolStripButton.PerformClick()
+            Next1.Close()
+            Assert.Contains("Product expired", TestApp.Messages)
+            Assert.Equal(100, CInt(TestApp.Scalar("SELECT COUNT(*) FROM [tblSales] WHERE [VchType]='DeliveryNote'")))
+        Finally
+            Db.ExecuteQuery("DELETE FROM [tblSalesDetails] WHERE [InvId]>=" & First)
+            Db.ExecuteQuery("DELETE FROM [tblStockHistory] WHERE [VchType]='DeliveryNote' AND [RefId]>=" & First)
+            Db.ExecuteQuery("DELETE FROM [tblSales] WHERE [InvId]>=" & First)
+        End Try
+    End Sub
+
+    ' Job 25: the "Line Print" scheme sends the invoice's lines and the amount in words raw to the
+    ' chosen printer (the LINE queue appends them to /tmp/trader-line.prn).
+    <Fact>
+    Public Sub LinePrintSendsInvoiceToPrinter()
+        TestApp.Login()
+        Const Prn As String = "/tmp/trader-line.prn"
+        Dim OldPrinter As String = GetSetting("TALDEVO", "SalesWindow", "Printer", "")
+        Dim f = NewSale("Sales", 4, 2)
+        f.cboPrintScheme.Text = "Line Print"
+        f.cboPrinter.Text = "LINE"
+        Assert.Equal("LINE", f.cboPrinter.Text)
+        Dim Before As Long = If(File.Exists(Prn), New FileInfo(Prn).Length, 0)
+        f.PrintToolStripButton.PerformClick()
+        f.Close()
+        SaveSetting("TALDEVO", "SalesWindow", "Printer", OldPrinter)
+        Dim Sent As String = ""
+        Dim Until As Date = Now.AddSeconds(20)
+        While Not Sent.Contains(Chr(27) & "i") And Now < Until
+            Threading.Thread.Sleep(200)
+            If File.Exists(Prn) AndAlso New FileInfo(Prn).Length > Before Then
+                Using s As New FileStream(Prn, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
+                    s.Position = Before
+                    Sent = New StreamReader(s, System.Text.Encoding.GetEncoding("iso-8859-1")).ReadToEnd
+                End Using
+            End If
+        End While
+        Dim Line As String = Sent.Split(Chr(10)).FirstOrDefault(Function(l) l.Contains("SAMOSA"))
+        Assert.NotNull(Line)
+        Assert.Matches("^1 +SAMOSA +2 +3 +0\.30 +6\.30", Line)
+        Assert.Contains("Six " & mdlMain.GRupees & "  And Thirty " & mdlMain.GPaise, Sent)
+    End Sub
+
+    ' Draws each page a PrintDocument prints onto a bitmap of its own.
+    Private Class PageRenderer
+        Inherits PrintController
+        Public Pages As New List(Of Bitmap)
+        Private Page As Graphics
+        Public Overrides Function OnStartPage(ByVal document As PrintDocument, ByVal e As PrintPageEventArgs) As Graphics
+            Dim b As New Bitmap(e.PageBounds.Width, e.PageBounds.Height)
+            Pages.Add(b)
+            Page = Graphics.FromImage(b)
+            Page.Clear(Color.White)
+            Return Page
+        End Function
+        Public Overrides Sub OnEndPage(ByVal document As PrintDocument, ByVal e As PrintPageEventArgs)
+            Page.Dispose()
+        End Sub
+    End Class
+
+    ' The dark pixels of a page.
+    Private Shared Function Ink(ByVal b As Bitmap) As Integer
+        Dim d = b.LockBits(New Rectangle(0, 0, b.Width, b.Height), ImageLockMode.ReadOnly, PixelFormat.Format32bppArgb)
+        Dim px(d.Stride * d.Height - 1) As Byte
+        Runtime.InteropServices.Marshal.Copy(d.Scan0, px, 0, px.Length)
+        b.UnlockBits(d)
+        Dim n As Integer = 0
+        For i As Integer = 0 To px.Length - 4 Step 4
+            If px(i + 3) > 0 AndAlso CInt(px(i)) + px(i + 1) + px(i + 2) < 384 Then n += 1
+        Next
+        Return n
+    End Function
+
+    ' Print Preview of the sales window: the pages of the document the preview shows.
+    Private Shared Function PreviewPages(ByVal f As frmSales) As List(Of Bitmap)
+        Dim r As New PageRenderer
+        Dim Failed As Exception = Nothing
+        Dim Shown As Boolean = False
+        TestApp.Answer = Sub(d)
+                             Try
+                                 Dim p = DirectCast(d, PrintPreviewDialog)
+                                 Shown = True
+                                 p.Document.PrintController = r
+                                 p.Document.Print()
+                             Catch ex As Exception
+                                 Failed = ex
+                             End Try
+                             d.Close()
+                         End Sub
+        f.PrintPreviewToolStripButton.PerformClick()
+        TestApp.Answer = Nothing
+        Assert.True(Shown, "no preview")
+        If Failed IsNot Nothing Then Throw Failed
+        Return r.Pages
+    End Function
+
+    ' Job 25: the "A4 PRINT" and "Thermal Print" schemes print the invoice through a
+    ' PrintDocument: its page renders, and the invoice's lines put more on it than a blank one.
+    <Theory>
+    <InlineData("A4 PRINT")>
+    <InlineData("Thermal Print")>
+    Public Sub PrintSchemeRendersInvoicePage(ByVal Scheme As String)
+        TestApp.Login()
+        Dim f As New frmSales
+        f.LoadWindow("Sales")
+        f.Show()
+        f.cboPrintScheme.Text = Scheme
+        Dim Blank = PreviewPages(f)
+        f.grd.Cell(1, frmSales.ICo).SetFocus()
+        f.ItemLoad(4)
+        f.grd.Cell(1, frmSales.Qty).Text = 2
+        f.Calculation(1)
+        Dim Invoice = PreviewPages(f)
+        Assert.Empty(TestApp.Messages)
+        f.Close()
+        Assert.Equal(1, Blank.Count)
+        Assert.Equal(1, Invoice.Count)
+        Assert.True(Ink(Invoice(0)) > Ink(Blank(0)) + 100)
+    End Sub
+
+    ' Job 39: a service receipt saves its lines with the service tax and posts sales and tax; it
+    ' reopens with its lines.
+    <Fact>
+    Public Sub ServiceReceiptSavesPostsAndReopens()
+        TestApp.Login()
+        Dim Id As Integer = New clsdbConnect("").GetMaxID("VchId", "tblService")
+        Dim f As New frmService
+        f.LoadWindow(False)
+        f.Show()
+        f.grd.Cell(1, frmService.ico).Text = "TEA"
+        f.grd.Cell(1, frmService.iNa).Text = "TEA"
+        f.grd.Cell(1, frmService.Amt).Text = "100"
+        f.grd.Rows += 1
+        f.Sum()
+        Assert.Equal(105.0, Val(f.lblAmount.Text))
+        f.SaveToolStripButton.PerformClick()
+        f.Close()
+        Assert.Equal(5.0, CDbl(TestApp.Scalar("SELECT [ServiceTax] FROM [tblService] WHERE [VchId]=" & Id)))
+        Assert.Equal(1, CInt(TestApp.Scalar("SELECT [ItemId] FROM [tblServiceDetails] WHERE [VchId]=" & Id)))
+        Assert.Equal(100.0, CDbl(TestApp.Scalar("SELECT SUM([AmountC]) FROM [tblAccounts] WHERE [TrType]='Service' AND [VchId]=" & Id & " AND [DrLID]=5")))
+        Assert.Equal(5.0, CDbl(TestApp.Scalar("SELECT SUM([AmountC]) FROM [tblAccounts] WHERE [TrType]='Service' AND [VchId]=" & Id & " AND [DrLID]=22")))
+        Dim g As New frmService
+        g.LoadWindow(True, Id)
+        g.Show()
+        Assert.Equal("TEA", g.grd.Cell(1, frmService.iNa).Text)
+        Assert.Equal(100.0, Val(g.grd.Cell(1, frmService.Amt).Text))
+        Assert.Equal(105.0, Val(g.lblAmount.Text))
+        g.Close()
     End Sub
 End Class
