@@ -13,6 +13,7 @@ Public Class frmPurchaseReport
         mToDate = mToDate.AddSeconds(59)
 
         Try
+            frmReports.SetWindow("", "")
             ' The parent "Day Book" node also carries the name DayBookCategory, so selecting it
             ' runs the category branch below.
             Select Case trvMain.SelectedNode.Name
