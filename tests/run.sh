@@ -15,7 +15,7 @@ DATA=$(mktemp -d)
 # The stand-in runs in the program's folder: data files named by RESTORE ... MOVE go there.
 (cd tests/Trader.Tests/bin/Debug/net48 && exec dotnet ../../../../../stubs/SqlServer/bin/Debug/net10.0/SqlServer.dll $PORT "$DATA" > "$DATA/server.log" 2>&1) &
 SERVER=$!
-trap 'rc=$?; kill -INT $SERVER 2>/dev/null; wait $SERVER 2>/dev/null; rm -rf "$DATA"; exit $rc' EXIT
+trap 'rc=$?; kill $SERVER 2>/dev/null; wait $SERVER 2>/dev/null || true; rm -rf "$DATA"; exit $rc' EXIT
 for i in $(seq 1 60); do grep -q listening "$DATA/server.log" && break; sleep 0.5; done
 cd tests/Trader.Tests/bin/Debug/net48
 export TRADER_SQL="127.0.0.1,$PORT" MONO_IOMAP=all LANG=en_IN.UTF-8
