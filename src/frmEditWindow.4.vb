@@ -141,6 +141,7 @@ Partial Public Class frmEditWindow
                     If IsRefExist = False Then
                         Query = "DELETE FROM [tblLedger] WHERE [LedgerId]=" & Val(grd.Cell(grd.ActiveCell.Row, 1).Text)
                         If (obj.ExecuteQuery(Query)) = 0 Then IsDelete = True
+                        LMRowsRemove(LedgerId)
                         ShowGrid = True
                     Else
                         MsgBox("You Can't Delete this Item,which associated some vouchers", vbInformation)

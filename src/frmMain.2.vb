@@ -623,6 +623,12 @@ Partial Public Class frmMain
 
     End Sub
 
+    Private Sub WeighingMachineToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WeighingMachineToolStripMenuItem.Click
+        frmWeighingMachine.MdiParent = Me
+        frmWeighingMachine.Show()
+        frmWeighingMachine.Activate()
+    End Sub
+
     Private Sub ContraToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ContraToolStripMenuItem.Click
         Dim frm As New frmJournal
         frm.MdiParent = Me

@@ -14,6 +14,7 @@ Partial Class frmMain
     Friend WithEvents EndOfYearToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents OpeningStockToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents BarcodeManagerToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents WeighingMachineToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ContraToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents CreditDebitToolStripSep As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents CreditNoteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem

@@ -106,6 +106,7 @@ Partial Class frmMain
         Me.BackupToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.DataMigrationMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.BarcodeManagerToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.WeighingMachineToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.QueryAnalyserToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.PrintManagerToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.CounterManagerToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -751,7 +752,7 @@ Partial Class frmMain
         '
         'ToolsToolStripMenuItem
         '
-        Me.ToolsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.BackupToolStripMenuItem, Me.DataMigrationMenuItem, Me.BarcodeManagerToolStripMenuItem, Me.QueryAnalyserToolStripMenuItem, Me.PrintManagerToolStripMenuItem, Me.CounterManagerToolStripMenuItem, Me.LiveAppToolStripMenuItem, Me.MessageToolStripMenuItem, Me.ToolStripSeparator5, Me.CalculatorToolStripMenuItem})
+        Me.ToolsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.BackupToolStripMenuItem, Me.DataMigrationMenuItem, Me.BarcodeManagerToolStripMenuItem, Me.WeighingMachineToolStripMenuItem, Me.QueryAnalyserToolStripMenuItem, Me.PrintManagerToolStripMenuItem, Me.CounterManagerToolStripMenuItem, Me.LiveAppToolStripMenuItem, Me.MessageToolStripMenuItem, Me.ToolStripSeparator5, Me.CalculatorToolStripMenuItem})
         Me.ToolsToolStripMenuItem.Name = "ToolsToolStripMenuItem"
         Me.ToolsToolStripMenuItem.Size = New System.Drawing.Size(58, 20)
         Me.ToolsToolStripMenuItem.Text = "Utilities"
@@ -773,6 +774,12 @@ Partial Class frmMain
         Me.BarcodeManagerToolStripMenuItem.Name = "BarcodeManagerToolStripMenuItem"
         Me.BarcodeManagerToolStripMenuItem.Size = New System.Drawing.Size(168, 22)
         Me.BarcodeManagerToolStripMenuItem.Text = "Barcode Manager"
+        '
+        'WeighingMachineToolStripMenuItem
+        '
+        Me.WeighingMachineToolStripMenuItem.Name = "WeighingMachineToolStripMenuItem"
+        Me.WeighingMachineToolStripMenuItem.Size = New System.Drawing.Size(168, 22)
+        Me.WeighingMachineToolStripMenuItem.Text = "Weighing Machine"
         '
         'QueryAnalyserToolStripMenuItem
         '

@@ -29,6 +29,7 @@ Public Class MainWindowTests
     <InlineData("btnReceipt", "frmAccounts")>
     <InlineData("SalesRepToolStripMenuItem", "frmSalesReport")>
     <InlineData("ProductInfoToolStripMenuItem", "frmAboutBox")>
+    <InlineData("WeighingMachineToolStripMenuItem", "frmWeighingMachine")>
     Public Sub MenuOpensItsWindow(ByVal Item As String, ByVal Form As String)
         TestApp.Login()
         Dim Main = TestApp.Forms.frmMain
