@@ -162,10 +162,6 @@ Public Class frmStockTransfer
 
     Private Sub Save(ByVal sender As Object, ByVal e As System.EventArgs) Handles SaveToolStripButton.Click
         If CheckPermission(VchType, IIf(EditMode, 2, 1), True) = False Then Exit Sub
-        If cboFromCostCenter.Text = cboToCostCenter.Text Then
-            MsgBox("Source and Destination CostCenter should be different", MsgBoxStyle.Information)
-            Exit Sub
-        End If
         If grd.Rows < 3 Then
             MsgBox("Please enter items to save", MsgBoxStyle.Information)
             Exit Sub
