@@ -3,9 +3,10 @@
 # the program. On the first run, answer the server dialog with 127.0.0.1,1433 and SERVER.
 set -e
 cd "$(dirname "$0")"
-# The printer stand-in (CUPS with a PDF printer and a raw queue) needs root.
+# The printers (CUPS with a PDF printer and a raw queue LINE) need root.
 [ "$(id -u)" = 0 ] && bash stubs/Printers/setup.sh
 dotnet build stubs/SqlServer/SqlServer.vbproj -v q -nologo
+dotnet build stubs/Printers/LinePrinter.vbproj -v q -nologo
 dotnet build src/Trader.vbproj -v q -nologo
 mkdir -p data
 # Mono 6.8 maps backslashes (MONO_IOMAP=all) only when it opens a file, so the folders the
@@ -14,7 +15,10 @@ mkdir -p data
 # The stand-in runs in the program's folder: data files named by RESTORE ... MOVE go there.
 (cd src/bin/Debug/net48 && exec dotnet ../../../../stubs/SqlServer/bin/Debug/net10.0/SqlServer.dll 1433 "$OLDPWD/data" > "$OLDPWD/data/server.log" 2>&1) &
 SERVER=$!
-trap 'kill $SERVER 2>/dev/null' EXIT
+# The raw printer behind the queue LINE writes what it is sent to data/line.prn.
+dotnet stubs/Printers/bin/Debug/net10.0/LinePrinter.dll 9100 "$PWD/data/line.prn" > data/printer.log 2>&1 &
+PRINTER=$!
+trap 'kill $SERVER $PRINTER 2>/dev/null' EXIT
 for i in $(seq 1 60); do grep -q listening data/server.log && break; sleep 0.5; done
 cd src/bin/Debug/net48
 LANG=en_IN.UTF-8 MONO_IOMAP=all mono Trader.exe

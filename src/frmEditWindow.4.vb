@@ -140,8 +140,7 @@ Partial Public Class frmEditWindow
                     End If
                     If IsRefExist = False Then
                         Query = "DELETE FROM [tblLedger] WHERE [LedgerId]=" & Val(grd.Cell(grd.ActiveCell.Row, 1).Text)
-                        If (obj.ExecuteQuery(Query)) = 0 Then IsDelete = True
-                        LMRowsRemove(LedgerId)
+                        If (obj.ExecuteQuery(Query)) = 0 Then IsDelete = True Else LMRowsRemove(LedgerId)
                         ShowGrid = True
                     Else
                         MsgBox("You Can't Delete this Item,which associated some vouchers", vbInformation)

@@ -922,6 +922,7 @@ Partial Public Class frmMain
             UpdateDB(False, "TVR" & dt.Rows(i)("CompanyCode").ToString, False)
             frmProgressEvent.Progress("TVR" & dt.Rows(i)("CompanyCode").ToString, i + 1)
         Next
+        ' A new data class points the shared connection back at the open company.
         Dim db As New clsdbConnect("")
         MsgBox("Data Migration Completed", MsgBoxStyle.Information)
     End Sub

@@ -106,7 +106,7 @@ Partial Public Class frmPurchase
             grd.Cell(e, txbl).Text = Math.Round(Val(grd.Cell(e, Amt).Text), GCurrencyRound).ToString("0.00")
             grd.Cell(e, Ntxbl).Text = Math.Round(Val(grd.Cell(e, DisAmt).Text), GCurrencyRound).ToString("0.00")
         End If
-        grd.Cell(e, NetAmt).Text = Math.Round(Val(grd.Cell(e, txbl).Text) + Val(grd.Cell(e, Ntxbl).Text) + Val(grd.Cell(e, TaxAmt).Text), GCurrencyRound, MidpointRounding.AwayFromZero).ToString("0.00")
+        grd.Cell(e, NetAmt).Text = Math.Round(Val(grd.Cell(e, txbl).Text) + Val(grd.Cell(e, TaxAmt).Text), GCurrencyRound, MidpointRounding.AwayFromZero).ToString("0.00")
         Summation()
     End Sub
 

@@ -3,9 +3,10 @@
 # folder, and runs the tests under Mono and Xvfb.
 set -e
 cd "$(dirname "$0")/.."
-# The printer stand-in (CUPS with a PDF printer and a raw queue) needs root.
+# The printers (CUPS with a PDF printer and a raw queue LINE) need root.
 [ "$(id -u)" = 0 ] && bash stubs/Printers/setup.sh
 dotnet build stubs/SqlServer/SqlServer.vbproj -v q -nologo
+dotnet build stubs/Printers/LinePrinter.vbproj -v q -nologo
 dotnet build tests/Trader.Tests/Trader.Tests.vbproj -v q -nologo
 PORT=${TRADER_TEST_PORT:-14330}
 DATA=$(mktemp -d)
@@ -15,7 +16,11 @@ DATA=$(mktemp -d)
 # The stand-in runs in the program's folder: data files named by RESTORE ... MOVE go there.
 (cd tests/Trader.Tests/bin/Debug/net48 && exec dotnet ../../../../../stubs/SqlServer/bin/Debug/net10.0/SqlServer.dll $PORT "$DATA" > "$DATA/server.log" 2>&1) &
 SERVER=$!
-trap 'rc=$?; kill $SERVER 2>/dev/null; wait $SERVER 2>/dev/null || true; rm -rf "$DATA"; exit $rc' EXIT
+# The raw printer behind the queue LINE writes what it is sent to $TRADER_LINE_PRN.
+export TRADER_LINE_PRN="$DATA/line.prn"
+dotnet stubs/Printers/bin/Debug/net10.0/LinePrinter.dll 9100 "$TRADER_LINE_PRN" > "$DATA/printer.log" 2>&1 &
+PRINTER=$!
+trap 'rc=$?; kill $SERVER $PRINTER 2>/dev/null; wait $SERVER $PRINTER 2>/dev/null || true; rm -rf "$DATA"; exit $rc' EXIT
 for i in $(seq 1 60); do grep -q listening "$DATA/server.log" && break; sleep 0.5; done
 cd tests/Trader.Tests/bin/Debug/net48
 export TRADER_SQL="127.0.0.1,$PORT" MONO_IOMAP=all LANG=en_IN.UTF-8

@@ -209,7 +209,7 @@ Public Class PosTests
         TestApp.Login()
         Dim f = OpenPos()
         Pick(f.cboPrinter, Function(o) o.ToString = "LINE")
-        Const Prn As String = "/tmp/trader-line.prn"
+        Dim Prn As String = Environment.GetEnvironmentVariable("TRADER_LINE_PRN")
         Dim Kick As String = Chr(27) & "@" & Chr(27) & "p" & Chr(0) & ".}"
         Dim Before As Long = If(File.Exists(Prn), New FileInfo(Prn).Length, 0)
         f.btnDrawer.PerformClick()

@@ -208,11 +208,11 @@ Public Class SalesTests
     End Sub
 
     ' Job 25: the "Line Print" scheme sends the invoice's lines and the amount in words raw to the
-    ' chosen printer (the LINE queue appends them to /tmp/trader-line.prn).
+    ' chosen printer (the LINE queue hands them to the raw printer, which writes them to TRADER_LINE_PRN).
     <Fact>
     Public Sub LinePrintSendsInvoiceToPrinter()
         TestApp.Login()
-        Const Prn As String = "/tmp/trader-line.prn"
+        Dim Prn As String = Environment.GetEnvironmentVariable("TRADER_LINE_PRN")
         Dim OldPrinter As String = GetSetting("TALDEVO", "SalesWindow", "Printer", "")
         Dim f = NewSale("Sales", 4, 2)
         f.cboPrintScheme.Text = "Line Print"

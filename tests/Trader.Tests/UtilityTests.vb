@@ -130,11 +130,11 @@ Public Class UtilityTests
     End Sub
 
     ' Job 86: the label template is filled with the item, batch code, price and count and sent raw
-    ' to the label printer (the LINE queue appends it to /tmp/trader-line.prn).
+    ' to the label printer (the LINE queue hands it to the raw printer, which writes it to TRADER_LINE_PRN).
     <Fact>
     Public Sub LabelGoesToThePrinter()
         TestApp.Login()
-        Dim Prn As String = "/tmp/trader-line.prn"
+        Dim Prn As String = Environment.GetEnvironmentVariable("TRADER_LINE_PRN")
         Dim Before As Long = If(File.Exists(Prn), New FileInfo(Prn).Length, 0)
         Dim Code As String = Stamp()
         Dim OldPrinter As String = GetSetting("TALDEVO", "BarcodeManager", "Printer", "")
