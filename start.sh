@@ -7,6 +7,7 @@ cd "$(dirname "$0")"
 [ "$(id -u)" = 0 ] && bash stubs/Printers/setup.sh
 dotnet build stubs/SqlServer/SqlServer.vbproj -v q -nologo
 dotnet build stubs/Printers/LinePrinter.vbproj -v q -nologo
+dotnet build stubs/Gateways/Gateways.vbproj -v q -nologo
 dotnet build src/Trader.vbproj -v q -nologo
 mkdir -p data
 # Mono 6.8 maps backslashes (MONO_IOMAP=all) only when it opens a file, so the folders the
@@ -18,7 +19,10 @@ SERVER=$!
 # The raw printer behind the queue LINE writes what it is sent to data/line.prn.
 dotnet stubs/Printers/bin/Debug/net10.0/LinePrinter.dll 9100 "$PWD/data/line.prn" > data/printer.log 2>&1 &
 PRINTER=$!
-trap 'kill $SERVER $PRINTER 2>/dev/null' EXIT
+# The SMS gateway (8025), mail server (2525) and Live App FTP server (2121) the settings point at.
+dotnet stubs/Gateways/bin/Debug/net10.0/Gateways.dll "$PWD/data/gateways" 8025 2525 2121 > data/gateways.log 2>&1 &
+GATEWAYS=$!
+trap 'kill $SERVER $PRINTER $GATEWAYS 2>/dev/null' EXIT
 for i in $(seq 1 60); do grep -q listening data/server.log && break; sleep 0.5; done
 cd src/bin/Debug/net48
 LANG=en_IN.UTF-8 MONO_IOMAP=all mono Trader.exe

@@ -45,7 +45,7 @@ Namespace My
             End Get
         End Property
 
-        <Global.System.Configuration.ApplicationScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("25")> _
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("2525")> _
         Public ReadOnly Property MailPort() As Integer
             Get
                 Return CType(Me("MailPort"), Integer)
