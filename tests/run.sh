@@ -7,6 +7,7 @@ cd "$(dirname "$0")/.."
 [ "$(id -u)" = 0 ] && bash stubs/Printers/setup.sh
 dotnet build stubs/SqlServer/SqlServer.vbproj -v q -nologo
 dotnet build stubs/Printers/LinePrinter.vbproj -v q -nologo
+dotnet build stubs/Gateways/Gateways.vbproj -v q -nologo
 dotnet build tests/Trader.Tests/Trader.Tests.vbproj -v q -nologo
 PORT=${TRADER_TEST_PORT:-14330}
 DATA=$(mktemp -d)
@@ -20,8 +21,12 @@ SERVER=$!
 export TRADER_LINE_PRN="$DATA/line.prn"
 dotnet stubs/Printers/bin/Debug/net10.0/LinePrinter.dll 9100 "$TRADER_LINE_PRN" > "$DATA/printer.log" 2>&1 &
 PRINTER=$!
-trap 'rc=$?; kill $SERVER $PRINTER 2>/dev/null; wait $SERVER $PRINTER 2>/dev/null || true; rm -rf "$DATA"; exit $rc' EXIT
-for i in $(seq 1 60); do grep -q listening "$DATA/server.log" && break; sleep 0.5; done
+# The SMS gateway, mail server and FTP server the settings point at keep what they get here.
+export TRADER_GATEWAYS="$DATA/gateways"
+dotnet stubs/Gateways/bin/Debug/net10.0/Gateways.dll "$TRADER_GATEWAYS" 8025 2525 2121 > "$DATA/gateways.log" 2>&1 &
+GATEWAYS=$!
+trap 'rc=$?; kill $SERVER $PRINTER $GATEWAYS 2>/dev/null; wait $SERVER $PRINTER $GATEWAYS 2>/dev/null || true; rm -rf "$DATA"; exit $rc' EXIT
+for i in $(seq 1 60); do grep -q listening "$DATA/server.log" && grep -q listening "$DATA/gateways.log" && break; sleep 0.5; done
 cd tests/Trader.Tests/bin/Debug/net48
 export TRADER_SQL="127.0.0.1,$PORT" MONO_IOMAP=all LANG=en_IN.UTF-8
 xvfb-run -a -s "-screen 0 1366x768x24" mono xunit.console.exe Trader.Tests.dll -noappdomain -parallel none "$@"

@@ -254,37 +254,25 @@ Public Class UtilityTests
         k.Dispose()
     End Sub
 
-    ' Job 89: an SMS goes to the gateway with the number and the encoded text; with no gateway it
-    ' reports the failure.
+    ' Job 89: an SMS goes to the gateway with the number and the encoded text, and a mail to the
+    ' mail server with its subject and body; with no gateway the SMS reports the failure.
     <Fact>
-    Public Sub SmsGoesToTheGateway()
+    Public Sub MessagesGoToTheGateways()
         TestApp.Login()
-        Dim Listener As New TcpListener(IPAddress.Loopback, 0)
-        Listener.Start()
-        Dim Port As Integer = DirectCast(Listener.LocalEndpoint, IPEndPoint).Port
-        Dim Request As String = Nothing
-        Dim Gateway = Threading.Tasks.Task.Run(
-            Sub()
-                Using c = Listener.AcceptTcpClient(), st = c.GetStream()
-                    Dim rd As New StreamReader(st)
-                    Request = rd.ReadLine()
-                    Do While rd.ReadLine() <> ""
-                    Loop
-                    Dim b = Text.Encoding.ASCII.GetBytes("HTTP/1.1 200 OK" & vbCrLf & "Content-Length: 2" & vbCrLf & "Connection: close" & vbCrLf & vbCrLf & "OK")
-                    st.Write(b, 0, b.Length)
-                End Using
-            End Sub)
-        Dim Old As String = Trader.My.Settings.SMSGateway
-        Trader.My.Settings("SMSGateway") = "http://127.0.0.1:" & Port & "/sms?to={0}&text={1}"
+        Dim Folder As String = Environment.GetEnvironmentVariable("TRADER_GATEWAYS")
+        Dim Tag As String = Stamp()
+        Assert.True(Msg.SendSMS("0501234567", "Hi & bye " & Tag))
+        Assert.Contains("GET /sms?to=0501234567&text=Hi%20%26%20bye%20" & Tag & " HTTP/1.1", File.ReadAllText(Path.Combine(Folder, "sms.log")))
+        Dim OldAddress As String = mdlMain.GMailAddress, Old As String = Trader.My.Settings.SMSGateway
+        mdlMain.GMailAddress = "shop@example.com"
         Try
-            Assert.True(Msg.SendSMS("0501234567", "Hi & bye"))
-            Gateway.Wait(5000)
-            Assert.Equal("GET /sms?to=0501234567&text=Hi%20%26%20bye HTTP/1.1", Request)
-            Listener.Stop()
-            Assert.False(Msg.SendSMS("0501234567", "Hi & bye"))
+            Assert.True(Msg.SendMail("customer@example.com", "Bill " & Tag, "Thank you"))
+            Assert.Contains(Directory.GetFiles(Folder, "*.eml").Select(Function(f) File.ReadAllText(f)), Function(m) m.Contains("Subject: Bill " & Tag) AndAlso m.Contains("Thank you"))
+            Trader.My.Settings("SMSGateway") = "http://127.0.0.1:1/sms?to={0}&text={1}"
+            Assert.False(Msg.SendSMS("0501234567", "Hi"))
             Assert.NotEmpty(TestApp.Messages)
         Finally
-            Listener.Stop()
+            mdlMain.GMailAddress = OldAddress
             Trader.My.Settings("SMSGateway") = Old
         End Try
     End Sub
@@ -308,26 +296,25 @@ Public Class UtilityTests
         f.Close()
     End Sub
 
-    ' Job 90: the Live App address is saved; Sync writes the XML files and reports the failed upload.
+    ' Job 90: the Live App address is saved; Sync uploads the XML files it writes to that server.
     <Fact>
     Public Sub LiveAppSavesUrlAndSyncs()
         TestApp.Login()
         Dim OldUrl As String = mdlMain.GLiveAppUrl
-        Dim UserXml As String = Path.Combine(Application.StartupPath, "User.xml")
-        File.Delete(UserXml)
+        Dim Uploaded As String = Path.Combine(Environment.GetEnvironmentVariable("TRADER_GATEWAYS"), "ftp", "User.xml")
+        File.Delete(Uploaded)
         Dim f As New frmWebAPI
         f.Show()
-        f.txtUrl.Text = "127.0.0.1:1"
+        f.txtUrl.Text = "127.0.0.1:2121"
         f.btnSave.PerformClick()
-        Assert.Equal("127.0.0.1:1", TestApp.Scalar("SELECT [KeyValue] FROM [tblSettings] WHERE [KeyName]='LiveAppUrl'"))
+        Assert.Equal("127.0.0.1:2121", TestApp.Scalar("SELECT [KeyValue] FROM [tblSettings] WHERE [KeyName]='LiveAppUrl'"))
         TestApp.Messages.Clear()
         f.btnSync.PerformClick()
         f.txtUrl.Text = OldUrl
         f.btnSave.PerformClick()
         f.Close()
-        Assert.Contains("<UserName>admin</UserName>", File.ReadAllText(UserXml))
-        Assert.DoesNotContain("Sync Completed", TestApp.Messages)
-        Assert.NotEmpty(TestApp.Messages)
+        Assert.Contains("<UserName>admin</UserName>", File.ReadAllText(Uploaded))
+        Assert.Contains("Sync Completed", TestApp.Messages)
     End Sub
 
     ' Job 91: the Analysis window lists the sales, opens one in its voucher form, and searches items.
