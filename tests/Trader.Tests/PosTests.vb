@@ -52,10 +52,6 @@ Public Class PosTests
         Return Id
     End Function
 
-    Private Shared Function Stock(ByVal Item As Integer) As Double
-        Return Val(TestApp.Scalar("SELECT SUM([QtyIN]-[QtyOut]) FROM [tblStockHistory] WHERE [ItemID]=" & Item) & "")
-    End Function
-
     ' Job 40: a cash bill of two touched items saves the bill, its lines, the stock and the
     ' cash/sales pair.
     <Fact>

@@ -1,8 +1,4 @@
 Public Class PurchaseTests
-    Private Shared Function Stock(ByVal Item As Integer, Optional ByVal Center As Integer = 0) As Double
-        Return Val(TestApp.Scalar("SELECT SUM([QtyIN]-[QtyOut]) FROM [tblStockHistory] WHERE [ItemID]=" & Item & If(Center > 0, " AND [CostCenterId]=" & Center, "")) & "")
-    End Function
-
     Private Shared Function Posted(ByVal TrType As String, ByVal Id As Integer) As Integer
         Return CInt(TestApp.Scalar("SELECT COUNT(*) FROM [tblAccounts] WHERE [TrType]='" & TrType & "' AND [VchId]=" & Id))
     End Function

@@ -4,10 +4,6 @@ Imports System.Drawing.Printing
 Imports System.IO
 
 Public Class SalesTests
-    Friend Shared Function Stock(ByVal Item As Integer) As Double
-        Return Val(TestApp.Scalar("SELECT SUM([QtyIN]-[QtyOut]) FROM [tblStockHistory] WHERE [ItemID]=" & Item) & "")
-    End Function
-
     Private Shared Function NewSale(ByVal VchType As String, ByVal Item As Integer, ByVal Qty As Double) As frmSales
         Dim f As New frmSales
         f.LoadWindow(VchType)

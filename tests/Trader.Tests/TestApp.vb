@@ -79,6 +79,11 @@ Public Module TestApp
         Return f.Controls.Find(Name, True)(0)
     End Function
 
+    ' An item's stock, in one cost centre or in all.
+    Public Function Stock(ByVal Item As Integer, Optional ByVal Center As Integer = 0) As Double
+        Return Val(Scalar("SELECT SUM([QtyIN]-[QtyOut]) FROM [tblStockHistory] WHERE [ItemID]=" & Item & If(Center > 0, " AND [CostCenterId]=" & Center, "")) & "")
+    End Function
+
     Public Function Scalar(ByVal Query As String) As Object
         Return New clsdbConnect("").GetDataTable(Query).Rows(0)(0)
     End Function

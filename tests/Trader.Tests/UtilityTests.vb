@@ -345,13 +345,13 @@ Public Class UtilityTests
     <Fact>
     Public Sub AnalysisCancelsAndDeletesSales()
         TestApp.Login()
-        Dim Before As Double = SalesTests.Stock(4)
+        Dim Before As Double = Stock(4)
         Dim Cancelled As Integer = Sale(4, 2), Deleted As Integer = Sale(4, 3)
-        Assert.Equal(Before - 5, SalesTests.Stock(4))
+        Assert.Equal(Before - 5, Stock(4))
         Dim w = Analysis("Transactions", "Sales", Cancelled)
         w.CancelToolStripButton.PerformClick()
         Assert.True(CBool(TestApp.Scalar("SELECT [Cancelled] FROM [tblSales] WHERE [InvId]=" & Cancelled)))
-        Assert.Equal(Before - 3, SalesTests.Stock(4))
+        Assert.Equal(Before - 3, Stock(4))
         Assert.Equal(0, CInt(TestApp.Scalar("SELECT COUNT(*) FROM [tblAccounts] WHERE [TrType]='Sales' AND [VchId]=" & Cancelled)))
         w.Close()
         w = Analysis("Transactions", "Sales", Deleted)
@@ -360,7 +360,7 @@ Public Class UtilityTests
         Assert.Equal(0, CInt(TestApp.Scalar("SELECT COUNT(*) FROM [tblSales] WHERE [InvId]=" & Deleted)))
         Assert.Equal(0, CInt(TestApp.Scalar("SELECT COUNT(*) FROM [tblSalesDetails] WHERE [InvId]=" & Deleted)))
         Assert.Equal(0, CInt(TestApp.Scalar("SELECT COUNT(*) FROM [tblAccounts] WHERE [TrType]='Sales' AND [VchId]=" & Deleted)))
-        Assert.Equal(Before, SalesTests.Stock(4))
+        Assert.Equal(Before, Stock(4))
         Assert.Contains("Cancelled your sales Invoice", TestApp.Messages)
     End Sub
 
