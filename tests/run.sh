@@ -26,7 +26,7 @@ export TRADER_GATEWAYS="$DATA/gateways"
 dotnet stubs/Gateways/bin/Debug/net10.0/Gateways.dll "$TRADER_GATEWAYS" 8025 2525 2121 > "$DATA/gateways.log" 2>&1 &
 GATEWAYS=$!
 trap 'rc=$?; kill $SERVER $PRINTER $GATEWAYS 2>/dev/null; wait $SERVER $PRINTER $GATEWAYS 2>/dev/null || true; rm -rf "$DATA"; exit $rc' EXIT
-for i in $(seq 1 60); do grep -q listening "$DATA/server.log" && grep -q listening "$DATA/gateways.log" && break; sleep 0.5; done
+for i in $(seq 1 60); do grep -q listening "$DATA/server.log" && grep -q listening "$DATA/gateways.log" && grep -q listening "$DATA/printer.log" && break; sleep 0.5; done
 cd tests/Trader.Tests/bin/Debug/net48
 export TRADER_SQL="127.0.0.1,$PORT" MONO_IOMAP=all LANG=en_IN.UTF-8
 xvfb-run -a -s "-screen 0 1366x768x24" mono xunit.console.exe Trader.Tests.dll -noappdomain -parallel none "$@"
