@@ -26,8 +26,7 @@ Partial Public Class frmFullPOS
         cboCopy.SelectedIndex = 0
         cboKOTCopy.SelectedIndex = 0
 
-        ' TaxType is given a value here only when GST is off.
-        If GST = False Then TaxType = "<NONE>"
+        If GST = False Then TaxType = "<NONE>" Else TaxType = "GST"
 
         bw.RunWorkerAsync()
         FillItemData(cboCostCenter, "SELECT [CostCenterId],[CostCenter] FROM [tblCostCenter] ORDER BY [CostCenterId]", True)
