@@ -100,7 +100,7 @@ Partial Public Class frmSales
             ' and taxable 100.
             grd.Cell(e, TaxAmt).Text = Math.Round((Val(grd.Cell(e, Amt).Text) * TP) / (100 + TP), GCurrencyRound).ToString("0.00")
             grd.Cell(e, txbl).Text = Math.Round((Val(grd.Cell(e, Amt).Text) - Val(grd.Cell(e, TaxAmt).Text)), GCurrencyRound).ToString("0.00")
-            grd.Cell(e, Ntxbl).Text = Math.Round(Val(grd.Cell(e, DisAmt).Text), GCurrencyRound).ToString("0.00")
+            grd.Cell(e, Ntxbl).Text = If(TP = 0, Math.Round(Val(grd.Cell(e, txbl).Text), GCurrencyRound), 0).ToString("0.00")
         End If
 
         If grd.Cell(e, taxInc).Text = "False" Then
@@ -111,7 +111,7 @@ Partial Public Class frmSales
             ' and taxable 100.
             grd.Cell(e, TaxAmt).Text = Math.Round((Val(grd.Cell(e, Amt).Text) * TP) / 100, GCurrencyRound).ToString("0.00")
             grd.Cell(e, txbl).Text = Math.Round(Val(grd.Cell(e, Amt).Text), GCurrencyRound).ToString("0.00")
-            grd.Cell(e, Ntxbl).Text = Math.Round(Val(grd.Cell(e, DisAmt).Text), GCurrencyRound).ToString("0.00")
+            grd.Cell(e, Ntxbl).Text = If(TP = 0, Math.Round(Val(grd.Cell(e, txbl).Text), GCurrencyRound), 0).ToString("0.00")
 
         End If
         grd.Cell(e, NetAmt).Text = Math.Round(Val(grd.Cell(e, txbl).Text) + Val(grd.Cell(e, TaxAmt).Text), GCurrencyRound, MidpointRounding.AwayFromZero).ToString("0.00")

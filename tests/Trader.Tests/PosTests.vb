@@ -52,8 +52,8 @@ Public Class PosTests
         Return Id
     End Function
 
-    ' Job 40: a cash bill of two touched items saves the bill, its lines, the stock and the
-    ' cash/sales pair.
+    ' Job 40: a cash bill of two touched items (5% GST on top) saves the bill with its tax, its
+    ' lines, the stock and the cash/sales and tax pairs.
     <Fact>
     Public Sub PosBillSavesSaleStockAndAccounts()
         TestApp.Login()
@@ -61,17 +61,20 @@ Public Class PosTests
         Dim f = OpenPos()
         f.ItemLoad(1)
         f.ItemLoad(2)
-        f.ItemLoad(1)
-        Assert.Equal(9.0, Val(f.lblTotal.Text))
+        f.ItemLoad(2)
+        Assert.Equal(12.6, Val(f.lblTotal.Text))
         Dim Id = SaveBill(f)
         f.Close()
-        Assert.Equal(9.0, CDbl(TestApp.Scalar("SELECT [BillAmt] FROM [tblSales] WHERE [InvId]=" & Id & " AND [VchType]='POS'")))
-        Assert.Equal(9.0, CDbl(TestApp.Scalar("SELECT [Cash] FROM [tblSales] WHERE [InvId]=" & Id)))
+        Assert.Equal(12.6, CDbl(TestApp.Scalar("SELECT [BillAmt] FROM [tblSales] WHERE [InvId]=" & Id & " AND [VchType]='POS' AND [TaxType]='GST'")))
+        Assert.Equal(0.6, CDbl(TestApp.Scalar("SELECT [TaxAmt] FROM [tblSales] WHERE [InvId]=" & Id)))
+        Assert.Equal(12.6, CDbl(TestApp.Scalar("SELECT [Cash] FROM [tblSales] WHERE [InvId]=" & Id)))
         Assert.True(CBool(TestApp.Scalar("SELECT [Processed] FROM [tblSales] WHERE [InvId]=" & Id)))
+        Assert.Equal(0.6, CDbl(TestApp.Scalar("SELECT SUM([TaxAmount]) FROM [tblSalesDetails] WHERE [InvId]=" & Id)))
         Assert.Equal(2, CInt(TestApp.Scalar("SELECT COUNT(*) FROM [tblSalesDetails] WHERE [InvId]=" & Id)))
-        Assert.Equal(Tea - 2, Stock(1))
-        Assert.Equal(9.0, CDbl(TestApp.Scalar("SELECT SUM([AmountD]) FROM [tblAccounts] WHERE [TrType]='POS' AND [VchId]=" & Id & " AND [DrLID]=3 AND [CrLID]=5")))
-        Assert.Equal(9.0, CDbl(TestApp.Scalar("SELECT SUM([AmountC]) FROM [tblAccounts] WHERE [TrType]='POS' AND [VchId]=" & Id & " AND [DrLID]=5 AND [CrLID]=3")))
+        Assert.Equal(Tea - 1, Stock(1))
+        Assert.Equal(12.0, CDbl(TestApp.Scalar("SELECT SUM([AmountD]) FROM [tblAccounts] WHERE [TrType]='POS' AND [VchId]=" & Id & " AND [DrLID]=3 AND [CrLID]=5")))
+        Assert.Equal(12.0, CDbl(TestApp.Scalar("SELECT SUM([AmountC]) FROM [tblAccounts] WHERE [TrType]='POS' AND [VchId]=" & Id & " AND [DrLID]=5 AND [CrLID]=3")))
+        Assert.Equal(0.6, CDbl(TestApp.Scalar("SELECT SUM([AmountC]) FROM [tblAccounts] WHERE [TrType]='POS' AND [VchId]=" & Id & " AND [DrLID]=22 AND [CrLID]=3")))
     End Sub
 
     ' Job 40: a bill with no items, or on no table, is refused.
@@ -99,17 +102,17 @@ Public Class PosTests
         f.ItemLoad(2)
         f.txtServiceChargePer.Text = "10"
         f.txtDisPer.Text = "5"
-        Assert.Equal(0.7, Val(f.txtServiceCharge.Text))
-        Assert.Equal(0.35, Val(f.txtDiscount.Text))
-        Assert.Equal(7.35, Val(f.lblTotal.Text))
+        Assert.Equal(0.74, Val(f.txtServiceCharge.Text))
+        Assert.Equal(0.37, Val(f.txtDiscount.Text))
+        Assert.Equal(7.72, Val(f.lblTotal.Text))
         mdlMain.GAutoRoundoff = True
         Try
             f.Summation()
         Finally
             mdlMain.GAutoRoundoff = False
         End Try
-        Assert.Equal(-0.35, Val(f.txtRoundOff.Text))
-        Assert.Equal(7.0, Val(f.lblTotal.Text))
+        Assert.Equal(0.28, Val(f.txtRoundOff.Text))
+        Assert.Equal(8.0, Val(f.lblTotal.Text))
         f.Close()
     End Sub
 
@@ -150,10 +153,10 @@ Public Class PosTests
         Next
         f.clbKOT.SetItemChecked(i, True)
         Assert.Equal(CStr(Order), f.grd.Cell(1, frmFullPOS.KOT).Text)
-        Assert.Equal(23.0, Val(f.lblTotal.Text))
+        Assert.Equal(24.15, Val(f.lblTotal.Text))
         Dim Id = SaveBill(f)
         f.Close()
-        Assert.Equal(23.0, CDbl(TestApp.Scalar("SELECT [BillAmt] FROM [tblSales] WHERE [InvId]=" & Id)))
+        Assert.Equal(24.15, CDbl(TestApp.Scalar("SELECT [BillAmt] FROM [tblSales] WHERE [InvId]=" & Id)))
         Assert.True(CBool(TestApp.Scalar("SELECT [Processed] FROM [tblOrder] WHERE [OrderId]=" & Order)))
     End Sub
 
@@ -192,7 +195,7 @@ Public Class PosTests
             If Val(c.grd.Cell(r, 1).Text) = Id Then c.grd.Cell(r, 2).SetFocus()
         Next
         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c.grd, {EventArgs.Empty})
-        c.txtCash.Text = "5"
+        c.txtCash.Text = "5.25"
         c.btnOK.PerformClick()
         c.Close()
         Assert.True(CBool(TestApp.Scalar("SELECT [Processed] FROM [tblSales] WHERE [InvId]=" & Id)))

@@ -15,20 +15,29 @@ Public Class SalesTests
         Return f
     End Function
 
-    ' Job 25: a cash sale totals its line with tax, saves the invoice, takes the stock out and
-    ' posts sales and tax.
+    ' Job 25: a cash sale totals its lines with tax, saves the invoice, takes the stock out and
+    ' posts sales and tax; a discounted taxed line is not non-taxable, a zero-rate line is.
     <Fact>
     Public Sub SaleSavesInvoiceStockAndAccounts()
         TestApp.Login()
         Dim Before As Double = Stock(4)
         Dim f = NewSale("Sales", 4, 2)
-        Assert.Equal(6.3, Val(f.lblTotal.Text))
+        f.grd.Cell(1, frmSales.DisPer).Text = "10"
+        f.Calculation(1)
+        f.grd.Cell(2, frmSales.ICo).SetFocus()
+        f.ItemLoad(1)
+        f.grd.Cell(2, frmSales.Qty).Text = 1
+        f.grd.Cell(2, frmSales.TPer).Text = "0"
+        f.Calculation(2)
+        Assert.Equal(7.67, Val(f.lblTotal.Text))
         Dim Id As Integer = New clsdbConnect("").GetMaxID("InvId", "tblSales")
         f.SaveToolStripButton.PerformClick()
         f.Close()
-        Assert.Equal(6.3, CDbl(TestApp.Scalar("SELECT [BillAmt] FROM [tblSales] WHERE [InvId]=" & Id & " AND [VchType]='Sales'")))
+        Assert.Equal(7.67, CDbl(TestApp.Scalar("SELECT [BillAmt] FROM [tblSales] WHERE [InvId]=" & Id & " AND [VchType]='Sales'")))
+        Assert.Equal(2.0, CDbl(TestApp.Scalar("SELECT [NonTaxableAmt] FROM [tblSales] WHERE [InvId]=" & Id)))
+        Assert.Equal(0.0, CDbl(TestApp.Scalar("SELECT [NonTaxable] FROM [tblSalesDetails] WHERE [InvId]=" & Id & " AND [ItemId]=4")))
         Assert.Equal(Before - 2, Stock(4))
-        Assert.Equal(0.3, Math.Round(CDbl(TestApp.Scalar("SELECT SUM([AmountC]) FROM [tblAccounts] WHERE [TrType]='Sales' AND [VchId]=" & Id & " AND [DrLID]=22")), 2))
+        Assert.Equal(0.27, Math.Round(CDbl(TestApp.Scalar("SELECT SUM([AmountC]) FROM [tblAccounts] WHERE [TrType]='Sales' AND [VchId]=" & Id & " AND [DrLID]=22")), 2))
     End Sub
 
     ' Job 25: the cash desk takes the tender and the sale keeps the cash and the balance.
