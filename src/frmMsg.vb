@@ -15,7 +15,7 @@ Public Class frmMsg
         ElseIf Not My.Computer.Network.IsAvailable Then
             MsgBox("Computer is not connected to the network")
             Exit Sub
-        ElseIf Not My.Computer.Network.Ping("www.google.com") Then
+        ElseIf Not My.Computer.Network.Ping(My.Settings.InternetHost) Then
             MsgBox("Internet is not available")
         End If
         If SendSMS(txtMobileNo.Text, txtSMS.Text) Then
@@ -35,7 +35,7 @@ Public Class frmMsg
         ElseIf Not My.Computer.Network.IsAvailable Then
             MsgBox("Computer is not connected to the network")
             Exit Sub
-        ElseIf Not My.Computer.Network.Ping("www.google.com") Then
+        ElseIf Not My.Computer.Network.Ping(My.Settings.InternetHost) Then
             MsgBox("Internet is not available")
         End If
         If SendMail(txtToAddess.Text, txtSubject.Text, txtMail.Text) Then

@@ -58,6 +58,13 @@ Namespace My
                 Return CType(Me("MailSSL"), Boolean)
             End Get
         End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("127.0.0.1")> _
+        Public ReadOnly Property InternetHost() As String
+            Get
+                Return CType(Me("InternetHost"), String)
+            End Get
+        End Property
     End Class
 End Namespace
 

@@ -254,24 +254,43 @@ Public Class UtilityTests
         k.Dispose()
     End Sub
 
-    ' Job 89: an SMS goes to the gateway with the number and the encoded text, and a mail to the
-    ' mail server with its subject and body; with no gateway the SMS reports the failure.
+    ' Job 89: from the message window an SMS goes to the gateway with the number and the encoded
+    ' text, and a mail to the mail server with its address, subject and body; with no number, or
+    ' no gateway, no SMS is sent.
     <Fact>
     Public Sub MessagesGoToTheGateways()
         TestApp.Login()
         Dim Folder As String = Environment.GetEnvironmentVariable("TRADER_GATEWAYS")
         Dim Tag As String = Stamp()
-        Assert.True(Msg.SendSMS("0501234567", "Hi & bye " & Tag))
-        Assert.Contains("GET /sms?to=0501234567&text=Hi%20%26%20bye%20" & Tag & " HTTP/1.1", File.ReadAllText(Path.Combine(Folder, "sms.log")))
         Dim OldAddress As String = mdlMain.GMailAddress, Old As String = Trader.My.Settings.SMSGateway
         mdlMain.GMailAddress = "shop@example.com"
+        Dim f As New frmMsg
+        f.Show()
         Try
-            Assert.True(Msg.SendMail("customer@example.com", "Bill " & Tag, "Thank you"))
-            Assert.Contains(Directory.GetFiles(Folder, "*.eml").Select(Function(f) File.ReadAllText(f)), Function(m) m.Contains("Subject: Bill " & Tag) AndAlso m.Contains("Thank you"))
+            f.tabMsg.SelectedTab = f.tabSMS
+            f.txtSMS.Text = "Hi & bye " & Tag
+            f.btnSendSMS.PerformClick()
+            Assert.Equal({"Enter Mobile No"}, TestApp.Messages)
+            f.txtMobileNo.Text = "0501234567"
+            f.btnSendSMS.PerformClick()
+            Assert.Equal({"Enter Mobile No", "SMS Sent"}, TestApp.Messages)
+            Assert.Contains("GET /sms?to=0501234567&text=Hi%20%26%20bye%20" & Tag & " HTTP/1.1", File.ReadAllText(Path.Combine(Folder, "sms.log")))
+            f.tabMsg.SelectedTab = f.tabMail
+            f.txtToAddess.Text = "customer@example.com"
+            f.txtSubject.Text = "Bill " & Tag
+            f.txtMail.Text = "Thank you"
+            f.btnMailSend.PerformClick()
+            Assert.Contains("Mail Sent", TestApp.Messages)
+            Assert.Contains(Directory.GetFiles(Folder, "*.eml").Select(Function(m) File.ReadAllText(m)), Function(m) m.Contains("customer@example.com") AndAlso m.Contains("Subject: Bill " & Tag) AndAlso m.Contains("Thank you"))
             Trader.My.Settings("SMSGateway") = "http://127.0.0.1:1/sms?to={0}&text={1}"
-            Assert.False(Msg.SendSMS("0501234567", "Hi"))
+            TestApp.Messages.Clear()
+            f.tabMsg.SelectedTab = f.tabSMS
+            f.txtSMS.Text = "Hi"
+            f.btnSendSMS.PerformClick()
             Assert.NotEmpty(TestApp.Messages)
+            Assert.DoesNotContain("SMS Sent", TestApp.Messages)
         Finally
+            f.Close()
             mdlMain.GMailAddress = OldAddress
             Trader.My.Settings("SMSGateway") = Old
         End Try
