@@ -45,9 +45,19 @@ Public Class AdminTests
         Dim g As New frmUserGroups
         g.Show()
         g.cboUserGroup.Text = Group
+        ' The grid shows a right's box: taking the tick off changes what is drawn.
+        Dim Shot = Function()
+                       Dim b As New Drawing.Bitmap(g.grd.Width, g.grd.Height)
+                       g.grd.DrawToBitmap(b, New Drawing.Rectangle(0, 0, b.Width, b.Height))
+                       Dim m As New IO.MemoryStream
+                       b.Save(m, Drawing.Imaging.ImageFormat.Bmp)
+                       Return Convert.ToBase64String(m.ToArray)
+                   End Function
+        Dim Ticked As String = Shot()
         For r As Integer = 1 To g.grd.Rows - 1
             If g.grd.Cell(r, 1).Text = "Sales" Then g.grd.Cell(r, 3).Text = "0"
         Next
+        Assert.NotEqual(Ticked, Shot())
         g.btnSave.PerformClick()
         g.Close()
         Dim u As New frmUser
