@@ -361,6 +361,7 @@ Public Class AdminTests
                          Dim Inside As Integer = PosBill(Item, New Date(2023, 5, 10)), Outside As Integer = PosBill(Item, New Date(2023, 5, 11))
                          ' No window sets an item's GST rates; the item gets 6% + 6% after its bills.
                          Call New clsdbConnect("").ExecuteQuery("UPDATE [tblItemMaster] SET [CGST]=6,[SGST]=6 WHERE [ItemID]=" & Item)
+                         Dim OutsideTax As Double = CDbl(TestApp.Scalar("SELECT [TaxAmount] FROM [tblSalesDetails] WHERE [InvId]=" & Outside))
                          Dim f = ControlPanel()
                          Assert.True(f.btnSetupTax.Visible)
                          f.btnSetupTax.PerformClick()
@@ -371,7 +372,7 @@ Public Class AdminTests
                          Assert.Equal(6.0, CDbl(TestApp.Scalar("SELECT [CGSTAmt] FROM [tblSales] WHERE [InvId]=" & Inside)))
                          Assert.Equal(12.0, CDbl(TestApp.Scalar("SELECT [TaxAmt] FROM [tblSales] WHERE [InvId]=" & Inside)))
                          Assert.Equal("GSTR1 B2CS", TestApp.Scalar("SELECT [BillType] FROM [tblSales] WHERE [InvId]=" & Inside))
-                         Assert.Equal(0.0, CDbl(TestApp.Scalar("SELECT [TaxAmount] FROM [tblSalesDetails] WHERE [InvId]=" & Outside)))
+                         Assert.Equal(OutsideTax, CDbl(TestApp.Scalar("SELECT [TaxAmount] FROM [tblSalesDetails] WHERE [InvId]=" & Outside)))
                          Assert.NotEqual("GSTR1 B2CS", TestApp.Scalar("SELECT [BillType] FROM [tblSales] WHERE [InvId]=" & Outside).ToString)
                      End Sub)
     End Sub
