@@ -10,6 +10,7 @@ Partial Public Class Grid
 
     Private mPrintRow As Integer
     Private mPrintPage As Integer
+    Private mPrinter As Boolean
 
     ''' <summary>Prints the grid on the default printer.</summary>
     Public Sub Print()
@@ -87,13 +88,14 @@ Partial Public Class Grid
         Dim m As Rectangle = e.MarginBounds
         Dim y As Single = m.Top
         mPrintPage += 1
+        mPrinter = TypeOf sender Is PrintDocument AndAlso Not DirectCast(sender, PrintDocument).PrintController.IsPreview
         For Each t As ReportTitle In mTitles.List
             If Not t.EveryPage AndAlso mPrintPage > 1 Then Continue For
             Dim f As Font = If(t.Font, CellFont)
             y += t.Gap
             Using sf As New StringFormat, br As New SolidBrush(t.Color)
                 sf.Alignment = If(t.Align = HorizontalAlignment.Center, StringAlignment.Center, If(t.Align = HorizontalAlignment.Right, StringAlignment.Far, StringAlignment.Near))
-                g.DrawString(t.Text, f, br, New RectangleF(m.Left, y, m.Width, f.GetHeight(g) + 2), sf)
+                DrawString(g, t.Text, f, br, New RectangleF(m.Left, y, m.Width, f.GetHeight(g) + 2), sf, mPrinter)
             End Using
             y += f.GetHeight(g) + 2
         Next
@@ -131,11 +133,23 @@ Partial Public Class Grid
             If d IsNot Nothing AndAlso (d.FontBold OrElse row = 0) Then cf = New Font(f, FontStyle.Bold)
             Dim text As String = GetText(row, c)
             If row > 0 AndAlso CellType(c) = CellTypeEnum.CheckBox Then text = If(IsChecked(text), "X", "")
-            DrawText(g, text, cf, Color.Black, rc, align)
+            DrawText(g, text, cf, Color.Black, rc, align, mPrinter)
             If cf IsNot f Then cf.Dispose()
             If d IsNot Nothing Then DrawBorders(g, rc, d.Borders)
             x += w
         Next
+    End Sub
+
+    ''' <summary>Draws text in a layout rectangle; on a printer (not a preview) in the page unit Point,
+    ''' with the rectangle turned from the printer's Display unit (1/100 inch) into points. With the
+    ''' unit Display, Mono's printer Graphics places text as if its coordinates were points but clips
+    ''' it where the lines go, so text in a cell-sized rectangle was clipped away.</summary>
+    Private Shared Sub DrawString(g As Graphics, text As String, f As Font, br As Brush, r As RectangleF, sf As StringFormat, printer As Boolean)
+        If Not printer Then g.DrawString(text, f, br, r, sf) : Return
+        Dim unit As GraphicsUnit = g.PageUnit
+        g.PageUnit = GraphicsUnit.Point
+        g.DrawString(text, f, br, New RectangleF(r.X * 0.72F, r.Y * 0.72F, r.Width * 0.72F, r.Height * 0.72F), sf)
+        g.PageUnit = unit
     End Sub
 
     ''' <summary>Writes the shown columns as an Excel spreadsheet (SpreadsheetML, which Excel and

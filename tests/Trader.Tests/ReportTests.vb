@@ -130,6 +130,41 @@ Public Class ReportTests
         Next
     End Sub
 
+    ' Jobs 71 and 94: the printed item-wise stock report carries its titles, captions, rows and
+    ' totals. It is printed through the printer's Graphics into a PostScript file, whose page's
+    ' strings are the text the page shows.
+    <Fact>
+    Public Sub PrintedStockReportCarriesItsText()
+        TestApp.Login()
+        Dim f As New frmStockReports
+        f.Show()
+        Dim Until As Date = Now.AddSeconds(10)
+        While (f.bw.IsBusy Or f.cboItem.Items.Count = 0) And Now < Until
+            Application.DoEvents()
+        End While
+        f.trvMain.SelectedNode = f.trvMain.Nodes(0).Nodes(1)
+        Dim r = Opened(Of frmReports)(Sub() f.btnShow.PerformClick())
+        f.Close()
+        Dim Ps As String = Path.GetTempFileName
+        TestApp.Answer = Sub(d)
+                             Dim Doc = DirectCast(d, PrintPreviewDialog).Document
+                             Doc.PrinterSettings.PrintToFile = True
+                             Doc.PrinterSettings.PrintFileName = Ps
+                             Doc.PrintController = New Drawing.Printing.StandardPrintController
+                             Doc.Print()
+                             d.Close()
+                         End Sub
+        r.PrintPreviewToolStripButton.PerformClick()
+        Dim Total As String = r.grd.Cell(r.grd.Rows - 2, ColOf(r.grd, "Balance")).Text
+        r.Close()
+        Dim Page As String = File.ReadAllText(Ps).Split({"%%Page:"}, 2, StringSplitOptions.None).Last
+        File.Delete(Ps)
+        Dim Shown As String = String.Concat(Text.RegularExpressions.Regex.Matches(Page, "\(([^)]*)\)").Cast(Of Text.RegularExpressions.Match).Select(Function(m) m.Groups(1).Value))
+        For Each s In {mdlMain.GCompanyName, "Stock Report - Item Wise", "Item Name", "SAMOSA", Total}
+            Assert.Contains(s, Shown)
+        Next
+    End Sub
+
     ' Job 63: the purchase day book lists the purchases of the day with their amounts.
     <Fact>
     Public Sub PurchaseReportListsTheDaysPurchases()
