@@ -23,6 +23,7 @@ Partial Class frmMain
     Friend WithEvents CustomerToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents AnalysisToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents EditWindowToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SearchWindowToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ReportsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents StockReportsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SalesRepToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem

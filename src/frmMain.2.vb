@@ -377,6 +377,12 @@ Partial Public Class frmMain
         frmEditWindow.Activate()
     End Sub
 
+    Private Sub SearchWindowToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SearchWindowToolStripMenuItem.Click
+        frmSearchWindow.MdiParent = Me
+        frmSearchWindow.Show()
+        frmSearchWindow.Activate()
+    End Sub
+
     Private Sub StockReportsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StockReportsToolStripMenuItem.Click, btnStockReport.Click
         frmStockReports.MdiParent = Me
         frmStockReports.Show()

@@ -92,6 +92,7 @@ Partial Class frmMain
         Me.EndOfYearToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.AnalysisToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.EditWindowToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.SearchWindowToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.StockHistoryToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.LogWindowToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ItemSearchToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -678,7 +679,7 @@ Partial Class frmMain
         '
         'AnalysisToolStripMenuItem
         '
-        Me.AnalysisToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.EditWindowToolStripMenuItem, Me.StockHistoryToolStripMenuItem, Me.LogWindowToolStripMenuItem, Me.ItemSearchToolStripMenuItem, Me.CustomerSearchToolStripMenuItem, Me.SupplierSearchToolStripMenuItem, Me.BatchCodeSearchToolStripMenuItem, Me.MigrationReportToolStripMenuItem, Me.PrinterCategoryToolStripMenuItem, Me.ToolStripSeparator8, Me.CloseAllFormsToolStripMenuItem})
+        Me.AnalysisToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.EditWindowToolStripMenuItem, Me.SearchWindowToolStripMenuItem, Me.StockHistoryToolStripMenuItem, Me.LogWindowToolStripMenuItem, Me.ItemSearchToolStripMenuItem, Me.CustomerSearchToolStripMenuItem, Me.SupplierSearchToolStripMenuItem, Me.BatchCodeSearchToolStripMenuItem, Me.MigrationReportToolStripMenuItem, Me.PrinterCategoryToolStripMenuItem, Me.ToolStripSeparator8, Me.CloseAllFormsToolStripMenuItem})
         Me.AnalysisToolStripMenuItem.Name = "AnalysisToolStripMenuItem"
         Me.AnalysisToolStripMenuItem.Size = New System.Drawing.Size(68, 20)
         Me.AnalysisToolStripMenuItem.Text = "Windows"
@@ -690,6 +691,12 @@ Partial Class frmMain
         Me.EditWindowToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.E), System.Windows.Forms.Keys)
         Me.EditWindowToolStripMenuItem.Size = New System.Drawing.Size(204, 22)
         Me.EditWindowToolStripMenuItem.Text = "Analysis Window"
+        '
+        'SearchWindowToolStripMenuItem
+        '
+        Me.SearchWindowToolStripMenuItem.Name = "SearchWindowToolStripMenuItem"
+        Me.SearchWindowToolStripMenuItem.Size = New System.Drawing.Size(204, 22)
+        Me.SearchWindowToolStripMenuItem.Text = "Search Window"
         '
         'StockHistoryToolStripMenuItem
         '

@@ -444,7 +444,7 @@ Public Class frmSearchWindow
                     If CheckPermission("Service", 3, True) = False Then Exit Sub
                     Dim VchNo As String = grd.Cell(grd.ActiveCell.Row, 2).Text
                     If obj.ExecuteQuery("DELETE FROM [tblService] WHERE [VchId]=" & Val(grd.Cell(grd.ActiveCell.Row, 1).Text)) = 0 Then IsRowAffected = True
-                    If obj.ExecuteQuery("DELETE FROM [tblService] WHERE [VchId]=" & Val(grd.Cell(grd.ActiveCell.Row, 1).Text)) = 0 Then IsRowAffected = True
+                    If obj.ExecuteQuery("DELETE FROM [tblServiceDetails] WHERE [VchId]=" & Val(grd.Cell(grd.ActiveCell.Row, 1).Text)) = 0 Then IsRowAffected = True
                     obj.Log("DELETE", "Service  VchNo: " & VchNo)
                     IsDeleted = True
                 Case Else

@@ -534,4 +534,43 @@ Public Class UtilityTests
         f.Close()
         Main.Hide()
     End Sub
+
+    ' Job 21: Windows > Search Window lists today's sales and service receipts and opens a service
+    ' receipt into frmService with its lines.
+    <Fact>
+    Public Sub SearchWindowOpensAServiceReceipt()
+        TestApp.Login()
+        Dim Sold As Integer = Sale(1, 1)
+        Dim Id As Integer = Db.GetMaxID("VchId", "tblService")
+        Dim f As New frmService
+        f.LoadWindow(False)
+        f.Show()
+        For Each r In {1, 2}
+            f.grd.Cell(r, frmService.ico).Text = "TEA"
+            f.grd.Cell(r, frmService.iNa).Text = "TEA"
+            f.grd.Cell(r, frmService.Amt).Text = CStr(r * 10)
+            f.grd.Rows += 1
+        Next
+        f.Sum()
+        f.SaveToolStripButton.PerformClick()
+        f.Close()
+        Dim Main = TestApp.Forms.frmMain
+        Main.Show()
+        Main.SearchWindowToolStripMenuItem.PerformClick()
+        Dim w = TestApp.Forms.frmSearchWindow
+        Dim Row = Function(Node As String, Key As Integer)
+                      w.trvMain.SelectedNode = w.trvMain.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Text = Node)
+                      Return Enumerable.Range(1, w.grd.Rows - 1).First(Function(i) w.grd.Cell(i, 1).Text = CStr(Key))
+                  End Function
+        Row("Sales", Sold)
+        w.grd.Cell(Row("Service Receipt", Id), 2).SetFocus()
+        w.OpenToolStripButton.PerformClick()
+        Dim g = Main.MdiChildren.OfType(Of frmService).Last
+        Assert.Empty(TestApp.Messages)
+        Assert.Equal("20", g.grd.Cell(2, frmService.Amt).Text)
+        Assert.Equal(31.5, Val(g.lblAmount.Text))
+        g.Close()
+        w.Close()
+        Main.Hide()
+    End Sub
 End Class
