@@ -99,15 +99,10 @@ Public Class ReportTests
         TestApp.Forms.frmReports.Close()
     End Sub
 
-    ' Job 62: the item-wise stock report counts a day's purchase and sale of the item and leaves
-    ' out the next day's sale.
-    <Fact>
-    Public Sub StockReportCountsTheDaysMovements()
-        TestApp.Login()
-        Dim D As Date = FyDay(6, 4)
+    ' Opens the stock report window on Item Wise once its worker has filled the item list.
+    Private Shared Function ItemWiseStockReport() As frmStockReports
         Dim f As New frmStockReports
         f.Show()
-        ' Its worker fills the item list.
         Dim Until As Date = Now.AddSeconds(10)
         While (f.bw.IsBusy Or f.cboItem.Items.Count = 0) And Now < Until
             Application.DoEvents()
@@ -115,6 +110,16 @@ Public Class ReportTests
         End While
         Application.DoEvents()
         f.trvMain.SelectedNode = f.trvMain.Nodes(0).Nodes(1)
+        Return f
+    End Function
+
+    ' Job 62: the item-wise stock report counts a day's purchase and sale of the item and leaves
+    ' out the next day's sale.
+    <Fact>
+    Public Sub StockReportCountsTheDaysMovements()
+        TestApp.Login()
+        Dim D As Date = FyDay(6, 4)
+        Dim f = ItemWiseStockReport()
         f.cboItem.SelectedIndex = f.cboItem.Items.Cast(Of KeyValuePair(Of String, String)).ToList.FindIndex(Function(p) p.Key = "2")
         f.dtpFrom.Value = D
         f.dtpTo.Value = D
@@ -136,13 +141,7 @@ Public Class ReportTests
     <Fact>
     Public Sub PrintedStockReportCarriesItsText()
         TestApp.Login()
-        Dim f As New frmStockReports
-        f.Show()
-        Dim Until As Date = Now.AddSeconds(10)
-        While (f.bw.IsBusy Or f.cboItem.Items.Count = 0) And Now < Until
-            Application.DoEvents()
-        End While
-        f.trvMain.SelectedNode = f.trvMain.Nodes(0).Nodes(1)
+        Dim f = ItemWiseStockReport()
         Dim r = Opened(Of frmReports)(Sub() f.btnShow.PerformClick())
         f.Close()
         Dim Ps As String = Path.GetTempFileName

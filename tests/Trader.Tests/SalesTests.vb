@@ -321,20 +321,28 @@ Public Class SalesTests
         Assert.True(Ink(Invoice(0)) > Ink(Blank(0)) + 100)
     End Sub
 
+    ' A new service receipt on screen with a TEA line of each amount, not yet saved.
+    Friend Shared Function NewServiceReceipt(ByVal ParamArray Amounts() As Double) As frmService
+        Dim f As New frmService
+        f.LoadWindow(False)
+        f.Show()
+        For r As Integer = 1 To Amounts.Length
+            f.grd.Cell(r, frmService.ico).Text = "TEA"
+            f.grd.Cell(r, frmService.iNa).Text = "TEA"
+            f.grd.Cell(r, frmService.Amt).Text = CStr(Amounts(r - 1))
+            f.grd.Rows += 1
+        Next
+        f.Sum()
+        Return f
+    End Function
+
     ' Job 39: a service receipt saves its lines with the service tax and posts sales and tax; it
     ' reopens with its lines.
     <Fact>
     Public Sub ServiceReceiptSavesPostsAndReopens()
         TestApp.Login()
         Dim Id As Integer = New clsdbConnect("").GetMaxID("VchId", "tblService")
-        Dim f As New frmService
-        f.LoadWindow(False)
-        f.Show()
-        f.grd.Cell(1, frmService.ico).Text = "TEA"
-        f.grd.Cell(1, frmService.iNa).Text = "TEA"
-        f.grd.Cell(1, frmService.Amt).Text = "100"
-        f.grd.Rows += 1
-        f.Sum()
+        Dim f = NewServiceReceipt(100)
         Assert.Equal(105.0, Val(f.lblAmount.Text))
         f.SaveToolStripButton.PerformClick()
         f.Close()

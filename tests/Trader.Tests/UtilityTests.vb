@@ -535,23 +535,14 @@ Public Class UtilityTests
         Main.Hide()
     End Sub
 
-    ' Job 21: Windows > Search Window lists today's sales and service receipts and opens a service
+    ' Job 99: Windows > Search Window lists today's sales and service receipts and opens a service
     ' receipt into frmService with its lines.
     <Fact>
     Public Sub SearchWindowOpensAServiceReceipt()
         TestApp.Login()
         Dim Sold As Integer = Sale(1, 1)
         Dim Id As Integer = Db.GetMaxID("VchId", "tblService")
-        Dim f As New frmService
-        f.LoadWindow(False)
-        f.Show()
-        For Each r In {1, 2}
-            f.grd.Cell(r, frmService.ico).Text = "TEA"
-            f.grd.Cell(r, frmService.iNa).Text = "TEA"
-            f.grd.Cell(r, frmService.Amt).Text = CStr(r * 10)
-            f.grd.Rows += 1
-        Next
-        f.Sum()
+        Dim f = SalesTests.NewServiceReceipt(10, 20)
         f.SaveToolStripButton.PerformClick()
         f.Close()
         Dim Main = TestApp.Forms.frmMain
