@@ -747,7 +747,7 @@ Partial Public Class Grid
         If d IsNot Nothing Then DrawBorders(g, rc, d.Borders)
     End Sub
 
-    Private Shared Sub DrawText(g As Graphics, text As String, f As Font, color As Color, rc As Rectangle, align As AlignmentEnum, Optional printer As Boolean = False)
+    Private Shared Sub DrawText(g As Graphics, text As String, f As Font, color As Color, rc As Rectangle, align As AlignmentEnum, Optional printer As Boolean = False, Optional scale As Single = 1)
         If text = "" Then Return
         Using sf As New StringFormat(StringFormatFlags.NoWrap), br As New SolidBrush(color)
             sf.Trimming = StringTrimming.EllipsisCharacter
@@ -761,7 +761,7 @@ Partial Public Class Grid
                 Case AlignmentEnum.BottomRight, AlignmentEnum.RightBottom : sf.LineAlignment = StringAlignment.Far
                 Case Else : sf.LineAlignment = StringAlignment.Center
             End Select
-            DrawString(g, text, f, br, New RectangleF(rc.X + 2, rc.Y + 1, rc.Width - 5, rc.Height - 2), sf, printer)
+            DrawString(g, text, f, br, New RectangleF(rc.X + 2, rc.Y + 1, rc.Width - 2 - 3 * scale, rc.Height - 2), sf, printer)
         End Using
     End Sub
 

@@ -95,9 +95,10 @@ Partial Public Class Grid
             y += t.Gap
             Using sf As New StringFormat, br As New SolidBrush(t.Color)
                 sf.Alignment = If(t.Align = HorizontalAlignment.Center, StringAlignment.Center, If(t.Align = HorizontalAlignment.Right, StringAlignment.Far, StringAlignment.Near))
-                DrawString(g, t.Text, f, br, New RectangleF(m.Left, y, m.Width, f.GetHeight(g) + 2), sf, mPrinter)
+                Dim th As Single = TextHeight(g, t.Text, f, m.Width, mPrinter) + 2
+                DrawString(g, t.Text, f, br, New RectangleF(m.Left, y, m.Width, th), sf, mPrinter)
+                y += th
             End Using
-            y += f.GetHeight(g) + 2
         Next
         If mTitles.List.Count > 0 Then y += 8
         Dim cols As List(Of Integer) = OutputCols()
@@ -106,7 +107,9 @@ Partial Public Class Grid
         Dim scale As Single = If(total > m.Width, CSng(m.Width / total), 1.0F)
         Dim x0 As Single = m.Left + If(mPageSetup.CenterHorizontally, (m.Width - total * scale) / 2, 0)
         Dim h As Single = mRowHeight * Math.Max(scale, 0.75F)
-        Using f As New Font(CellFont.FontFamily, CellFont.Size * Math.Max(scale, 0.75F), CellFont.Style)
+        ' The cells' font keeps to the columns as on the screen, where a column's pixel is 1/96 inch
+        ' and on paper 1/100.
+        Using f As New Font(CellFont.FontFamily, CellFont.Size * scale * 0.96F, CellFont.Style)
             If mPageSetup.PrintFixedRow OrElse mPrintPage = 1 Then
                 PrintRow(g, 0, cols, x0, y, h, scale, f)
                 y += h
@@ -130,27 +133,49 @@ Partial Public Class Grid
             Dim align As AlignmentEnum = If(row = 0, AlignmentEnum.CenterAlways, mCols(c).Alignment)
             If d IsNot Nothing AndAlso d.Alignment.HasValue Then align = d.Alignment.Value
             Dim cf As Font = f
-            If d IsNot Nothing AndAlso (d.FontBold OrElse row = 0) Then cf = New Font(f, FontStyle.Bold)
+            If d IsNot Nothing AndAlso d.FontBold Then cf = New Font(f, FontStyle.Bold)
             Dim text As String = GetText(row, c)
             If row > 0 AndAlso CellType(c) = CellTypeEnum.CheckBox Then text = If(IsChecked(text), "X", "")
-            DrawText(g, text, cf, Color.Black, rc, align, mPrinter)
+            DrawText(g, text, cf, Color.Black, rc, align, mPrinter, scale)
             If cf IsNot f Then cf.Dispose()
             If d IsNot Nothing Then DrawBorders(g, rc, d.Borders)
             x += w
         Next
     End Sub
 
-    ''' <summary>Draws text in a layout rectangle; on a printer (not a preview) in the page unit Point,
-    ''' with the rectangle turned from the printer's Display unit (1/100 inch) into points. With the
-    ''' unit Display, Mono's printer Graphics places text as if its coordinates were points but clips
-    ''' it where the lines go, so text in a cell-sized rectangle was clipped away.</summary>
+    ''' <summary>Draws text in a layout rectangle; on a printer (not a preview) through OnPaper.</summary>
     Private Shared Sub DrawString(g As Graphics, text As String, f As Font, br As Brush, r As RectangleF, sf As StringFormat, printer As Boolean)
         If Not printer Then g.DrawString(text, f, br, r, sf) : Return
-        Dim unit As GraphicsUnit = g.PageUnit
-        g.PageUnit = GraphicsUnit.Point
-        g.DrawString(text, f, br, New RectangleF(r.X * 0.72F, r.Y * 0.72F, r.Width * 0.72F, r.Height * 0.72F), sf)
-        g.PageUnit = unit
+        Dim state As Drawing2D.GraphicsState = g.Save()
+        Using pf As Font = OnPaper(g, f), nf As New StringFormat(sf)
+            Dim rc As New RectangleF(r.X * 7.2F, r.Y * 7.2F, r.Width * 7.2F, r.Height * 7.2F)
+            g.SetClip(RectangleF.FromLTRB(CSng(Math.Floor(rc.Left / 10) * 10), CSng(Math.Floor(rc.Top / 10) * 10), CSng(Math.Ceiling(rc.Right / 10) * 10), CSng(Math.Ceiling(rc.Bottom / 10) * 10)))
+            nf.FormatFlags = nf.FormatFlags Or StringFormatFlags.NoClip
+            g.DrawString(text, pf, br, rc, nf)
+        End Using
+        g.Restore(state)
     End Sub
+
+    ''' <summary>The height that text takes, wrapped at a width, as DrawString draws it.</summary>
+    Private Shared Function TextHeight(g As Graphics, text As String, f As Font, width As Single, printer As Boolean) As Single
+        If Not printer Then Return g.MeasureString(text, f, CInt(width)).Height
+        Dim state As Drawing2D.GraphicsState = g.Save()
+        Using pf As Font = OnPaper(g, f)
+            TextHeight = g.MeasureString(text, pf, CInt(width * 7.2F)).Height / 7.2F
+        End Using
+        g.Restore(state)
+    End Function
+
+    ''' <summary>Sets a printer's Graphics to tenths of a point, where the Display unit's 1/100 inch is
+    ''' 7.2, and gives the font to draw f in there. In the unit Display, Mono's printer Graphics places
+    ''' text as if its coordinates were points but clips it where the lines go; it draws a font of n
+    ''' points n × 96/72 units high, and lays text out at whole units, which in points spaces small
+    ''' letters unevenly.</summary>
+    Private Shared Function OnPaper(g As Graphics, f As Font) As Font
+        g.PageUnit = GraphicsUnit.Point
+        g.ScaleTransform(0.1F, 0.1F)
+        Return New Font(f.FontFamily, f.Size * 7.5F, f.Style)
+    End Function
 
     ''' <summary>Writes the shown columns as an Excel spreadsheet (SpreadsheetML, which Excel and
     ''' LibreOffice open); exportFixedRow includes the caption row, exportFixedCol column 0.</summary>

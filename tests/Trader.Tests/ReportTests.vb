@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Text.RegularExpressions
 
 Public Class ReportTests
     ' A day of the financial year in the given month. The tests use days up to the 12th other
@@ -136,8 +137,10 @@ Public Class ReportTests
     End Sub
 
     ' Jobs 71 and 94: the printed item-wise stock report carries its titles, captions, rows and
-    ' totals. It is printed through the printer's Graphics into a PostScript file, whose page's
-    ' strings are the text the page shows.
+    ' totals, each whole. It is printed through the printer's Graphics into a PostScript file, whose
+    ' page's strings are the text the page shows. Cairo, which writes the page, clips a text to the
+    ' rectangle it may fill (re W n) only where the text passes that rectangle: the only texts cut
+    ' are captions that are wider than their column on the screen too.
     <Fact>
     Public Sub PrintedStockReportCarriesItsText()
         TestApp.Login()
@@ -155,13 +158,19 @@ Public Class ReportTests
                          End Sub
         r.PrintPreviewToolStripButton.PerformClick()
         Dim Total As String = r.grd.Cell(r.grd.Rows - 2, ColOf(r.grd, "Balance")).Text
-        r.Close()
         Dim Page As String = File.ReadAllText(Ps).Split({"%%Page:"}, 2, StringSplitOptions.None).Last
         File.Delete(Ps)
-        Dim Shown As String = String.Concat(Text.RegularExpressions.Regex.Matches(Page, "\(([^)]*)\)").Cast(Of Text.RegularExpressions.Match).Select(Function(m) m.Groups(1).Value))
-        For Each s In {mdlMain.GCompanyName, "Stock Report - Item Wise", "Item Name", "SAMOSA", Total}
-            Assert.Contains(s, Shown)
+        Dim Shown = Function(s As String) String.Concat(Regex.Matches(s.Replace("\" & vbLf, ""), "\(([^)]*)\)").Cast(Of Match).Select(Function(m) m.Groups(1).Value))
+        For Each s In {mdlMain.GCompanyName, r.Text, "Item Name", "SAMOSA", Total}
+            Assert.Contains(s, Shown(Page))
         Next
+        Using g = r.grd.CreateGraphics
+            For Each Cut In Page.Split({"Q q"}, StringSplitOptions.None).Where(Function(p) p.Contains(" re W n")).Select(Shown)
+                Dim c As Integer = ColOf(r.grd, Cut)
+                Assert.True(c > 0 AndAlso g.MeasureString(Cut, r.grd.DefaultFont).Width > r.grd.Column(c).Width - 5, Cut & " is cut")
+            Next
+        End Using
+        r.Close()
     End Sub
 
     ' Job 63: the purchase day book lists the purchases of the day with their amounts.
