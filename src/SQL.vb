@@ -262,12 +262,13 @@ Friend NotInheritable Class SQL
     Private Shared ConnectionString As String = "Data Source=" & DataSource & ";Initial Catalog=" & DataBaseName & ";User ID=sa;Password=<password>"
     Public Shared Function Execute(ByVal Query As String, Optional ByVal ErrMsg As Boolean = True) As Integer
         Try
-            Dim cnn As New SqlConnection(ConnectionString)
-            Dim cmd As New SqlCommand(Query, cnn)
-            cmd.Connection.Open()
-            Dim RecordsAffected As Integer = cmd.ExecuteNonQuery
-            cmd.Connection.Close()
-            Return RecordsAffected
+            Using cnn As New SqlConnection(ConnectionString)
+                Dim cmd As New SqlCommand(Query, cnn)
+                cmd.Connection.Open()
+                Dim RecordsAffected As Integer = cmd.ExecuteNonQuery
+                cmd.Connection.Close()
+                Return RecordsAffected
+            End Using
         Catch ex As Exception
             If ErrMsg = True Then MsgBox(ex.Message, MsgBoxStyle.Critical)
             Return 0
@@ -277,17 +278,19 @@ Friend NotInheritable Class SQL
     Public Shared Function GetDataTable(ByVal Query As String) As DataTable
         Dim dt As New DataTable
         Try
-            Dim cnn As New SqlConnection(ConnectionString)
-            Dim cmd As New SqlCommand(Query, cnn)
-            cmd.CommandTimeout = 30
-            Dim da As New SqlDataAdapter
-            da.SelectCommand = cmd
-            cmd.Connection.Open()
-            Application.DoEvents()
-            da.Fill(dt)
-            cmd.Connection.Close()
-            Return dt
+            Using cnn As New SqlConnection(ConnectionString)
+                Dim cmd As New SqlCommand(Query, cnn)
+                cmd.CommandTimeout = 30
+                Dim da As New SqlDataAdapter
+                da.SelectCommand = cmd
+                cmd.Connection.Open()
+                Application.DoEvents()
+                da.Fill(dt)
+                cmd.Connection.Close()
+                Return dt
+            End Using
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
             Return dt
         End Try
     End Function
