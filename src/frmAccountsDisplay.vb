@@ -299,7 +299,7 @@ Public Class frmAccountsDisplay
                 grd.Rows = grd.Rows + 1
                 grd.Cell(grd.Rows - 1, 1).Text = dr("AccountGroup").ToString
                 grd.Cell(grd.Rows - 1, 5).Text = "GROUP"
-                Dim bal As Double
+                Dim bal As Double = 0
                 If Not String.IsNullOrEmpty(dr("Balance").ToString) Then
                     bal = Val(dr("Balance"))
                 End If
@@ -317,7 +317,7 @@ Public Class frmAccountsDisplay
                     For Each drDB In tblDB.Rows
                         grd.Rows = grd.Rows + 1
                         grd.Cell(grd.Rows - 1, 1).Text = ">" & drDB("LedgerName").ToString
-                        Dim Tbal As Double
+                        Dim Tbal As Double = 0
                         If Not String.IsNullOrEmpty(drDB("Balance").ToString) Then
                             Tbal = Val(drDB("Balance"))
 
@@ -784,7 +784,7 @@ Public Class frmAccountsDisplay
             grd.PageSetup.PrintGridLines = True
         End If
         grd.PageSetup.CenterHorizontally = True
-        Dim paperSize As New PaperSize("A4", 595, 842)
+        Dim paperSize As New PaperSize("A4", 827, 1169)
         grd.PageSetup.PaperSize = paperSize
 
     End Sub
@@ -1172,6 +1172,7 @@ Nxt:
                 grd.Cell(grd.Rows - 1, 7).Text = ""
             End If
         End If
+        tBal = BalDb - BalCr
         ' dtFrom tracks the date of the previous entry. Starting it at DateFrom means no closing
         ' row comes before entries dated DateFrom itself.
         Dim dtFrom As Date = DateFrom
@@ -1227,12 +1228,12 @@ Nxt:
             Else
                 If Not Val(dsBal.Tables(0).Rows(i)("Debit")) = 0 Then grd.Cell(grd.Rows - 1, 5).Text = Convert.ToDouble(dsBal.Tables(0).Rows(i)("Debit")).ToString("0.00")
             End If
-            BalDb = BalDb + Convert.ToDouble(dsBal.Tables(0).Rows(i)("Debit"))
+            If Not DBNull.Value.Equals(dsBal.Tables(0).Rows(i)("Debit")) Then BalDb = BalDb + Convert.ToDouble(dsBal.Tables(0).Rows(i)("Debit"))
             If DBNull.Value.Equals(dsBal.Tables(0).Rows(i)("Credit")) Then
             Else
                 If Not Val(dsBal.Tables(0).Rows(i)("Credit")) = 0 Then grd.Cell(grd.Rows - 1, 6).Text = Convert.ToDouble(dsBal.Tables(0).Rows(i)("Credit")).ToString("0.00")
             End If
-            BalCr = BalCr + Convert.ToDouble(dsBal.Tables(0).Rows(i)("Credit"))
+            If Not DBNull.Value.Equals(dsBal.Tables(0).Rows(i)("Credit")) Then BalCr = BalCr + Convert.ToDouble(dsBal.Tables(0).Rows(i)("Credit"))
             tBal = BalDb - BalCr
         Next
         ' This is the final closing row. With no entries in the range it repeats the opening

@@ -188,6 +188,12 @@ Public Class AccountsTests
         Assert.Equal("OTHER EXPENSE", f.grd.Cell(Mine(0), 2).Text)
         Assert.Equal("27.00", f.grd.Cell(Mine(0), 6).Text)
         Assert.DoesNotContain(Lines, Function(r) f.grd.Cell(r, 4).Text = NextNo)
+        ' A day with no entries closes on the opening position the Debit and Credit cells show.
+        f.dtpFrom.Value = D.AddDays(2)
+        f.dtpTo.Value = D.AddDays(2)
+        f.btnShow.PerformClick()
+        Dim Net As Double = Val(f.grd.Cell(f.grd.Rows - 1, 5).Text) - Val(f.grd.Cell(f.grd.Rows - 1, 6).Text)
+        Assert.Equal(Math.Abs(Net).ToString("0.00") & If(Net > 0, " Dr", " Cr"), f.grd.Cell(f.grd.Rows - 1, 7).Text)
         f.Close()
     End Sub
 
