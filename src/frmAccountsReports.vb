@@ -82,7 +82,7 @@ Public Class frmAccountsReports
                         ' 650 and Balance 350. Invoices with the most receipts come first.
                         RefQry = "SELECT [tblAccountsVoucherDetails].[InvNo],[tblAccountsVoucherDetails].[BillAmt],SUM([tblAccountsVoucherDetails].[Amount]) AS [Paid],([tblAccountsVoucherDetails].[BillAmt]-SUM([tblAccountsVoucherDetails].[Amount])) AS Balance  FROM [tblAccountsVoucher],[tblAccountsVoucherDetails] WHERE [tblAccountsVoucher].[VchId]=[tblAccountsVoucherDetails].[VchId] AND [tblAccountsVoucher].[VchType]='Receipt'" _
                         & " AND [tblAccountsVoucherDetails].[CrLID]=" & CType(cboCustomer.SelectedItem, ValueDescriptionPair).Value _
-                        & " AND [tblAccountsVoucher].[Vchdate] BETWEEN '" & dtpFrom.Value & "' AND '" & dtpTo.Value & "'" _
+                        & " AND [tblAccountsVoucher].[Vchdate] BETWEEN '" & FromDate & "' AND '" & ToDate & "'" _
                         & " AND [tblAccountsVoucherDetails].[InvNo]<>'' GROUP BY [tblAccountsVoucherDetails].[InvNo],[tblAccountsVoucherDetails].[BillAmt] ORDER BY COUNT([tblAccountsVoucher].[VchId]) DESC"
                         Title = "Accounts Report - " & "Bill Wise Customer [" & cboCustomer.Text & "] " & "From [" & dtpFrom.Text & "] " & "To [" & dtpTo.Text & "]"
                         frmAccDis.LoadBillWiseAccounts(RefQry, Title, "Customer")
@@ -113,7 +113,7 @@ Public Class frmAccountsReports
                         RefQry = "SELECT [tblAccountsVoucherDetails].[InvNo],[tblAccountsVoucherDetails].[BillAmt],SUM([tblAccountsVoucherDetails].[Amount]) AS [Paid],([tblAccountsVoucherDetails].[BillAmt]-SUM([tblAccountsVoucherDetails].[Amount])) AS Balance  " _
                         & "FROM [tblAccountsVoucher],[tblAccountsVoucherDetails] WHERE [tblAccountsVoucher].[VchId]=[tblAccountsVoucherDetails].[VchId] AND [tblAccountsVoucher].[VchType]='Payment'" _
                         & " AND [tblAccountsVoucherDetails].[DrLID]=" & CType(cboSupplier.SelectedItem, ValueDescriptionPair).Value _
-                        & " AND [tblAccountsVoucher].[Vchdate] BETWEEN '" & dtpFrom.Value & "' AND '" & dtpTo.Value & "'" _
+                        & " AND [tblAccountsVoucher].[Vchdate] BETWEEN '" & FromDate & "' AND '" & ToDate & "'" _
                         & " AND [tblAccountsVoucherDetails].[InvNo]<>''" _
                         & " GROUP BY [tblAccountsVoucherDetails].[InvNo],[tblAccountsVoucherDetails].[BillAmt] ORDER BY COUNT([tblAccountsVoucher].[VchId]) DESC"
                         Title = "Accounts Report - " & "Bill Wise Supplier [" & cboSupplier.Text & "] " & "From [" & dtpFrom.Text & "] " & "To [" & dtpTo.Text & "]"
@@ -287,6 +287,7 @@ Public Class frmAccountsReports
                 cboSupplier.Visible = False
                 cboGroup.Visible = False
                 lblGroup.Visible = False
+                lblWise.Visible = True
                 lblWise.Text = "SalesMan :"
         End Select
     End Sub
