@@ -15,6 +15,7 @@ Public Class frmApplicationSettings
         If Not CheckPermission("Application", AccessPermission.Modify, True) Then Exit Sub
 
         Dim strsubSetting, strsubValue As String
+        Try
 
 
         ' Only the settings on the tab that is selected when Save is pressed are written. The
@@ -381,13 +382,16 @@ Public Class frmApplicationSettings
 
             MsgBox("Settings Saved", MsgBoxStyle.Information)
         End If
+        Catch ex As Exception
+            ' SetSettings has already shown the error; the remaining settings are not saved.
+        End Try
 
     End Sub
 
     ''' <summary>
     ''' Each key is removed and then inserted again, so it ends up with one row holding the newest
     ''' value. The two statements run separately. If the DELETE succeeds and the INSERT fails, the
-    ''' key has no row, and the error is only shown in a message box.
+    ''' key has no row, and the error is shown in a message box and passed on to the caller.
     ''' </summary>
     Sub SetSettings(ByVal KeyName As String, ByVal KeyValue As String)
         Try
@@ -397,10 +401,12 @@ Public Class frmApplicationSettings
             ' In this form KeyName is always a literal from btnSave_Click. Only KeyValue holds
             ' free text, so only its single quotes are doubled. The row also records the name of
             ' the machine that saved it.
-            obj.ExecuteQuery("INSERT INTO [tblSettings]([ID],[KeyName],[KeyValue],[SystemName]) " & _
-                            "VALUES('" & intMaxRow & "','" & KeyName & "','" & Replace(KeyValue, "'", "''") & "','" & GetSystemName() & "')")
+            ' ExecuteQuery shows a database error itself and returns 0.
+            If obj.ExecuteQuery("INSERT INTO [tblSettings]([ID],[KeyName],[KeyValue],[SystemName]) " & _
+                            "VALUES('" & intMaxRow & "','" & KeyName & "','" & Replace(KeyValue, "'", "''") & "','" & GetSystemName() & "')") = 0 Then Throw New Exception("Setting " & KeyName & " not saved")
         Catch ex As Exception
             MsgBox(ex.Message)
+            Throw
         End Try
     End Sub
 
