@@ -342,8 +342,9 @@ Public Class frmBarCodeManager
                         End If
 
                         If replace = "<BCODE" Then
-                            ' This tag is not padded first, so lnOut must already be at least
-                            ' itagStart long, or Substring throws and nothing is printed.
+                            ' lnOut is padded to the tag's column, then cut to it, so the value
+                            ' starts at the column with no trailing space.
+                            lnOut = lnOut.PadRight(itagStart, " ")
                             lnOut = lnOut.Substring(0, itagStart)
                             lnOut = lnOut.Insert(itagStart, txtNewBatchCode.Text)
                         End If
@@ -355,6 +356,7 @@ Public Class frmBarCodeManager
                         End If
 
                         If replace = "<N" Then
+                            lnOut = lnOut.PadRight(itagStart, " ")
                             lnOut = lnOut.Substring(0, itagStart)
                             ' Val reads the leading number of the quantity, so text that does not
                             ' start with digits prints 0.
