@@ -1,5 +1,7 @@
 Public Class frmBatchSearch
     Dim NormalClosing As Boolean
+    Dim SearchPending As Boolean
+    Dim SubmitPending As Boolean
     Dim obj As New clsdbConnect("")
     Dim frmFPO As frmFullPOS
     Dim frmS As frmSales
@@ -137,13 +139,18 @@ Public Class frmBatchSearch
             End If
             Me.Activate()
             If e.KeyCode = Keys.Enter Then
-                ' Enter in the text box runs the search on this thread and takes the first row.
+                ' Enter in the text box runs the search on this thread, or waits for the running
+                ' one, and takes the first row.
                 If Me.ActiveControl.Name = txtItem.Name Then
-                    BatchSearch()
-                    dgv.DataSource = dt
-                    Application.DoEvents()
-                    If dgv.Rows.Count > 0 Then
-                        Submit(0)
+                    If bw.IsBusy Then
+                        SubmitPending = True
+                    Else
+                        BatchSearch()
+                        dgv.DataSource = dt
+                        Application.DoEvents()
+                        If dgv.Rows.Count > 0 Then
+                            Submit(0)
+                        End If
                     End If
                 Else
                     Try
@@ -257,7 +264,7 @@ Public Class frmBatchSearch
         Else
             Try
                 If bw.IsBusy Then
-
+                    SearchPending = True
                 Else
                     bw.RunWorkerAsync()
                 End If
@@ -275,6 +282,19 @@ Public Class frmBatchSearch
 
     Private Sub bw_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bw.RunWorkerCompleted
         Try
+            If SearchPending Then
+                SearchPending = False
+                bw.RunWorkerAsync()
+                Return
+            End If
+            If SubmitPending Then
+                SubmitPending = False
+                dgv.DataSource = dt
+                If dgv.Rows.Count > 0 Then
+                    Submit(0)
+                    Return
+                End If
+            End If
             ' An empty result keeps the previous list in the grid.
             If dt.Rows.Count > 0 Then
                 dgv.DataSource = dt
