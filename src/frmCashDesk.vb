@@ -78,6 +78,7 @@ Public Class frmCashDesk
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message)
+            Exit Sub
         End Try
         Me.Close()
     End Sub
@@ -209,7 +210,8 @@ Public Class frmCashDesk
             Try
                 ' A pending "." from btndot is placed before this digit. For example, "12", then
                 ' ".", then "5" gives 12.5. The keypad only ever types into the cash box.
-                .Text = CType(Val(.Text & btndot.Tag & Sender1.Text), String)
+                Dim s As String = .Text & btndot.Tag & Sender1.Text
+                .Text = If(s.Contains(".") AndAlso IsNumeric(s), s, CType(Val(s), String))
             Catch ex As Exception
             End Try
         End With

@@ -46,8 +46,13 @@ Public Class SalesTests
         TestApp.Login()
         mdlMain.GCashDesk = True
         Dim f = NewSale("Sales", 1, 1)
+        Dim Keyed As String = ""
         TestApp.Answer = Sub(d)
                              Dim c = DirectCast(d, frmCashDesk)
+                             ' The keypad keeps a zero typed after the point: 5 . 0 5 is 5.05.
+                             c.txtCash.Text = ""
+                             For Each b In {"btn5", "btndot", "btn0", "btn5"} : CType(TestApp.Ctl(c, b), Button).PerformClick() : Next
+                             Keyed = c.txtCash.Text
                              c.txtCash.Text = "5"
                              c.btnOK.PerformClick()
                          End Sub
@@ -57,6 +62,7 @@ Public Class SalesTests
         f.Close()
         Assert.Equal(5.0, CDbl(TestApp.Scalar("SELECT [Cash] FROM [tblSales] WHERE [InvId]=" & Id)))
         Assert.Equal(-2.9, Math.Round(CDbl(TestApp.Scalar("SELECT [Balance] FROM [tblSales] WHERE [InvId]=" & Id)), 2))
+        Assert.Equal(5.05, Val(Keyed))
     End Sub
 
     ' Job 27: a quotation moves no stock and posts nothing.
