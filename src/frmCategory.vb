@@ -10,6 +10,10 @@ Public Class frmCategory
         Try
             If EditMode Then
                 If CheckPermission("Category", Operation.EdtRec, True) = False Then Exit Sub
+                If obj.isExist("SELECT [Category] FROM [tblCategories] WHERE [Category] ='" & txtCategory.Text.Replace("'", "''") & "' AND [CategoryID]<>" & RefId) = True Then
+                    MsgBox("Category already Exist")
+                    Exit Sub
+                End If
             Else
                 If CheckPermission("Category", Operation.NewRec, True) = False Then Exit Sub
                 If obj.isExist("SELECT [Category] FROM [tblCategories] WHERE [Category] ='" & txtCategory.Text.Replace("'", "''") & "'") = True Then
