@@ -93,7 +93,10 @@ Public Class frmCloseBill
             Next
             ' MOP is always passed as "Mixed", so the debit goes to ledger 3, Set is 0 and any
             ' card or UPI share is split out to the bank.
-            VoucherInsert(vTag, InvNo, InvDate, "Mixed", TaxType, VchType, LedgerId, Party, TaxAmt, Total, OtherExpense <> 0, Narration, SMId)
+            If VoucherInsert(vTag, InvNo, InvDate, "Mixed", TaxType, VchType, LedgerId, Party, TaxAmt, Val(lblAmount.Text), OtherExpense <> 0, Narration, SMId) Then
+                MsgBox("Voucher could not be saved")
+                Exit Sub
+            End If
             ' Balance is the amount minus payments, so overpaid change is stored as a negative
             ' value. Setting Processed drops the bill from BillLoad's list.
             obj.ExecuteQuery("UPDATE [tblSales] SET [Cash] =" & Val(txtCash.Text) & ",[CardAmount] =" & Val(txtCardAmount.Text) & ",[Balance] =" & Val(lblBalance.Text) & ",[BankLedgerId]=" & CType(cboBank.SelectedItem, ValueDescriptionPair).Value & ",[BankLedger]='" & Replace(cboBank.Text, "'", "''") & "',[UPIAmount]=" & Val(txtUPIAmount.Text) & ",[PayMethod]='" & Replace(cboPaymentMethod.Text, "'", "''") & "',[MOP]='Mixed',[Processed]='True',[Discount]=" & Val(txtDiscount.Text) & ",[BillAmt]=" & Val(lblAmount.Text) & " WHERE [InvId] =" & vTag)
@@ -140,9 +143,15 @@ Public Class frmCloseBill
             ' Sales amount excludes tax and other expense, which get their own pairs below. For a
             ' mixed bill the card or UPI part is also taken out because it posts against the bank.
             ' Example: total 1180, tax 180, card 500 gives 500 here.
-            Dim Balance As Double = Total - TaxAmt - OtherExpense
+            Dim OtherExpenseAmt As Double = 0
+            If OtherExpense Then
+                For Each dr As DataRow In obj.GetDataTable("SELECT [OtherExpense] FROM [tblSales] WHERE [InvId] =" & InvId).Rows
+                    OtherExpenseAmt = Val(dr("OtherExpense").ToString)
+                Next
+            End If
+            Dim Balance As Double = Total - TaxAmt - OtherExpenseAmt
             If MOP = "Mixed" Then
-                Balance = Total - TaxAmt - OtherExpense - CardBalance
+                Balance = Total - TaxAmt - OtherExpenseAmt - CardBalance
             End If
             ' Read again before every insert, since each insert changes the table's highest id.
             Dim MaxAccountId As Integer = obj.GetMaxID("[AccountID]", "[tblAccounts]")
@@ -176,22 +185,22 @@ Public Class frmCloseBill
                 CrLedger = 22
                 If TaxAmt > 0 Then
                     MaxAccountId = obj.GetMaxID("[AccountID]", "[tblAccounts]")
-                    strSQL = ("INSERT INTO [tblAccounts] ([AccountID],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountD],[SalesManID],[Narration],[VchId],[Set]) VALUES(" & MaxAccountId & ",'" & InvNo & "','" & VchType & "','" & InvDate & "'," & DrLedger & ",'Cr'," & CrLedger & ",'" & ParticularsSales & "','" & Particulars1 & "'," & TaxAmt & "," & SMId & ",'" & Narration & "'," & InvId & "," & Temp & ")")
+                    strSQL = ("INSERT INTO [tblAccounts] ([AccountID],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountD],[SalesManID],[Narration],[VchId],[Set]) VALUES(" & MaxAccountId & ",'" & InvNo & "','" & VchType & "','" & InvDate & "'," & DrLedger & ",'Dr'," & CrLedger & ",'" & ParticularsSales & "','" & Particulars1 & "'," & TaxAmt & "," & SMId & ",'" & Narration & "'," & InvId & "," & Temp & ")")
                     If obj.ExecuteQuery(strSQL) = 0 Then flg = True
                     MaxAccountId = obj.GetMaxID("[AccountID]", "[tblAccounts]")
                     strSQL = ("INSERT INTO [tblAccounts] ([AccountID],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountC],[SalesManID],[Narration],[VchId],[Set]) VALUES(" & MaxAccountId & ",'" & InvNo & "','" & VchType & "','" & InvDate & "'," & CrLedger & ",'Cr'," & DrLedger & ",'" & ParticularsSales & "','" & Particulars & "'," & TaxAmt & "," & SMId & ",'" & Narration & "'," & InvId & ",1)")
                     If obj.ExecuteQuery(strSQL) = 0 Then flg = True
                 End If
             End If
-            If OtherExpense > 0 Then
+            If OtherExpenseAmt > 0 Then
                 CrLedger = 25
                 Particulars = "OTHER EXPENSE"
                 If MOP = "Cash" Or MOP = "Mixed" Then Particulars1 = Particulars Else Particulars1 = Party
                 MaxAccountId = obj.GetMaxID("[AccountID]", "[tblAccounts]")
-                strSQL = ("INSERT INTO [tblAccounts] ([AccountID],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountD],[SalesManID],[Narration],[VchId],[Set]) VALUES(" & MaxAccountId & ",'" & InvNo & "','" & VchType & "','" & InvDate & "'," & DrLedger & ",'Dr'," & CrLedger & ",'To Sales,Other Expense','" & Particulars1 & "'," & OtherExpense & "," & SMId & ",'" & Narration & "'," & InvId & "," & Temp & ")")
+                strSQL = ("INSERT INTO [tblAccounts] ([AccountID],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountD],[SalesManID],[Narration],[VchId],[Set]) VALUES(" & MaxAccountId & ",'" & InvNo & "','" & VchType & "','" & InvDate & "'," & DrLedger & ",'Dr'," & CrLedger & ",'To Sales,Other Expense','" & Particulars1 & "'," & OtherExpenseAmt & "," & SMId & ",'" & Narration & "'," & InvId & "," & Temp & ")")
                 If obj.ExecuteQuery(strSQL) = 0 Then flg = True
                 MaxAccountId = obj.GetMaxID("[AccountID]", "[tblAccounts]")
-                strSQL = ("INSERT INTO [tblAccounts] ([AccountID],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountC],[SalesManID],[Narration],[VchId],[Set]) VALUES(" & MaxAccountId & ",'" & InvNo & "','" & VchType & "','" & InvDate & "'," & CrLedger & ",'Cr'," & DrLedger & ",'To Sales,Other Expense','" & Particulars & "'," & OtherExpense & "," & SMId & ",'" & Narration & "'," & InvId & ",1)")
+                strSQL = ("INSERT INTO [tblAccounts] ([AccountID],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountC],[SalesManID],[Narration],[VchId],[Set]) VALUES(" & MaxAccountId & ",'" & InvNo & "','" & VchType & "','" & InvDate & "'," & CrLedger & ",'Cr'," & DrLedger & ",'To Sales,Other Expense','" & Particulars & "'," & OtherExpenseAmt & "," & SMId & ",'" & Narration & "'," & InvId & ",1)")
                 If obj.ExecuteQuery(strSQL) = 0 Then flg = True
             End If
             Return flg
@@ -273,15 +282,24 @@ Public Class frmCloseBill
     End Sub
     Private Sub txtDiscount_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtDiscount.TextChanged
         ' Discount is taken from the original bill amount; e.g. 1000 less 50 gives 950. The
-        ' balance is not recalculated here.
+        ' balance and the card or UPI remainder are recalculated here.
         lblAmount.Text = Val(lblBillAmt.Text) - Val(txtDiscount.Text)
+        txtCash_TextChanged(txtCash, e)
     End Sub
     Private Sub btn_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn1.Click, btn2.Click, btn3.Click, btn4.Click, btn5.Click, btn6.Click, btn7.Click, btn8.Click, btn9.Click, btn0.Click
         Dim txt As TextBox = ActiveCtrl
         Dim btn As Button = CType(sender, Button)
         ' A pending dot from btndot is inserted before the digit; e.g. "12", dot, "5" gives 12.5.
-        ' Val also drops leading zeros.
-        Try : txt.Text = Val(txt.Text & btndot.Tag & btn.Text) : Catch ex As Exception : End Try
+        ' Val drops leading zeros in whole numbers; decimals are kept as typed.
+        Try
+            Dim s As String = txt.Text & btndot.Tag & btn.Text
+            If IsNumeric(s) AndAlso s.Contains(".") Then
+                txt.Text = s
+            Else
+                txt.Text = Val(s)
+            End If
+        Catch ex As Exception
+        End Try
         btndot.Tag = ""
     End Sub
     Private Sub btnClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClear.Click

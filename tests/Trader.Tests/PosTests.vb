@@ -202,6 +202,30 @@ Public Class PosTests
         Assert.Equal(5.0, CDbl(TestApp.Scalar("SELECT SUM([AmountD]) FROM [tblAccounts] WHERE [TrType]='POS' AND [VchId]=" & Id & " AND [DrLID]=3 AND [CrLID]=5")))
     End Sub
 
+    ' Job 43: a discount given at Close Bill is what the accounts post, as the stored bill.
+    <Fact>
+    Public Sub PendingBillIsSettledWithDiscount()
+        TestApp.Login()
+        Dim f = OpenPos()
+        f.chkClosedBill.Checked = False
+        f.ItemLoad(2)
+        Dim Id = SaveBill(f)
+        f.chkClosedBill.Checked = True
+        f.Close()
+        Dim c As New frmCloseBill
+        c.Show()
+        For r As Integer = 1 To c.grd.Rows - 2
+            If Val(c.grd.Cell(r, 1).Text) = Id Then c.grd.Cell(r, 2).SetFocus()
+        Next
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c.grd, {EventArgs.Empty})
+        c.txtDiscount.Text = "1"
+        c.txtCash.Text = "10"
+        c.btnOK.PerformClick()
+        c.Close()
+        Dim Bill As Double = CDbl(TestApp.Scalar("SELECT [BillAmt] FROM [tblSales] WHERE [InvId]=" & Id))
+        Assert.Equal(Bill, CDbl(TestApp.Scalar("SELECT SUM([AmountD]) FROM [tblAccounts] WHERE [TrType]='POS' AND [VchId]=" & Id & " AND [DrLID]=3")), 2)
+    End Sub
+
     ' Job 44: the drawer button sends the drawer kick to the receipt printer.
     <Fact>
     Public Sub DrawerKickGoesToThePrinter()
