@@ -26,7 +26,7 @@ Public Class frmCounterManager
 
             ' Only tells whether a row for this calendar day exists. The columns read are never
             ' used.
-            qry = "SELECT [Day],[EOD],[OpCashAmt] FROM [tblEOD] WHERE [Day]='" & dtpDate.Value.Date & "'"
+            qry = "SELECT [Day],[EOD],[OpCashAmt] FROM [tblEOD] WHERE [Day]>='" & dtpDate.Value.Date & "' AND [Day]<'" & dtpDate.Value.Date.AddDays(1) & "'"
 
             dt = obj.GetDataTable(qry)
 
@@ -36,9 +36,9 @@ Public Class frmCounterManager
             Next
 
             If bFlag = True Then
-                ' Every tblEOD row whose Day equals this date is overwritten. Val turns empty or
+                ' Every tblEOD row whose Day falls on this date is overwritten. Val turns empty or
                 ' non-numeric text into 0.
-                qry = "UPDATE [tblEOD] SET [EOD] ='True',[OpCashAmt]=" & Val(txtOpCashAmt.Text) & ",[CashAmt]=" & Val(txtCashAmt.Text) & ",[CardAmt]=" & Val(txtCardAmt.Text) & ",[UPIAmt]=" & Val(txtUPIAmt.Text) & " WHERE [Day] ='" & dtpDate.Value.Date & "'"
+                qry = "UPDATE [tblEOD] SET [EOD] ='True',[OpCashAmt]=" & Val(txtOpCashAmt.Text) & ",[CashAmt]=" & Val(txtCashAmt.Text) & ",[CardAmt]=" & Val(txtCardAmt.Text) & ",[UPIAmt]=" & Val(txtUPIAmt.Text) & " WHERE [Day] >='" & dtpDate.Value.Date & "' AND [Day] <'" & dtpDate.Value.Date.AddDays(1) & "'"
                 obj.ExecuteQuery(qry)
             Else
                 Dim EID As Integer
@@ -298,6 +298,7 @@ Public Class frmCounterManager
             PrintPreviewDialog1.Document = printDoc
             PrintPreviewDialog1.ShowDialog()
             printDoc.Dispose()
+            PrintPreviewDialog1.Dispose()
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try
@@ -498,8 +499,8 @@ Public Class frmCounterManager
 
         y = 300
 
-        ' Length is computed from the item rows only, as in PreparePrintDocument1.
-        y = y + ((dsIS.Tables(0).Rows.Count * 20) + 60)
+        ' Length is computed from the item rows as in PreparePrintDocument1, plus 20 per FDS row.
+        y = y + ((dsIS.Tables(0).Rows.Count * 20) + 60) + (dsFDS.Tables(0).Rows.Count * 20)
 
         Dim custompaper As New PaperSize("Custom", 300, y)
 
@@ -535,6 +536,7 @@ Public Class frmCounterManager
         e.Graphics.DrawString("REPORTS ", font, blackBrush, p1)
         yPos += 50
 
+        font.Dispose()
         font = New Font("Arial", 9, FontStyle.Bold)
         Dim sCompany As String
         sCompany = GCompanyName & " [" & dtpDate.Value.ToString("dd-MMM-yyyy") & "]"
@@ -553,6 +555,7 @@ Public Class frmCounterManager
         e.Graphics.DrawString(sCompany, font, Brushes.Black, rectF1, sf)
         yPos += 50
 
+        font.Dispose()
         font = New Font("Arial", 10, FontStyle.Regular)
         p1 = New Point(50, yPos)
 
@@ -591,6 +594,9 @@ Public Class frmCounterManager
         yPos += 20
         p1 = New Point(50, yPos)
         e.Graphics.DrawString("===========================", font, blackBrush, p1)
+        font.Dispose()
+        myPen.Dispose()
+        blackBrush.Dispose()
 
     End Sub
 
@@ -614,6 +620,7 @@ Public Class frmCounterManager
         e.Graphics.DrawString("REPORTS ", font, blackBrush, p1)
         yPos += 50
 
+        font.Dispose()
         font = New Font("Helvetica", 9, FontStyle.Bold)
         p1 = New Point(10, yPos)
         Dim sCompany As String
@@ -631,6 +638,7 @@ Public Class frmCounterManager
         yPos += 20
 
 
+        font.Dispose()
         font = New Font("Helvetica", 8, FontStyle.Regular)
         p1 = New Point(5, yPos)
 
@@ -710,6 +718,9 @@ Public Class frmCounterManager
         yPos += 20
         p1 = New Point(5, yPos)
         e.Graphics.DrawString(" Total                                                      " & (CashAmt + CardAmt + UPIAmt).ToString("0.00"), font, blackBrush, p1)
+        font.Dispose()
+        myPen.Dispose()
+        blackBrush.Dispose()
 
 
     End Sub
@@ -734,6 +745,7 @@ Public Class frmCounterManager
         e.Graphics.DrawString("REPORTS ", font, blackBrush, p1)
         yPos += 50
 
+        font.Dispose()
         font = New Font("Arial", 9, FontStyle.Bold)
         p1 = New Point(10, yPos)
         Dim sCompany As String
@@ -750,6 +762,7 @@ Public Class frmCounterManager
 
         yPos += 20
 
+        font.Dispose()
         font = New Font("Helvetica", 10, FontStyle.Regular)
         p1 = New Point(5, yPos)
 
@@ -786,6 +799,9 @@ Public Class frmCounterManager
         yPos += 20
         p1 = New Point(5, yPos)
         e.Graphics.DrawString("==================================", font, blackBrush, p1)
+        font.Dispose()
+        myPen.Dispose()
+        blackBrush.Dispose()
 
     End Sub
 
@@ -809,6 +825,7 @@ Public Class frmCounterManager
         e.Graphics.DrawString("REPORTS ", font, blackBrush, p1)
         yPos += 50
 
+        font.Dispose()
         font = New Font("Helvetica", 9, FontStyle.Bold)
         p1 = New Point(10, yPos)
         Dim sCompany As String
@@ -826,6 +843,7 @@ Public Class frmCounterManager
         yPos += 20
 
 
+        font.Dispose()
         font = New Font("Helvetica", 8, FontStyle.Regular)
         p1 = New Point(5, yPos)
 
@@ -910,6 +928,9 @@ Public Class frmCounterManager
         yPos += 20
         p1 = New Point(5, yPos)
         e.Graphics.DrawString(" TOTAL                                                      " & FDSAmount.ToString("0.00"), font, blackBrush, p1)
+        font.Dispose()
+        myPen.Dispose()
+        blackBrush.Dispose()
 
 
     End Sub
@@ -965,21 +986,21 @@ Public Class frmCounterManager
 
         ' Each total below is filtered by counter, user and invoice time. A NULL sum leaves its
         ' box empty.
-        ds = obj.ExcuteSelectQuery("SELECT SUM([Cash]+[Balance]) AS [Cash PAID] FROM [tblSales] WHERE [CounterId] = " & CounterId & " AND [UserId] = " & UserId & " AND [InvDate] BETWEEN '" & OpenDate & "' AND '" & CloseDate & "'")
+        ds = obj.ExcuteSelectQuery("SELECT SUM([Cash]+[Balance]) AS [Cash PAID] FROM [tblSales] WHERE [CounterId] = " & CounterId & " AND [UserId] = " & UserId & " AND [Cancelled]='False' AND [InvDate] BETWEEN '" & OpenDate & "' AND '" & CloseDate & "'")
         For Each i In ds.Tables(0).Rows
             If Not IsDBNull(i("Cash PAID")) Then
                 txtCashAmt.Text = Val(i("Cash PAID")).ToString("0.00")
             End If
         Next
 
-        ds = obj.ExcuteSelectQuery("SELECT SUM([CardAmount]) AS [Card PAID] FROM [tblSales] WHERE [CounterId] = " & CounterId & " AND [UserId]=" & UserId & " AND [InvDate] BETWEEN '" & OpenDate & "' AND '" & CloseDate & "'")
+        ds = obj.ExcuteSelectQuery("SELECT SUM([CardAmount]) AS [Card PAID] FROM [tblSales] WHERE [CounterId] = " & CounterId & " AND [UserId]=" & UserId & " AND [Cancelled]='False' AND [InvDate] BETWEEN '" & OpenDate & "' AND '" & CloseDate & "'")
         For Each i In ds.Tables(0).Rows
             If Not IsDBNull(i("Card PAID")) Then
                 txtCardAmt.Text = Val(i("Card PAID")).ToString("0.00")
             End If
         Next
 
-        ds = obj.ExcuteSelectQuery("SELECT SUM([UPIAmount]) AS [UPI PAID] FROM [tblSales] WHERE [CounterId] = " & CounterId & " AND [UserId]= " & UserId & " AND [InvDate] BETWEEN '" & OpenDate & "' AND '" & CloseDate & "'")
+        ds = obj.ExcuteSelectQuery("SELECT SUM([UPIAmount]) AS [UPI PAID] FROM [tblSales] WHERE [CounterId] = " & CounterId & " AND [UserId]= " & UserId & " AND [Cancelled]='False' AND [InvDate] BETWEEN '" & OpenDate & "' AND '" & CloseDate & "'")
         For Each i In ds.Tables(0).Rows
             If Not IsDBNull(i("UPI PAID")) Then
                 txtUPIAmt.Text = Val(i("UPI PAID")).ToString("0.00")
@@ -1000,6 +1021,7 @@ Public Class frmCounterManager
         For Each i In ds.Tables(0).Rows
             lblPayments.Text = i("Balance").ToString
         Next
+        Sum()
     End Sub
 
     Private Sub frmEmployee_Resize(sender As Object, e As EventArgs) Handles MyBase.Resize

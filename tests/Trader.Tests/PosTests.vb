@@ -319,11 +319,15 @@ Public Class PosTests
         Dim f As New frmCounterManager
         f.LoadWindow(False)
         f.Show()
+        f.dtpClosingTime.Value = f.dtpClosingTime.Value.Date.AddHours(23)
         f.txtOpCashAmt.Text = Cash
+        f.btnSave.PerformClick()
         f.btnSave.PerformClick()
         f.Close()
         Assert.Contains("Updated", TestApp.Messages)
         Assert.True(New clsdbConnect("").isExist("SELECT [EID] FROM [tblEOD] WHERE [EOD]='True' AND [OpCashAmt]=" & Cash))
+        ' Saving again the same day updates that day-end instead of adding a second one.
+        Assert.Equal(1, CInt(TestApp.Scalar("SELECT COUNT(*) FROM [tblEOD] WHERE [OpCashAmt]=" & Cash)))
     End Sub
 
     ' Job 49: the item menu lists the sales items under their category with their price.
