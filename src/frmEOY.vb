@@ -228,7 +228,7 @@ Public Class frmEOY
                     For Each dr_one As DataRow In dscal.Tables(0).Rows
                         If IsDBNull(dr_one.Item("Balance")) = False Then
                             If Val(dr_one.Item("Balance")) <> 0 Then
-                                Dim ID As Integer = cn.GetMaxID("[StockHisId]", "[tblStockHistory]")
+                                Dim ID As Integer = cn.GetID("SELECT ISNULL(MAX([StockHisId]),0)+1 FROM [" & DestDB & "].[dbo].[tblStockHistory]")
                                 ' Opening rows are dated the day after the old year ends; an end
                                 ' of 31 March gives 1 April. RefId and ItemID both take the item
                                 ' ID, and a negative balance becomes a negative QtyIN.
@@ -253,7 +253,7 @@ Public Class frmEOY
                     For Each dr_one As DataRow In dscal.Tables(0).Rows
                         If IsDBNull(dr_one.Item("Balance")) = False Then
                             If Val(dr_one.Item("Balance")) <> 0 Then
-                                Dim ID As Integer = cn.GetMaxID("[StockHisId]", "[tblStockHistory]")
+                                Dim ID As Integer = cn.GetID("SELECT ISNULL(MAX([StockHisId]),0)+1 FROM [" & DestDB & "].[dbo].[tblStockHistory]")
                                 query = "INSERT INTO [" & DestDB & "].[dbo].[tblStockHistory]([StockHisId],[VchType],[VchDate],[RefId],[ItemID],[QtyIN],[PRate],[SRate],[CRate],[MRP]) VALUES(" & ID & ",'Opening'" & _
                                             ",'" & FyEndDate.Date.AddDays(1) & "'," & dr.Item("ItemID") & "," & dr.Item("ItemID") & "," & Val(dr_one.Item("Balance")) & _
                                             "," & Val(dr.Item("PRate")) & "," & Val(dr.Item("SRate")) & "," & Val(dr.Item("CRate")) & "," & Val(dr.Item("MRP")) & ")"
@@ -301,7 +301,7 @@ Public Class frmEOY
                                 Dim OpeningLedgerId As Integer = cn.GetID("SELECT [LedgerID] FROM [" & SourceDB & "].[dbo].[tblLedger] WHERE [LedgerName]='OPENING BALANCE'")
                                 DrLedgerId = LedgerId
                                 CrLedgerId = OpeningLedgerId
-                                Dim ID = cn.GetMaxID("[AccountID]", "[tblAccounts]")
+                                Dim ID = cn.GetID("SELECT ISNULL(MAX([AccountID]),0)+1 FROM [" & DestDB & "].[dbo].[tblAccounts]")
                                 ' Each balance is written as a pair with the same amount and date:
                                 ' debit on the ledger, credit on OPENING BALANCE. VchId holds the
                                 ' ledger ID and links the two rows.
@@ -313,7 +313,7 @@ Public Class frmEOY
 
                                 ' A fresh ID is read after the debit row is written. Reusing the
                                 ' first would give both rows the same AccountID.
-                                ID = cn.GetMaxID("[AccountID]", "[tblAccounts]")
+                                ID = cn.GetID("SELECT ISNULL(MAX([AccountID]),0)+1 FROM [" & DestDB & "].[dbo].[tblAccounts]")
                                 query = "INSERT INTO [" & DestDB & "].[dbo].[tblAccounts] ([AccountID],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[AmountC],[VchId],[Set],[SalesManID],[Narration]) " & _
                                         "VALUES(" & ID & ",'','OpeningBalance','" & FyEndDate.Date.AddDays(1) & "'," & _
                                         CrLedgerId & ",'Cr'," & DrLedgerId & ",'Opening Balance'," & _
@@ -376,7 +376,7 @@ Public Class frmEOY
 
         Catch ex As Exception
             pbar.Visible = False
-            Return True
+            Throw
         End Try
     End Function
     ''' <summary>
@@ -459,6 +459,9 @@ Public Class frmEOY
                 cn.ExecuteQuery(query)
             Next
 
+            query = "INSERT INTO [" & DestDB & "].[dbo].[tblJournal] SELECT *  FROM [tblJournal] WHERE [VchDate]>='" & SplitDate & "' ORDER BY [VchId]"
+            cn.ExecuteQuery(query)
+
             query = "SELECT [VchID]  FROM [tblJournal] WHERE [VchDate]>='" & SplitDate & "' ORDER BY [VchId]"
             dttable = cn.GetDataTable(query)
             For Each dr As DataRow In dttable.Rows
@@ -470,7 +473,9 @@ Public Class frmEOY
             cn.ExecuteQuery(query)
 
         Catch ex As Exception
-            Return True
+            btnApply.Enabled = True
+            btnClose.Enabled = True
+            Throw
         End Try
         btnApply.Enabled = True
         btnClose.Enabled = True
