@@ -9,17 +9,19 @@ Partial Public Class frmEditWindow
 	''' </summary>
 	Sub FillGrid()
 		'set the date range into variables
-		Dim frmDate, UpTo As Date
+		Dim dFrom, dUpTo As Date
 		' Taking only the date part drops whatever time the picker holds, so the range always
 		' starts at midnight of the From day.
-		frmDate = dtpFrom.Value.Date
-		UpTo = dtpTo.Value.Date
+		dFrom = dtpFrom.Value.Date
+		dUpTo = dtpTo.Value.Date
 		' Stretching UpTo to 23:59:59 keeps the whole To day inside BETWEEN. For example, To =
 		' 10th becomes 10th 23:59:59, so a voucher saved on the 10th at 18:30 is still listed.
 		' Without these lines only vouchers stamped exactly at midnight on the 10th would match.
-		UpTo = UpTo.AddHours(23)
-		UpTo = UpTo.AddMinutes(59)
-		UpTo = UpTo.AddSeconds(59)
+		dUpTo = dUpTo.AddHours(23)
+		dUpTo = dUpTo.AddMinutes(59)
+		dUpTo = dUpTo.AddSeconds(59)
+		Dim frmDate As String = dFrom.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture)
+		Dim UpTo As String = dUpTo.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture)
 		'add handler if error occurs
 		Try
 			'1st Select the current node from TreeView on Left and find the name, depending on the name fill the grid
