@@ -10,11 +10,15 @@ Public Class frmEmployee
             Dim Flg As Boolean
             If EditMode Then
                 If CheckPermission("SalesMan", 2, True) = False Then Exit Sub
+                If obj.isExist("SELECT [EmpCode] FROM [tblEmployeeMaster] WHERE [EmpCode] ='" & Replace(txtEmpCode.Text, "'", "''") & "' AND [EmpID] <> " & RefId) = True Then
+                    MsgBox("Salesman Code already Exist")
+                    Exit Sub
+                End If
             Else
                 If CheckPermission("SalesMan", 1, True) = False Then Exit Sub
 
 
-                ' Only a new record is checked for a taken code. Doubling quotes keeps the literal
+                ' A new record is checked for a taken code; an edit checks the other records. Doubling quotes keeps the literal
                 ' intact, e.g. O'NEIL becomes 'O''NEIL'.
                 If obj.isExist("SELECT [EmpCode] FROM [tblEmployeeMaster] WHERE [EmpCode] ='" & Replace(txtEmpCode.Text, "'", "''") & "'") = True Then
                     MsgBox("Salesman Code already Exist")
