@@ -50,7 +50,7 @@ Partial Public Class frmFullPOS
             ' NetPrice of 1000.
             Dim NetPrice As Double = Val(lblTotal.Text) - Val(lblTaxAmt.Text) - Val(txtOtherExpense.Text)
             If cboMOP.Text = "Mixed" Then
-                NetPrice = Val(lblTotal.Text) - Val(lblTaxAmt.Text) - Val(txtOtherExpense.Text) - Val(lblCardAmount.Text) - CardAmount
+                NetPrice = Val(lblTotal.Text) - Val(lblTaxAmt.Text) - Val(txtOtherExpense.Text) - CardAmount
             End If
             ' Each posting is a Dr line followed by a Cr line for the same amount, using
             ' consecutive AccountIDs. A bill with GST and other expense but no card part gives six
@@ -91,7 +91,7 @@ Partial Public Class frmFullPOS
                         strPrtcls1 = Replace(cboParty.Text, "'", "''")
                     End If
                     SaleID = KOT
-                    strSQ = "INSERT INTO [tblAccounts] ([AccountID],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountD],[SalesManID],[Narration],[VchId],[Set]) VALUES(" & AccId & ",'" & InvNo & "','" & "POS" & "','" & dtpDate.Value.Date & "'," & PartyID & ",'" & "Cr" & "'," & SaleID & ",'" & Narr & "','" & strPrtcls1 & "'," & Val(lblTaxAmt.Text) & "," & CType(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & Narration & "'," & ID & "," & VchType & ")"
+                    strSQ = "INSERT INTO [tblAccounts] ([AccountID],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountD],[SalesManID],[Narration],[VchId],[Set]) VALUES(" & AccId & ",'" & InvNo & "','" & "POS" & "','" & dtpDate.Value.Date & "'," & PartyID & ",'" & "Dr" & "'," & SaleID & ",'" & Narr & "','" & strPrtcls1 & "'," & Val(lblTaxAmt.Text) & "," & CType(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & Narration & "'," & ID & "," & VchType & ")"
                     strSql = strSql & strSQ & vbNewLine
                     AccId = AccId + 1
 

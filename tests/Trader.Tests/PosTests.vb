@@ -75,6 +75,31 @@ Public Class PosTests
         Assert.Equal(12.0, CDbl(TestApp.Scalar("SELECT SUM([AmountD]) FROM [tblAccounts] WHERE [TrType]='POS' AND [VchId]=" & Id & " AND [DrLID]=3 AND [CrLID]=5")))
         Assert.Equal(12.0, CDbl(TestApp.Scalar("SELECT SUM([AmountC]) FROM [tblAccounts] WHERE [TrType]='POS' AND [VchId]=" & Id & " AND [DrLID]=5 AND [CrLID]=3")))
         Assert.Equal(0.6, CDbl(TestApp.Scalar("SELECT SUM([AmountC]) FROM [tblAccounts] WHERE [TrType]='POS' AND [VchId]=" & Id & " AND [DrLID]=22 AND [CrLID]=3")))
+        Assert.Equal("Dr", TestApp.Scalar("SELECT [DrCr] FROM [tblAccounts] WHERE [TrType]='POS' AND [VchId]=" & Id & " AND [DrLID]=3 AND [CrLID]=22"))
+    End Sub
+
+    ' Job 40: a Mixed bill paid 7.60 cash and 5.00 card posts 7.00 of the sales to cash and 5.00
+    ' to the bank, so the sales credits still make the 12.00 net.
+    <Fact>
+    Public Sub MixedPosBillPostsCashAndCardParts()
+        TestApp.Login()
+        Dim f = OpenPos()
+        f.ItemLoad(1)
+        f.ItemLoad(2)
+        f.ItemLoad(2)
+        f.cboMOP.Text = "Mixed"
+        ' The cash desk opens first; a first POS bill's number prompt may follow.
+        TestApp.Answer = Sub(d)
+                             DirectCast(d, frmCashDesk).txtCash.Text = "7.6"
+                             TestApp.Answer = Sub(n) n.Close()
+                             DirectCast(d, frmCashDesk).btnOK.PerformClick()
+                         End Sub
+        Dim Id As Integer = New clsdbConnect("").GetMaxID("InvId", "tblSales")
+        f.btnSave1.PerformClick()
+        TestApp.Answer = Nothing
+        f.Close()
+        Assert.Equal(7.0, CDbl(TestApp.Scalar("SELECT SUM([AmountD]) FROM [tblAccounts] WHERE [TrType]='POS' AND [VchId]=" & Id & " AND [DrLID]=3 AND [CrLID]=5")))
+        Assert.Equal(12.0, CDbl(TestApp.Scalar("SELECT SUM([AmountC]) FROM [tblAccounts] WHERE [TrType]='POS' AND [VchId]=" & Id & " AND [DrLID]=5")))
     End Sub
 
     ' Job 40: a bill with no items, or on no table, is refused.
