@@ -53,6 +53,7 @@ Partial Public Class frmFullPOS
   Private Sub btnChange_Click(sender As Object, e As EventArgs) Handles btnChange.Click
     ' Table name quotes are doubled for SQL. The ids go in as the selected pair values. The table
     ' view is refreshed only when ExecuteQuery returns a nonzero result.
+    If cboTable.SelectedItem Is Nothing OrElse cboKOT.SelectedItem Is Nothing Then Exit Sub
     If obj.ExecuteQuery("UPDATE [tblOrder] SET [TableId]=" & DirectCast(cboTable.SelectedItem, ValueDescriptionPair).Value & ",[Table]='" & cboTable.Text.Replace("'", "''") & "' WHERE [OrderId]=" & DirectCast(cboKOT.SelectedItem, ValueDescriptionPair).Value & "") <> 0 Then
       MsgBox("Table Changed")
       TableOccupancy()
@@ -73,6 +74,7 @@ Partial Public Class frmFullPOS
       cboKOT.Text = "<NONE>"
       cboKOT.Items.RemoveAt(Index)
     Catch ex As Exception
+      MsgBox(ex.Message, vbInformation)
     End Try
   End Sub
 
@@ -330,10 +332,12 @@ Partial Public Class frmFullPOS
     ' This handler runs on the worker thread, and AccessControl sends itself back to the UI thread
     ' through Invoke.
     AccessControl()
-    For Each strPrinter As String In PrinterSettings.InstalledPrinters
-      cboPrinter.Items.Add(strPrinter)
-      cboKOTPrinter.Items.Add(strPrinter)
-    Next
+    Me.Invoke(New MethodInvoker(Sub()
+                                  For Each strPrinter As String In PrinterSettings.InstalledPrinters
+                                    cboPrinter.Items.Add(strPrinter)
+                                    cboKOTPrinter.Items.Add(strPrinter)
+                                  Next
+                                End Sub))
   End Sub
 
   Private Sub AccessControl()
@@ -386,8 +390,8 @@ Partial Public Class frmFullPOS
 
   Private Sub bw_RunWorkerCompleted(sender As Object, e As RunWorkerCompletedEventArgs) Handles bw.RunWorkerCompleted
     Try
-      ' e.Error is Nothing after a clean run. The resulting exception is caught and ignored.
-      Dim Msg As String = e.Error.Message
+      ' e.Error is Nothing after a clean run. Otherwise its message is shown.
+      If e.Error IsNot Nothing Then MsgBox(e.Error.Message, vbInformation)
     Catch ex As Exception
     End Try
   End Sub
