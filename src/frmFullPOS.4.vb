@@ -195,6 +195,11 @@ Partial Public Class frmFullPOS
     End Sub
 
     Private Sub btn_Click(sender As Object, e As EventArgs)
+        For i As Integer = flpItem.Controls.Count - 1 To 0 Step -1
+            Dim old As Control = flpItem.Controls(i)
+            If old.BackgroundImage IsNot Nothing Then old.BackgroundImage.Dispose()
+            old.Dispose()
+        Next
         flpItem.Controls.Clear()
         Dim btn As Button
         btn = CType(sender, Button)
@@ -258,8 +263,7 @@ Partial Public Class frmFullPOS
         End Try
         ' Tables are gathered into txtTableList only when GPOSKOT is off.
         If Not GPOSKOT Then
-            txtTableList.Text = txtTableList.Text.Replace(cboTable.Text, "")
-            txtTableList.Text = txtTableList.Text.Replace("," & cboTable.Text, "")
+            txtTableList.Text = String.Join(",", Array.FindAll(txtTableList.Text.Split(","c), Function(s) s <> cboTable.Text AndAlso s <> ""))
             ' An empty list takes the table name alone; otherwise the name is joined with a comma.
             ' For example, clicking "T1" then "T2" gives "T1,T2".
             If txtTableList.Text.Trim = "" Then
