@@ -155,7 +155,7 @@ Partial Public Class frmFullPOS
             End If
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
 
@@ -171,7 +171,7 @@ Partial Public Class frmFullPOS
             Next
             ItemLoad(ItemID)
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
 
@@ -292,7 +292,7 @@ Partial Public Class frmFullPOS
             grd.Cell(grd.ActiveCell.Row, 4).Text = DisplayMember
             ItemLoad(ItemID)
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
 
@@ -370,8 +370,12 @@ Partial Public Class frmFullPOS
 
     Sub CalculateRevDis(ByVal e As Integer)
         ' Derives the percent back from the amount: 25 on a gross of 250 gives 10.00. A gross of 0
-        ' makes the Double division give a non-numeric text. The row is not recalculated here.
-        grd.Cell(e, DisPer).Text = Math.Round(Val(grd.Cell(e, DisAmt).Text) * 100 / Val(grd.Cell(e, groAmt).Text), GCurrencyRound).ToString("0.00")
+        ' gives a percent of 0.00. The row is not recalculated here.
+        If Val(grd.Cell(e, groAmt).Text) <> 0 Then
+            grd.Cell(e, DisPer).Text = Math.Round(Val(grd.Cell(e, DisAmt).Text) * 100 / Val(grd.Cell(e, groAmt).Text), GCurrencyRound).ToString("0.00")
+        Else
+            grd.Cell(e, DisPer).Text = "0.00"
+        End If
     End Sub
 
 #End Region
