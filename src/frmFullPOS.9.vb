@@ -1,6 +1,9 @@
 Partial Public Class frmFullPOS
     Inherits System.Windows.Forms.Form
 
+    Private mWidthsGrown As Boolean
+    Private mFloorShifted As Boolean
+
 
     ''' <summary>
     ''' Only records the mode flags for later use; nothing is loaded or shown here.
@@ -176,7 +179,8 @@ Partial Public Class frmFullPOS
         Me.Size = New Size(My.Computer.Screen.Bounds.Width, My.Computer.Screen.Bounds.Height)
         Me.Location = New Point(My.Computer.Screen.Bounds.Left, My.Computer.Screen.Bounds.Top)
 
-        If My.Computer.Screen.Bounds.Width > 1024 Then
+        If My.Computer.Screen.Bounds.Width > 1024 AndAlso Not mWidthsGrown Then
+            mWidthsGrown = True
             grd.Width = grd.Width + CRat
             grdKOT.Width = grdKOT.Width + CRat
             txtBatchCode.Width = txtBatchCode.Width + CRat
@@ -266,7 +270,8 @@ Partial Public Class frmFullPOS
         txtNarration.Location = New Point(txtNarration.Location.X, Me.Height - 34)
         txtNOP.Location = New Point(txtNOP.Location.X, Me.Height - 34)
         lblNOP.Location = New Point(lblNOP.Location.X, Me.Height - 50)
-        If GFloor Then
+        If GFloor AndAlso Not mFloorShifted Then
+            mFloorShifted = True
             ' These are shifts relative to the current positions, not absolute placements.
             flpCategory.Location = New Point(flpCategory.Location.X, flpCategory.Location.Y + 5)
             flpCategory.Size = New Size(flpCategory.Size.Width, flpCategory.Size.Height - 5)
