@@ -95,7 +95,10 @@ Public Class frmItem
                 End If
             End If
             If EditMode = True Then
-
+                If obj.isExist("SELECT [ItemCode] FROM [tblItemMaster] WHERE [ItemCode] ='" & SqlText(txtItemCode.Text) & "' AND [ItemID] <> " & RefId) Then
+                    MsgBox("ItemCode already Exist")
+                    Exit Sub
+                End If
             Else
                 If obj.isExist("SELECT [ItemCode] FROM [tblItemMaster] WHERE [ItemCode] ='" & SqlText(txtItemCode.Text) & "'") Then
                     MsgBox("ItemCode already Exist")
@@ -124,6 +127,7 @@ Public Class frmItem
                     cboMnf.Text = Mnf.ToUpper
                 End If
             End If
+            If cboCategory.SelectedItem Is Nothing Then cboCategory.SelectedIndex = cboCategory.FindStringExact(cboCategory.Text)
             If EditMode = True Then
                 Query = "UPDATE [tblItemMaster] SET [ItemCode] = N'" & SqlText(txtItemCode.Text) & "',[ItemName] =N'" & SqlText(txtItemName.Text) & _
                                                    "',[CategoryID] = " & CType(cboCategory.SelectedItem, ValueDescriptionPair).Value & ",[Category]='" & _
@@ -152,6 +156,7 @@ Public Class frmItem
             Dim isSaveFailed As Boolean
             If obj.ExecuteQuery(Query) = False Then
                 isSaveFailed = True
+                Exit Sub
             End If
             Dim ItemId As Integer = obj.getItemID(txtItemCode.Text)
             If EditMode Then
@@ -382,7 +387,11 @@ Public Class frmItem
         d.Filter = "Image Files (*.jpg)|*.jpg"
         If d.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
             txtImagePath.Text = d.FileName
-            pbItemImage.BackgroundImage = System.Drawing.Image.FromFile(txtImagePath.Text)
+            Dim OldImage As System.Drawing.Image = pbItemImage.BackgroundImage
+            Using img As System.Drawing.Image = System.Drawing.Image.FromFile(txtImagePath.Text)
+                pbItemImage.BackgroundImage = New System.Drawing.Bitmap(img)
+            End Using
+            If OldImage IsNot Nothing Then OldImage.Dispose()
         End If
     End Sub
 
