@@ -1,6 +1,7 @@
 Public Class frmItemSearch
     Dim NormalClosing As Boolean
     Dim isQtyFocus As Boolean
+    Dim SearchPending As Boolean
     Dim obj As New clsdbConnect("")
     Dim frmPO As frmFullPOS
     Dim frmS As frmSales
@@ -270,6 +271,7 @@ Public Class frmItemSearch
         ' Arrow and Tab keys only move around, so they don't re-run the query.
         If e.KeyCode = Keys.Down Or e.KeyCode = Keys.Up Or e.KeyCode = Keys.Left Or e.KeyCode = Keys.Right Or e.KeyCode = Keys.Tab Then Exit Sub
         Try
+            If bw.IsBusy Then SearchPending = True : Exit Sub
             bw.RunWorkerAsync()
         Catch ex As Exception
 
@@ -282,7 +284,11 @@ Public Class frmItemSearch
 
     Private Sub bw_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bw.RunWorkerCompleted
         Try
-            dgv.DataSource = dt
+            If e.Error IsNot Nothing Then
+                MsgBox(e.Error.Message, MsgBoxStyle.Exclamation)
+            Else
+                dgv.DataSource = dt
+            End If
                       
             txtItem.Focus()
             txtItem.SelectionStart = txtItem.Text.Length
@@ -292,6 +298,7 @@ Public Class frmItemSearch
 
         End Try
         Me.Activate()
+        If SearchPending Then SearchPending = False : bw.RunWorkerAsync()
     End Sub
 
 End Class
