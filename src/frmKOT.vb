@@ -293,6 +293,7 @@ Public Class frmKOT
             Dim Sql As String
             Dim ID, VchID As Integer
             Dim bRes As Boolean
+            strSql = ""
             If EditMode = True Then
                 ID = RefId
                 Sql = "UPDATE [tblOrder] SET [OrderDate] ='" & dtpDate.Value.Date & "',[LedgerId] =" & LedgerId & ",[Party] ='" & Party & "',[TableId]=" & CType(cboTable.SelectedItem, ValueDescriptionPair).Value & ",[Table]='" & cboTable.Text.Replace("'", "''") & "',[Qty]=" & Val(lblQty.Text) & ",[Amount] =" & Val(lblAmount.Text) & ",[Total] =" & Val(lblTotal.Text) & ",[Waiter] ='" & cboWaiter.Text.Replace("'", "''") & "',[WaiterId] =" & CType(cboWaiter.SelectedItem, ValueDescriptionPair).Value & ",[Narration] ='" & txtNarration.Text.Replace("'", "''") & "' WHERE [OrderId]=" & ID
@@ -351,6 +352,7 @@ Public Class frmKOT
                     End If
                 End If
             Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Information)
             End Try
             EditMode = False
             NewEntry()
