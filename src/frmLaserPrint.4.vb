@@ -44,10 +44,10 @@ Partial Public Class frmLaserPrint
                 gbDetail.Visible = False
                 gbBox.Visible = False
             Else
-                txtX3.Text = pbBox.Location.X.ToString
-                txtY3.Text = pbBox.Location.Y.ToString
-                txtWidth3.Text = pbBox.Width.ToString
-                txtHeight3.Text = pbBox.Height.ToString
+                txtX3.Text = pb.Location.X.ToString
+                txtY3.Text = pb.Location.Y.ToString
+                txtWidth3.Text = pb.Width.ToString
+                txtHeight3.Text = pb.Height.ToString
 
                 gbLogo.Visible = False
                 gbControl.Visible = False
@@ -87,12 +87,13 @@ Partial Public Class frmLaserPrint
     ''' the catch below and is shown as a message box. A file may then be left partly written.
     ''' </summary>
     Private Sub Save(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim writer As XmlTextWriter = Nothing
         Try
             If Directory.Exists(Me.Path) = False Then Directory.CreateDirectory(Me.Path)
             ' For example, Path "C:\T" and VchType "Sales" give "C:\T\Sales_A4Print.xml". frm is
             ' declared As Object, so VchType is looked up at run time.
             Dim FilePath As String = Me.Path & "\" & frm.VchType & "_A4Print.xml"
-            Dim writer As New XmlTextWriter(FilePath, System.Text.Encoding.UTF8)
+            writer = New XmlTextWriter(FilePath, System.Text.Encoding.UTF8)
             ' True marks the document as standalone in the XML declaration.
             writer.WriteStartDocument(True)
             writer.Formatting = Formatting.Indented
@@ -332,6 +333,8 @@ Partial Public Class frmLaserPrint
             MessageBox.Show("The template has been Saved")
         Catch ex As Exception
             MessageBox.Show(ex.Message)
+        Finally
+            If writer IsNot Nothing Then writer.Close()
         End Try
     End Sub
     ''' <summary>
