@@ -41,9 +41,11 @@ Partial Public Class frmLaserPrint
                         ' are dropped.
                         Font = New Font(ctrl.Font.Name, ctrl.Font.Size, FontStyle.Regular)
                         If ctrl.Font.Bold = True Then
+                            Font.Dispose()
                             Font = New Font(ctrl.Font.Name, ctrl.Font.Size, FontStyle.Bold)
                         End If
                         e.Graphics.DrawString(ctrl.Text, Font, SolidBrush, Point)
+                        Font.Dispose()
                     End If
                 End If
             End If
@@ -124,6 +126,7 @@ Partial Public Class frmLaserPrint
                         format.Alignment = StringAlignment.Center
                         format.LineAlignment = StringAlignment.Center
                         e.Graphics.DrawString(str, Font, Brushes.Black, newRectangle, format)
+                        format.Dispose()
                     Else
                         Point = New Point(strXStart, Y)
                         e.Graphics.DrawString(str, Font, Brushes.Black, Point)
@@ -505,6 +508,7 @@ Partial Public Class frmLaserPrint
                         End If
                     End If
 
+                    format.Dispose()
                     TempX = TempX + dgv.Columns(i2).Width
                 End If
                 i2 += 1
@@ -554,6 +558,9 @@ Partial Public Class frmLaserPrint
                 ' A full page ends here without the summary row, the totals line or the footer, so
                 ' those appear only on the last page. The next PrintPage call redraws the header
                 ' and carries on from LineCount.
+                Font.Dispose()
+                NewPen.Dispose()
+                SolidBrush.Dispose()
                 e.HasMorePages = True
                 Return
             End If
@@ -586,6 +593,7 @@ Partial Public Class frmLaserPrint
                 ' shorter than five characters throws here. A remainder that matches no column
                 ' makes dgv.Columns return Nothing, so reading Visible throws.
                 Dim vFielName As String = tnode.Name.Substring(5)
+                If vFielName = "NonTaxableAmt" Then vFielName = "NonTaxable"
                 Dim IsVisible As Boolean = dgv.Columns(vFielName).Visible
                 If IsVisible = True Then
                     Dim Tot As Double = 0
@@ -633,7 +641,7 @@ Partial Public Class frmLaserPrint
                                 If vFielName = "TaxableAmt" Then
                                     str = frm.lblTaxableAmt.Text
                                 End If
-                                If vFielName = "NonTaxableAmt" Then
+                                If vFielName = "NonTaxable" Then
                                     str = frm.lblNonTaxAmt.Text
                                 End If
                                 If vFielName = "CGSTAmt" Then
@@ -665,6 +673,7 @@ Partial Public Class frmLaserPrint
                                     format.Alignment = StringAlignment.Center
                                     format.LineAlignment = StringAlignment.Center
                                     e.Graphics.DrawString(str, Font, Brushes.Black, newRectangle, format)
+                                    format.Dispose()
                                 Else
                                     Point = New Point(FitemXStart, Y)
                                     e.Graphics.DrawString(str, Font, Brushes.Black, Point)
@@ -707,6 +716,7 @@ Partial Public Class frmLaserPrint
             j += 1
         End While
 
+        Font.Dispose()
         Dim pHeight As Integer = Convert.ToInt32(txtFooterHeight.Text)
 
         If chkFooterLine.Checked = True Then
@@ -729,9 +739,11 @@ Partial Public Class frmLaserPrint
                         Point = New Point(ctrl.Location.X, ctrl.Location.Y)
                         Font = New Font(ctrl.Font.Name, ctrl.Font.Size, FontStyle.Regular)
                         If ctrl.Font.Bold = True Then
+                            Font.Dispose()
                             Font = New Font(ctrl.Font.Name, ctrl.Font.Size, FontStyle.Bold)
                         End If
                         e.Graphics.DrawString(ctrl.Text, Font, SolidBrush, Point)
+                        Font.Dispose()
                     End If
                 End If
             End If
@@ -749,6 +761,9 @@ Partial Public Class frmLaserPrint
                 End If
             End If
         Next
+
+        NewPen.Dispose()
+        SolidBrush.Dispose()
 
         Try
         Catch ex As Exception

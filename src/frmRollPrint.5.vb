@@ -510,6 +510,7 @@ Partial Public Class frmRollPrint
                     ' matches no column makes dgv.Columns return Nothing, and the Visible test
                     ' then throws. Either way the rest of the page is abandoned.
                     childColName = tn.Name.Substring(5)
+                    If childColName = "NonTaxableAmt" Then childColName = "NonTaxable"
                     If dgv.Columns(childColName).Visible = True Then
                         ' TotalValue is used only for the AAmt total.
                         Dim TotalValue As Double = 0

@@ -327,6 +327,35 @@ Public Class SalesTests
         Assert.True(Ink(Invoice(0)) > Ink(Blank(0)) + 100)
     End Sub
 
+    ' Job 25: the A4 page prints with the NonTaxable total and column checked in its layout.
+    <Fact>
+    Public Sub A4PrintWithNonTaxableTotal()
+        TestApp.Login()
+        Dim f As New frmSales
+        f.LoadWindow("Sales")
+        f.Show()
+        Dim l As New frmLaserPrint
+        l.LoadWindow(f)
+        DirectCast(TestApp.Ctl(l, "tv"), TreeView).Nodes("Summation").Nodes("TotalNonTaxableAmt").Checked = True
+        DirectCast(TestApp.Ctl(l, "dgv"), DataGridView).Columns("NonTaxable").Visible = True
+        Dim r As New PageRenderer
+        Dim Failed As Exception = Nothing
+        TestApp.Answer = Sub(d)
+                             Try
+                                 DirectCast(d, PrintPreviewDialog).Document.PrintController = r
+                                 DirectCast(d, PrintPreviewDialog).Document.Print()
+                             Catch ex As Exception
+                                 Failed = ex
+                             End Try
+                             d.Close()
+                         End Sub
+        l.PrintPreview()
+        l.Dispose()
+        f.Close()
+        If Failed IsNot Nothing Then Throw Failed
+        Assert.Equal(1, r.Pages.Count)
+    End Sub
+
     ' A new service receipt on screen with a TEA line of each amount, not yet saved.
     Friend Shared Function NewServiceReceipt(ByVal ParamArray Amounts() As Double) As frmService
         Dim f As New frmService
