@@ -11,19 +11,22 @@ Partial Public Class frmLaserPrint
     End Sub
     Public Sub PrintPreview()
         Try
-            Dim PPV As New PrintPreviewDialog
-            ' A zoom of 1 shows the page at 100%.
-            PPV.PrintPreviewControl.Zoom = 1
-            PPV.Width = 1000
-            PPV.Height = 700
+            Using PPV As New PrintPreviewDialog
+                ' A zoom of 1 shows the page at 100%.
+                PPV.PrintPreviewControl.Zoom = 1
+                PPV.Width = 1000
+                PPV.Height = 700
 
-            Dim PPdoc As New PrintDocument
-            PPdoc = PreparePrintDocument()
-            PPV.Document = PPdoc
-            PPV.ShowDialog()
-            ' ShowDialog is modal, so the document is disposed only after the preview window
-            ' closes.
-            PPdoc.Dispose()
+                Dim PPdoc As PrintDocument = PreparePrintDocument()
+                Try
+                    PPV.Document = PPdoc
+                    PPV.ShowDialog()
+                    ' ShowDialog is modal, so the document is disposed only after the preview window
+                    ' closes.
+                Finally
+                    If PPdoc IsNot Nothing Then PPdoc.Dispose()
+                End Try
+            End Using
 
         Catch ex As Exception
             MessageBox.Show(ex.Message)
@@ -39,11 +42,14 @@ Partial Public Class frmLaserPrint
             ' Regular is built first and replaced with Bold when checked; the same pattern sets
             ' header and footer fonts while loading.
             If chkBold.Checked = True Then
+                F.Dispose()
                 F = New Font(cboFont.Text, Convert.ToSingle(txtSize.Text), FontStyle.Bold)
             End If
             Ctrl.Text = txtCaption.Text
             Ctrl.Location = P
+            Dim OldF As Font = Ctrl.Font
             Ctrl.Font = F
+            If Ctrl.Parent IsNot Nothing AndAlso OldF IsNot Ctrl.Parent.Font Then OldF.Dispose()
             Ctrl.Width = Convert.ToInt32(txtWidth.Text)
             ' Redraws the layout panel at once so the moved or restyled caption shows without
             ' waiting for another paint.
@@ -157,9 +163,12 @@ Partial Public Class frmLaserPrint
                                 ' here.
                                 Dim F As New Font(FontNm, FontSz, FontStyle.Regular)
                                 If bold = True Then
+                                    F.Dispose()
                                     F = New Font(FontNm, FontSz, FontStyle.Bold)
                                 End If
+                                Dim OldF As Font = lbl.Font
                                 lbl.Font = F
+                                If lbl.Parent IsNot Nothing AndAlso OldF IsNot lbl.Parent.Font Then OldF.Dispose()
                             Catch ex As NullReferenceException
 
                             End Try
