@@ -180,14 +180,14 @@ Partial Public Class frmLaserPrint
             dgv.Height = 1169 - Hh - Fh - M + 1
             'Row Height
             Dim dr As DataGridViewRow = dgv.Rows(0)
-            ' The row height leaves out the margin, so with the same numbers it is 819, which is
-            ' taller than the grid.
-            dr.Height = 1169 - Hh - Fh
             'Column Header Height
-            Dim f As New Font(dgv.DefaultCellStyle.Font.Name, dgv.DefaultCellStyle.Font.Size, FontStyle.Regular)
-            ' The header height is the line height of the default cell font in regular style, plus
-            ' 10.
-            dgv.ColumnHeadersHeight = f.Height + 10
+            Using f As New Font(dgv.DefaultCellStyle.Font.Name, dgv.DefaultCellStyle.Font.Size, FontStyle.Regular)
+                ' The header height is the line height of the default cell font in regular style, plus
+                ' 10.
+                dgv.ColumnHeadersHeight = f.Height + 10
+            End Using
+            ' The row fills the grid's client area below the column header.
+            dr.Height = dgv.ClientSize.Height - dgv.ColumnHeadersHeight
             'Detail Grid Settings
 
             'cboFont
@@ -228,7 +228,9 @@ Partial Public Class frmLaserPrint
                 ' Any chosen image is copied to Logo.jpg whatever its format, and it overwrites
                 ' the earlier copy.
                 File.Copy(txtPath.Text, Application.StartupPath & "//" & "Logo" & ".jpg", True)
-                CompanyLogo.BackgroundImage = System.Drawing.Bitmap.FromFile(Application.StartupPath & "//" & "Logo" & ".jpg")
+                Using tmp As Image = System.Drawing.Bitmap.FromFile(Application.StartupPath & "//" & "Logo" & ".jpg")
+                    CompanyLogo.BackgroundImage = New Bitmap(tmp)
+                End Using
             End If
             ' Position and size are applied even when no path is given. A parse failure here comes
             ' after the image has already changed.
