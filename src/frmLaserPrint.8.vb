@@ -147,6 +147,7 @@ Partial Public Class frmLaserPrint
             ' FHt 100 give y = 1049.
             e.Graphics.DrawLine(myPen, Margin, pl.Height - Margin - FHt, pl.Width - Margin, pl.Height - Margin - FHt) ' draw Row Line
         End If
+        myPen.Dispose()
 
     End Sub
     Public Sub LoadWindow(ByVal _frm As Object)
