@@ -43,9 +43,13 @@ Public Class frmLedger
         Try
             If EditMode Then
                 If Not CheckPermission("Ledger", 2, True) Then Exit Sub
+                If obj.isExist("SELECT [LedgerName] FROM [tblLedger] WHERE [LedgerName] ='" & SqlText(txtLedger.Text) & "' AND [LedgerId]<>" & RefId) = True Then
+                    MsgBox("Ledger already Exist")
+                    Exit Sub
+                End If
             Else
                 If Not CheckPermission("Ledger", 1, True) Then Exit Sub
-                ' Only new ledgers are checked for a duplicate name. This check runs before the
+                ' New ledgers are checked here for a duplicate name. This check runs before the
                 ' empty-name check below.
                 If obj.isExist("SELECT [LedgerName] FROM [tblLedger] WHERE [LedgerName] ='" & SqlText(txtLedger.Text) & "'") = True Then
                     MsgBox("Ledger already Exist")
@@ -119,8 +123,8 @@ Public Class frmLedger
         SetFocus(e)
     End Sub
     Private Sub txtAliasName_GotFocus(sender As System.Object, e As System.EventArgs) Handles txtAliasName.GotFocus
-        ' Each time the field gains focus, its contents are replaced with the ledger name.
-        txtAliasName.Text = txtLedger.Text
+        ' When the field gains focus while empty, it is filled with the ledger name.
+        If txtAliasName.Text = "" Then txtAliasName.Text = txtLedger.Text
     End Sub
     Private Sub frmLedger_Resize(sender As System.Object, e As System.EventArgs) Handles MyBase.Resize
         ' Centres the form on frmMain. For example, with a main width of 1000 and a form width of

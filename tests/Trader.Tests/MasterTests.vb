@@ -206,6 +206,22 @@ Public Class MasterTests
         Assert.Equal(0, OpeningRows(Id))
     End Sub
 
+    ' Job 13: an edit cannot rename a ledger to the name of another one.
+    <Fact>
+    Public Sub LedgerEditRefusesAnotherLedgersName()
+        TestApp.Login()
+        Dim Stamp As String = Now.ToString("HHmmssfff")
+        NewLedger("L" & Stamp, 0)
+        Dim f As New frmLedger
+        f.LoadWindow(True, NewLedger("M" & Stamp, 0))
+        f.Show()
+        f.txtLedger.Text = "L" & Stamp
+        f.btnSave.PerformClick()
+        f.Close()
+        Assert.Equal(1, Count("tblLedger", "[LedgerName]='L" & Stamp & "'"))
+        Assert.Contains("Ledger already Exist", TestApp.Messages)
+    End Sub
+
     ' Job 22: a saved recipe reopens with its lines, and saving it again updates it in place.
     <Fact>
     Public Sub RecipeReopensAndUpdatesInPlace()
