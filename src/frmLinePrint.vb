@@ -146,6 +146,7 @@ Public Class frmLinePrint
     End Sub
 
     Sub Print()
+        Dim _SW As System.IO.StreamWriter = Nothing
         Try
 
             If Directory.Exists("C:\TSDATA\Temp") = False Then
@@ -155,7 +156,7 @@ Public Class frmLinePrint
             ' The temp file is overwritten on every print. StreamWriter defaults to UTF-8 without
             ' a byte-order mark, so the ESC and NUL control characters reach the file as single
             ' bytes.
-            Dim _SW As New System.IO.StreamWriter("C:\TSDATA\Temp\LinePrint.txt")
+            _SW = New System.IO.StreamWriter("C:\TSDATA\Temp\LinePrint.txt")
             Dim _Table As Boolean = False
             ' Prints the editor's current text, so unsaved edits are printed too.
             For Each FullLin As String In txt.Lines
@@ -620,6 +621,10 @@ Public Class frmLinePrint
 
         Catch ex As Exception
             MsgBox(ex.Message)
+        Finally
+            If _SW IsNot Nothing Then
+                _SW.Dispose()
+            End If
         End Try
     End Sub
 
