@@ -7,9 +7,9 @@ Public Class frmLogWindow
         Dim _db As New clsdbConnect("")
         Dim _dsTemp As New DataSet
         Dim SqlStr As String
-        ' From starts at midnight; To keeps the picker's time of day. LogDate is selected twice so
+        ' From starts at midnight; To covers the whole picked day. LogDate is selected twice so
         ' the Date and Time aliases can be formatted separately below.
-        SqlStr = "SELECT [LogDate] AS [Date],[LogDate] AS [Time],[UserName],[Activity],[Description],[ComputerName] FROM [tblLog] WHERE [LogDate] BETWEEN '" & dtpFrom.Value.Date & "' AND '" & dtpTo.Value & "' ORDER BY [LogId]"
+        SqlStr = "SELECT [LogDate] AS [Date],[LogDate] AS [Time],[UserName],[Activity],[Description],[ComputerName] FROM [tblLog] WHERE [LogDate] >= '" & dtpFrom.Value.Date.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture) & "' AND [LogDate] < '" & dtpTo.Value.Date.AddDays(1).ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture) & "' ORDER BY [LogId]"
         _dsTemp = _db.ExcuteSelectQuery(SqlStr)
         grd.Cols = 2
         Dim Row As Integer
