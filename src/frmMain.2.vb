@@ -271,6 +271,7 @@ Partial Public Class frmMain
             SubRKey.SetValue("sTimeFormat", "hh:mm:ss tt")
             SubRKey.SetValue("sShortTime", "hh:mm:ss tt")
             SubRKey.SetValue("sLongTime", "hh:mm:ss tt")
+            SubRKey.Close()
         Catch ex As Exception
 
         End Try
