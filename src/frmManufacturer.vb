@@ -45,10 +45,14 @@ Public Class frmManufacturer
             If EditMode Then
                 ' Edits and adds pass different levels to CheckPermission.
                 If Not CheckPermission("Manufacturer", 2, True) Then Exit Sub
+                If obj.isExist("SELECT [Mnf] FROM [tblMnf] WHERE [Mnf] ='" & txtMnf.Text.Replace("'", "''") & "' AND [MnfID]<>" & RefId) Then
+                    MsgBox("Manufacturer already Exist")
+                    Exit Sub
+                End If
             Else
                 If Not CheckPermission("Manufacturer", 1, True) Then Exit Sub
-                ' Only adds are checked for a duplicate name. Quotes are doubled so the name stays
-                ' one SQL literal.
+                ' Adds are checked for a duplicate name; edits skip their own record. Quotes are
+                ' doubled so the name stays one SQL literal.
                 If obj.isExist("SELECT [Mnf] FROM [tblMnf] WHERE [Mnf] ='" & txtMnf.Text.Replace("'", "''") & "'") Then
                     MsgBox("Manufacturer already Exist")
                     Exit Sub
@@ -73,7 +77,7 @@ Public Class frmManufacturer
             If Not isCompleted Then
                 If tp Then
                     ' objItem is late-bound and must expose cboMnf. The ID is found by name, which
-                    ' is unique only because adds reject duplicates.
+                    ' is unique only because adds and edits reject duplicates.
                     If objItem.IsDisposed = False Then
                         Dim MnfId As Integer = obj.GetID("SELECT [MnfID] FROM [tblMnf] WHERE [Mnf]='" & txtMnf.Text.Replace("'", "''") & "'")
                         AddItemData(objItem.cboMnf, MnfId, txtMnf.Text)
