@@ -38,9 +38,13 @@ Public Class frmModifier
 
             If EditMode Then
                 If CheckPermission("Modifier", 2, True) = False Then Exit Sub
+                If obj.isExist("SELECT [Modifier] FROM [tblModifier] WHERE [Modifier] ='" & txtModifier.Text.Replace("'", "''") & "' AND [ModifierID]<>" & RefId) Then
+                    MsgBox("Modifier already Exist", MsgBoxStyle.OkOnly)
+                    Exit Sub
+                End If
             Else
                 If CheckPermission("Modifier", 1, True) = False Then Exit Sub
-                ' Duplicate names are rejected only when adding; a rename is not checked.
+                ' Duplicate names are rejected when adding and when renaming.
                 If obj.isExist("SELECT [Modifier] FROM [tblModifier] WHERE [Modifier] ='" & txtModifier.Text.Replace("'", "''") & "'") Then
                     MsgBox("Modifier already Exist", MsgBoxStyle.OkOnly)
                     Exit Sub
