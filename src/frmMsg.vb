@@ -1,4 +1,5 @@
 Public Class frmMsg
+    Private SettingsSaveFailed As Boolean
     'Close the form
     Private Sub btnClose_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnClose.Click
         Me.Close()
@@ -17,6 +18,7 @@ Public Class frmMsg
             Exit Sub
         ElseIf Not My.Computer.Network.Ping(My.Settings.InternetHost) Then
             MsgBox("Internet is not available")
+            Exit Sub
         End If
         If SendSMS(txtMobileNo.Text, txtSMS.Text) Then
             txtSMS.Text = ""
@@ -37,6 +39,7 @@ Public Class frmMsg
             Exit Sub
         ElseIf Not My.Computer.Network.Ping(My.Settings.InternetHost) Then
             MsgBox("Internet is not available")
+            Exit Sub
         End If
         If SendMail(txtToAddess.Text, txtSubject.Text, txtMail.Text) Then
             txtMail.Text = ""
@@ -47,6 +50,7 @@ Public Class frmMsg
     'Save Settings
     Private Sub btnSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.Click
         Dim Name, Value As String
+        SettingsSaveFailed = False
         Name = "MailAddress"
         Value = txtMailAddress.Text
         GMailAddress = txtMailAddress.Text
@@ -56,7 +60,9 @@ Public Class frmMsg
         Value = txtMailPassword.Text
         GMailPassword = txtMailPassword.Text
         SetSettings(Name, Value)
-        MsgBox("Settings Saved")
+        If Not SettingsSaveFailed Then
+            MsgBox("Settings Saved")
+        End If
     End Sub
 
     'Replace a setting in DB
@@ -69,8 +75,9 @@ Public Class frmMsg
             dbCon.ExecuteQuery(Qry)
             ID = dbCon.GetMaxID("[ID]", "[tblSettings]")
             Qry = "INSERT INTO [tblSettings]([ID],[KeyName],[KeyValue],[SystemName]) VALUES('" & ID & "','" & Replace(KeyName, "'", "''") & "','" & Replace(KeyValue, "'", "''") & "','" & Replace(GetSystemName(), "'", "''") & "')"
-            dbCon.ExecuteQuery(Qry)
+            If dbCon.ExecuteQuery(Qry) = 0 Then SettingsSaveFailed = True
         Catch ex As Exception
+            SettingsSaveFailed = True
             MsgBox(ex.Message)
         End Try
     End Sub
