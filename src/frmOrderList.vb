@@ -96,7 +96,7 @@ Public Class frmOrderList
             If cboStatus.Text = "Pending" Then extra_field = ",[Ready]"
 
             ds = obj.ExcuteSelectQuery("SELECT [OrderId],[OrderNo] AS [Token No],[OrderDate] AS [Date],[Table],[Qty],[Waiter],[Total]" & extra_field & " FROM [tblOrder]" _
-                                       & " WHERE [VchType]='KOT' AND [OrderDate] BETWEEN '" & frmdate & "' AND '" & todate & "' " & strStatus & "  ORDER BY [OrderId]")
+                                       & " WHERE [VchType]='KOT' AND [OrderDate] BETWEEN '" & frmdate.ToString("yyyyMMdd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "' AND '" & todate.ToString("yyyyMMdd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "' " & strStatus & "  ORDER BY [OrderId]")
 
             grd.DataSource = ds.Tables(0)
             ' Column 1 is OrderId. Other handlers read the id from column 1 and the token number
@@ -118,7 +118,7 @@ Public Class frmOrderList
 
     Private Sub DeleteToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteToolStripButton.Click
         Dim Err As Boolean
-        Dim refresh As Boolean
+        Dim refresh As Boolean = True
         Try
             ' Row 0 is the header, so this exits unless the grid has at least two more rows.
             If grd.Rows < 3 Then Exit Sub
@@ -151,6 +151,7 @@ Public Class frmOrderList
             End If
 
         Catch ex As Exception
+            If Trans IsNot Nothing AndAlso Trans.Connection IsNot Nothing Then Trans.Rollback() : Trans.Dispose()
             MsgBox(ex.Message, MsgBoxStyle.Information)
         End Try
     End Sub
@@ -177,6 +178,7 @@ Public Class frmOrderList
             obj.Log("CANCEL", "KOT  VchNo: " & vno)
 
             If Err = False Then MsgBox("Cancelled your KOT", MsgBoxStyle.OkOnly)
+            If Err = False Then FillGrid()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Information)
         End Try
