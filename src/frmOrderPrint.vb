@@ -15,10 +15,13 @@ Public Class frmOrderPrint
         Try
 
             ' The default template goes in first, so a missing file or a failed lookup on frm
-            ' leaves it in the box. Errors in this handler are ignored. The file name here uses
-            ' VchType only, without the POS rule used in LoadWindow and Save.
+            ' leaves it in the box. Errors in this handler are ignored. The file name here follows
+            ' the same POS rule as LoadWindow and Save.
             Default_Template_Load()
             Dim Name As String = Path & "\" & CType(frm, Object).VchType & "_OrderPrint.txt"
+            If CType(frm, Object).Name = frmFullPOS.Name Then
+                Name = Path & "\POS_OrderPrint.txt"
+            End If
             Template_Load(Name)
             tv.ExpandAll()
             tv.SelectedNode = tv.Nodes(0)
@@ -127,13 +130,14 @@ Public Class frmOrderPrint
     ''' the printer is passed in. &lt;TotFree&gt; has no branch here and prints as nothing.
     ''' </summary>
     Sub CategoryPrint(ByVal Printer As String)
+        Dim vTextWriter As IO.StreamWriter = Nothing
         Try
             If Not IO.Directory.Exists("C:\TSDATA\Temp") Then
                 IO.Directory.CreateDirectory("C:\TSDATA\Temp")
             End If
             ' Fixed temporary file shared with Print and overwritten on each run. It must be
             ' closed before BillPrint reads it.
-            Dim vTextWriter As IO.StreamWriter = New IO.StreamWriter("C:\TSDATA\Temp\OrderPrint.txt")
+            vTextWriter = New IO.StreamWriter("C:\TSDATA\Temp\OrderPrint.txt")
             Dim Detail As Boolean = False
             For Each vLine As String In txt.Lines
                 Dim tag As String = ""
@@ -342,6 +346,7 @@ Public Class frmOrderPrint
             vPrint.AutoCut(Printer, vCmd)
 
         Catch ex As Exception
+            If vTextWriter IsNot Nothing Then vTextWriter.Dispose()
             MsgBox(ex.Message)
         End Try
     End Sub
@@ -350,11 +355,12 @@ Public Class frmOrderPrint
     ''' its cboKOTPrinter text.
     ''' </summary>
     Sub Print()
+        Dim vTextWriter As IO.StreamWriter = Nothing
         Try
             If Not IO.Directory.Exists("C:\TSDATA\Temp") Then
                 IO.Directory.CreateDirectory("C:\TSDATA\Temp")
             End If
-            Dim vTextWriter As IO.StreamWriter = New IO.StreamWriter("C:\TSDATA\Temp\OrderPrint.txt")
+            vTextWriter = New IO.StreamWriter("C:\TSDATA\Temp\OrderPrint.txt")
             Dim Detail As Boolean = False
             For Each vLine As String In txt.Lines
                 Dim tag As String = ""
@@ -592,6 +598,7 @@ Public Class frmOrderPrint
             vPrint.AutoCut(CType(frm.cboKOTPrinter, Object).Text, vCmd)
 
         Catch ex As Exception
+            If vTextWriter IsNot Nothing Then vTextWriter.Dispose()
             MsgBox(ex.Message)
         End Try
     End Sub
