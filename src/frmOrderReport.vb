@@ -89,7 +89,7 @@ Public Class frmOrderReport
                     Else
                         strTitle = "Order Report - Item [" & cboItem.Text & "] From [" & dtpFrom.Text & "] To [" & dtpTo.Text & "]"
                         If cboOrderType.Text = "SalesOrder" Then
-                            strCondition2 = " AND [tblSales].[VchType]='" & cboOrderType.Text & "' "
+                            strCondition2 = " AND [tblSales].[Cancelled]='False' AND [tblSales].[VchType]='" & cboOrderType.Text & "' "
                             strCondition3 = " AND [tblSalesDetails].[ItemId]=" & CType(cboItem.SelectedItem, ValueDescriptionPair).Value
                             ' Amount is SUM(Qty) times AVG(Rate) per invoice, not a sum of line
                             ' amounts. Lines of 2 at 10 and 3 at 20 give 5 × 15 = 75, while the
@@ -111,7 +111,7 @@ Public Class frmOrderReport
                         ' pickers' dd-MMM-yyyy.
                         strTitle = "Order Report - Category [" & cboCategory.Text & "] From [" & dtpFrom.Value.Date.ToShortDateString() & "] To [" & dtpTo.Value.Date.ToShortDateString() & "]"
                         If cboOrderType.Text = "SalesOrder" Then
-                            strCondition2 = " AND [tblSales].[VchType]='" & cboOrderType.Text & "' "
+                            strCondition2 = " AND [tblSales].[Cancelled]='False' AND [tblSales].[VchType]='" & cboOrderType.Text & "' "
                             ' The same SUM(Qty) × AVG(Rate) rule applies here, once per category
                             ' group, so a single summary row comes back for the chosen category.
                             strSql = "SELECT [tblCategories].[Category],SUM([tblSalesDetails].[Qty]) AS Qty,avg([tblSalesDetails].[Rate]) AS Rate,(SUM([tblSalesDetails].[Qty]) * AVG([tblSalesDetails].[Rate])) AS Amount FROM [tblSales],[tblSalesDetails],[tblItemMaster],[tblCategories] WHERE [tblSales].[InvID]=[tblSalesDetails].[InvID] and [tblSalesDetails].[ItemId]=[tblItemMaster].[ItemId] and [tblItemMaster].CategoryId=tblCategories.CategoryId and [tblSales].[InvDate] between '" & dtfDate & "' and '" & dtfLastDate & "' and  [tblCategories].[CategoryID]=" & CType(cboCategory.SelectedItem, ValueDescriptionPair).Value & strCondition2 & " group by tblCategories.Category"
@@ -128,7 +128,7 @@ Public Class frmOrderReport
                     Else
                         strTitle = "Order Report - Manufacturer [" & cboMnf.Text & "] From [" & dtpFrom.Text & "] To [" & dtpTo.Text & "]"
                         If cboOrderType.Text = "SalesOrder" Then
-                            strCondition2 = " AND [tblSales].[VchType]='" & cboOrderType.Text & "' "
+                            strCondition2 = " AND [tblSales].[Cancelled]='False' AND [tblSales].[VchType]='" & cboOrderType.Text & "' "
                             strSql = "SELECT [tblMnf].[Mnf] AS [Manufacturer],SUM([tblSalesDetails].[Qty]) AS Qty,avg([tblSalesDetails].[Rate]) AS Rate,(SUM([tblSalesDetails].[Qty]) * AVG([tblSalesDetails].[Rate])) AS Amount FROM [tblSales],[tblSalesDetails],[tblItemMaster],[tblMnf] WHERE [tblSales].[InvID]=[tblSalesDetails].[InvID] and [tblSalesDetails].[ItemId]=[tblItemMaster].[ItemId] and [tblItemMaster].MnfId=tblMnf.MnfId and [tblSales].[InvDate] between '" & dtfDate & "' and '" & dtfLastDate & "' and  [tblMnf].[MnfID]=" & CType(cboMnf.SelectedItem, ValueDescriptionPair).Value & strCondition2 & " " & " group by tblMnf.Mnf"
                         Else
                             strCondition2 = " AND [tblPurchase].[VchType]='" & cboOrderType.Text & "' "

@@ -238,6 +238,19 @@ Public Class ReportTests
         Assert.Equal(21.0, Value(g, 1, Order, "Bill Amount"))
         Assert.Equal(-1, RowOf(g, 1, Invoice))
         TestApp.Forms.frmReports.Close()
+        ' A cancelled order leaves the item report.
+        Dim No As String = TestApp.Scalar("SELECT [InvNo] FROM [tblSales] WHERE [InvId]=" & Order)
+        Call New clsdbConnect("").ExecuteQuery("UPDATE [tblSales] SET [Cancelled]='True' WHERE [InvId]=" & Order)
+        f = New frmOrderReport
+        f.Show()
+        f.trvMain.SelectedNode = f.trvMain.Nodes(2)
+        f.cboItem.SelectedIndex = f.cboItem.FindStringExact(TestApp.Scalar("SELECT [ItemCode] FROM [tblItemMaster] WHERE [ItemID]=3"))
+        f.dtpFrom.Value = D
+        f.dtpTo.Value = D
+        f.btnShow.PerformClick()
+        f.Close()
+        Assert.Equal(-1, RowOf(TestApp.Forms.frmReports.grd, 1, No))
+        TestApp.Forms.frmReports.Close()
     End Sub
 
     ' Job 66: the return report lists the day's sales returns with their quantity.
