@@ -264,6 +264,8 @@ Public Class frmPack
 
             Cursor = Cursors.Default
         Catch ex As Exception
+            Cursor = Cursors.Default
+            If Trans IsNot Nothing AndAlso Trans.Connection IsNot Nothing Then Trans.Rollback()
             MsgBox(ex.Message, MsgBoxStyle.Information)
         End Try
     End Sub
