@@ -85,6 +85,7 @@ Public Class frmParty
                     txtEmailId.Text = row.Item("EmailId").ToString
                     txtCreditDays.Text = row.Item("CreditDays").ToString
                     txtCreditLimit.Text = row.Item("CreditLimit").ToString
+                    txtDisPer.Text = row.Item("DiscountPer").ToString
                     txtOpBalance.Text = row.Item("OpBalance").ToString
                     txtTRN.Text = row.Item("TRN").ToString
                     ' Save casts cboArea.SelectedItem, so the stored area text must match a list
@@ -163,9 +164,14 @@ Public Class frmParty
         End If
         Try
             If EditMode = False Then
-                ' The duplicate check covers new entries only. Later lookups find the ledger by
+                ' The duplicate check covers new entries and edits. Later lookups find the ledger by
                 ' its code, so each code should match one row.
                 If obj.isExist("SELECT [LedgerName] FROM [tblLedger] WHERE [LedgerName] ='" & SqlText(txtCode.Text) & "'") = True Then
+                    MsgBox("Party already Exist")
+                    Exit Sub
+                End If
+            Else
+                If obj.isExist("SELECT [LedgerName] FROM [tblLedger] WHERE [LedgerName] ='" & SqlText(txtCode.Text) & "' AND [LedgerID]<>" & RefId) = True Then
                     MsgBox("Party already Exist")
                     Exit Sub
                 End If
@@ -365,11 +371,11 @@ Public Class frmParty
         Dim _Id As Integer = obj.GetMaxID("[AccountID]", "[tblAccounts]")
         Qry = "INSERT INTO [tblAccounts] ([AccountID],[VchNo],[TrType],[TrDate],[DrLID],[CrLID],[Particulars],[Particulars1]," & DR & ",[VchId],[Set])" & _
                                   " VALUES(" & _Id & ",'','OpeningBalance','" & FyStartDate.Date & "'," & ACID & "," & PTYID & ",'" & SqlText(Particulars) & "','" & SqlText(txtCode.Text) & "'," & Val(txtOpBalance.Text) & "," & ID & ",0)"
-        If obj.ExecuteQuery(Qry) = 0 Then Ok = True
+        If obj.ExecuteQuery(Qry) <> 0 Then Ok = True
         'For Credite--------------------
         Qry = "INSERT INTO [tblAccounts] ([AccountID],[VchNo],[TrType],[TrDate],[DrLID],[CrLID],[Particulars],[Particulars1]," & CR & ",[VchId],[Set])" & _
                          " VALUES(" & _Id & ",'','OpeningBalance','" & FyStartDate.Date & "'," & PTYID & "," & ACID & ",'" & VchNo & "','" & SqlText(txtCode.Text) & "'," & Val(txtOpBalance.Text) & "," & ID & ",0)"
-        If obj.ExecuteQuery(Qry) = 0 Then Ok = True
+        If obj.ExecuteQuery(Qry) = 0 Then Ok = False
         Return Ok
     End Function
 #End Region

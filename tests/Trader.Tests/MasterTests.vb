@@ -198,12 +198,15 @@ Public Class MasterTests
             Assert.Equal(Amount, Val(TestApp.Scalar("SELECT SUM([AmountD]) FROM [tblAccounts] WHERE [TrType]='OpeningBalance' AND [VchId]=" & Id) & ""))
         Next
         Id = NewParty("Customer", "P" & Stamp, 100)
+        Call New clsdbConnect("").ExecuteQuery("UPDATE [tblLedger] SET [DiscountPer]=5 WHERE [LedgerID]=" & Id)
         Dim p As New frmParty
         p.LoadWindow("Customer", True, Id)
         p.Show()
         p.txtOpBalance.Text = "0"
         p.btnSave.PerformClick()
         Assert.Equal(0, OpeningRows(Id))
+        ' The edit keeps the party's discount.
+        Assert.Equal(5.0, CDbl(TestApp.Scalar("SELECT [DiscountPer] FROM [tblLedger] WHERE [LedgerID]=" & Id)))
     End Sub
 
     ' Job 13: an edit cannot rename a ledger to the name of another one.
