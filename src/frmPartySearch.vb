@@ -5,7 +5,7 @@ Public Class frmPartySearch
     Private AccGroupId As String
 
     Private Sub frmPartySearch_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-
+        Me.KeyPreview = True
     End Sub
 
     Private Sub txtItem_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtItem.TextChanged
