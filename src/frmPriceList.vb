@@ -18,6 +18,9 @@ Public Class frmPriceList
     ''' </summary>
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         Try
+            If CheckPermission("PriceList", 2, True) = False Then
+                Return
+            End If
 
             ' Row 0 is the header and the last row is always an empty entry row, so fewer than 3
             ' rows means no items are loaded.
