@@ -166,6 +166,7 @@ Partial Public Class frmPurchase
             ' Single quotes are doubled so the text can sit inside the quoted SQL literals below.
             Dim strInvNo As String = Replace(txtInvNo.Text, "'", "''")
             Dim strNarr As String = Replace(txtNarration.Text, "'", "''")
+            Dim strDate As String = dtpDate.Value.Date.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture)
 
             ' Set is written as 1 on every Dr row. On Cr rows it is 0 for cash and 1 otherwise.
             If cboMOP.Text = "Cash" Then
@@ -198,13 +199,13 @@ Partial Public Class frmPurchase
             ' The purchase amount is the bill total less VAT, other expense, freight and duty, so
             ' discount and round-off stay inside it. Example: total 1180, tax 100, other 20,
             ' freight 50, duty 10 gives 1000.
-            strSQL = "INSERT INTO [tblAccounts] ([AccountID],[VchId],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountD],[SalesManID],[Narration],[Set]) VALUES(" & ACID & "," & ID & ",'" & strInvNo & "','" & VchType & "','" & dtpDate.Value.Date & "'," & VchType1 & ",'Dr'," & CrLID & ",'" & strNarration & "','" & strPart & "'," & Val(lblTotal.Text) - Val(lblTaxAmt.Text) - Val(txtOtherExpense.Text) - Val(txtFreightCharge.Text) - Val(txtCustomsDuty.Text) & "," & DirectCast(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & strNarr & "',1)"
+            strSQL = "INSERT INTO [tblAccounts] ([AccountID],[VchId],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountD],[SalesManID],[Narration],[Set]) VALUES(" & ACID & "," & ID & ",'" & strInvNo & "','" & VchType & "','" & strDate & "'," & VchType1 & ",'Dr'," & CrLID & ",'" & strNarration & "','" & strPart & "'," & Val(lblTotal.Text) - Val(lblTaxAmt.Text) - Val(txtOtherExpense.Text) - Val(txtFreightCharge.Text) - Val(txtCustomsDuty.Text) & "," & DirectCast(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & strNarr & "',1)"
             If obj.ExecuteQuery(strSQL) = 0 Then Temp = True
 
             ' GetMaxID is read again after every insert, so each row's AccountID is taken after
             ' the previous row has been written. Keep this order when adding rows.
             ACID = obj.GetMaxID("[AccountID]", "[tblAccounts]")
-            strSQL = "INSERT INTO [tblAccounts] ([AccountID],[VchId],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountC],[SalesManID],[Narration],[Set]) VALUES(" & ACID & "," & ID & ",'" & strInvNo & "','" & VchType & "','" & dtpDate.Value.Date & "'," & CrLID & ",'Cr'," & VchType1 & ",'" & strNarration & "','" & strPart1 & "'," & Val(lblTotal.Text) - Val(lblTaxAmt.Text) - Val(txtOtherExpense.Text) - Val(txtFreightCharge.Text) - Val(txtCustomsDuty.Text) & "," & DirectCast(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & strNarr & "'," & Set1 & ")"
+            strSQL = "INSERT INTO [tblAccounts] ([AccountID],[VchId],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountC],[SalesManID],[Narration],[Set]) VALUES(" & ACID & "," & ID & ",'" & strInvNo & "','" & VchType & "','" & strDate & "'," & CrLID & ",'Cr'," & VchType1 & ",'" & strNarration & "','" & strPart1 & "'," & Val(lblTotal.Text) - Val(lblTaxAmt.Text) - Val(txtOtherExpense.Text) - Val(txtFreightCharge.Text) - Val(txtCustomsDuty.Text) & "," & DirectCast(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & strNarr & "'," & Set1 & ")"
             If obj.ExecuteQuery(strSQL) = 0 Then Temp = True
 
 
@@ -227,12 +228,12 @@ Partial Public Class frmPurchase
                     strPart1 = Replace(cboParty.Text, "'", "''")
                 End If
                 ACID = obj.GetMaxID("[AccountID]", "[tblAccounts]")
-                strSQL = "INSERT INTO [tblAccounts] ([AccountID],[VchId],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountD],[SalesManID],[Narration],[Set]) VALUES(" & ACID & "," & ID & ",'" & strInvNo & "','" & VchType & "','" & dtpDate.Value.Date & "'," & VchType1 & ",'Dr'," & CrLID & ",'" & strNarration & "','" & strPart & "'," & Val(lblTaxAmt.Text) & "," & DirectCast(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & strNarr & "',1)"
+                strSQL = "INSERT INTO [tblAccounts] ([AccountID],[VchId],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountD],[SalesManID],[Narration],[Set]) VALUES(" & ACID & "," & ID & ",'" & strInvNo & "','" & VchType & "','" & strDate & "'," & VchType1 & ",'Dr'," & CrLID & ",'" & strNarration & "','" & strPart & "'," & Val(lblTaxAmt.Text) & "," & DirectCast(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & strNarr & "',1)"
                 If obj.ExecuteQuery(strSQL) = 0 Then Temp = True
 
 
                 ACID = obj.GetMaxID("[AccountID]", "[tblAccounts]")
-                strSQL = "INSERT INTO [tblAccounts] ([AccountID],[VchId],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountC],[SalesManID],[Narration],[Set]) VALUES(" & ACID & "," & ID & ",'" & strInvNo & "','" & VchType & "','" & dtpDate.Value.Date & "'," & CrLID & ",'Cr'," & VchType1 & ",'" & strNarration & "','" & strPart1 & "'," & Val(lblTaxAmt.Text) & "," & DirectCast(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & strNarr & "'," & Set1 & ")"
+                strSQL = "INSERT INTO [tblAccounts] ([AccountID],[VchId],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountC],[SalesManID],[Narration],[Set]) VALUES(" & ACID & "," & ID & ",'" & strInvNo & "','" & VchType & "','" & strDate & "'," & CrLID & ",'Cr'," & VchType1 & ",'" & strNarration & "','" & strPart1 & "'," & Val(lblTaxAmt.Text) & "," & DirectCast(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & strNarr & "'," & Set1 & ")"
                 If obj.ExecuteQuery(strSQL) = 0 Then Temp = True
             End If
 
@@ -254,11 +255,11 @@ Partial Public Class frmPurchase
                     strPart1 = Replace(cboParty.Text, "'", "''")
                 End If
                 ACID = obj.GetMaxID("[AccountID]", "[tblAccounts]")
-                strSQL = "INSERT INTO [tblAccounts] ([AccountID],[VchId],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountD],[SalesManID],[Narration],[Set]) VALUES (" & ACID & "," & ID & ",'" & strInvNo & "','" & VchType & "','" & dtpDate.Value.Date & "'," & VchType1 & ",'Dr'," & CrLID & ",'" & strNarration & "','" & strPart & "'," & Val(txtFreightCharge.Text) & "," & DirectCast(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & strNarr & "',1)"
+                strSQL = "INSERT INTO [tblAccounts] ([AccountID],[VchId],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountD],[SalesManID],[Narration],[Set]) VALUES (" & ACID & "," & ID & ",'" & strInvNo & "','" & VchType & "','" & strDate & "'," & VchType1 & ",'Dr'," & CrLID & ",'" & strNarration & "','" & strPart & "'," & Val(txtFreightCharge.Text) & "," & DirectCast(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & strNarr & "',1)"
                 If obj.ExecuteQuery(strSQL) = 0 Then Temp = True
 
                 ACID = obj.GetMaxID("[AccountID]", "[tblAccounts]")
-                strSQL = "INSERT INTO [tblAccounts] ([AccountID],[VchId],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountC],[SalesManID],[Narration],[Set]) VALUES (" & ACID & "," & ID & ",'" & strInvNo & "','" & VchType & "','" & dtpDate.Value.Date & "'," & CrLID & ",'Cr'," & VchType1 & ",'" & strNarration & "','" & strPart1 & "'," & Val(txtFreightCharge.Text) & "," & DirectCast(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & strNarr & "'," & Set1 & ")"
+                strSQL = "INSERT INTO [tblAccounts] ([AccountID],[VchId],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountC],[SalesManID],[Narration],[Set]) VALUES (" & ACID & "," & ID & ",'" & strInvNo & "','" & VchType & "','" & strDate & "'," & CrLID & ",'Cr'," & VchType1 & ",'" & strNarration & "','" & strPart1 & "'," & Val(txtFreightCharge.Text) & "," & DirectCast(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & strNarr & "'," & Set1 & ")"
                 If obj.ExecuteQuery(strSQL) = 0 Then Temp = True
             End If
 
@@ -278,11 +279,11 @@ Partial Public Class frmPurchase
                     strPart1 = Replace(cboParty.Text, "'", "''")
                 End If
                 ACID = obj.GetMaxID("[AccountID]", "[tblAccounts]")
-                strSQL = "INSERT INTO [tblAccounts] ([AccountID],[VchId],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountD],[SalesManID],[Narration],[Set]) VALUES (" & ACID & "," & ID & ",'" & strInvNo & "','" & VchType & "','" & dtpDate.Value.Date & "'," & VchType1 & ",'Dr'," & CrLID & ",'" & strNarration & "','" & strPart & "'," & Val(txtCustomsDuty.Text) & "," & DirectCast(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & strNarr & "',1)"
+                strSQL = "INSERT INTO [tblAccounts] ([AccountID],[VchId],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountD],[SalesManID],[Narration],[Set]) VALUES (" & ACID & "," & ID & ",'" & strInvNo & "','" & VchType & "','" & strDate & "'," & VchType1 & ",'Dr'," & CrLID & ",'" & strNarration & "','" & strPart & "'," & Val(txtCustomsDuty.Text) & "," & DirectCast(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & strNarr & "',1)"
                 If obj.ExecuteQuery(strSQL) = 0 Then Temp = True
 
                 ACID = obj.GetMaxID("[AccountID]", "[tblAccounts]")
-                strSQL = "INSERT INTO [tblAccounts] ([AccountID],[VchId],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountC],[SalesManID],[Narration],[Set]) VALUES (" & ACID & "," & ID & ",'" & strInvNo & "','" & VchType & "','" & dtpDate.Value.Date & "'," & CrLID & ",'Cr'," & VchType1 & ",'" & strNarration & "','" & strPart1 & "'," & Val(txtCustomsDuty.Text) & "," & DirectCast(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & strNarr & "'," & Set1 & ")"
+                strSQL = "INSERT INTO [tblAccounts] ([AccountID],[VchId],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountC],[SalesManID],[Narration],[Set]) VALUES (" & ACID & "," & ID & ",'" & strInvNo & "','" & VchType & "','" & strDate & "'," & CrLID & ",'Cr'," & VchType1 & ",'" & strNarration & "','" & strPart1 & "'," & Val(txtCustomsDuty.Text) & "," & DirectCast(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & strNarr & "'," & Set1 & ")"
                 If obj.ExecuteQuery(strSQL) = 0 Then Temp = True
 
             End If
