@@ -75,6 +75,7 @@ Partial Public Class frmPurchase
         ' The output file is overwritten on each print. If the template is missing, an empty file
         ' is still sent to the printer.
         Dim objWriter As New System.IO.StreamWriter("C:\TELRIZO\Data\BarcodePrint.txt")
+        Try
 
         If System.IO.File.Exists(strFileName) Then
             Dim strLines As String() = File.ReadAllLines(strFileName)
@@ -119,9 +120,9 @@ Partial Public Class frmPurchase
                                     SalesItem = SalesItem.Insert(uptoleft, Me.grd.Cell(j, 3).Text)
                                 End If
                                 If sqr = "<BCODE" Then
-                                    ' Unlike the other tags, BCODE cuts without padding first, so
-                                    ' SalesItem must already hold at least uptoleft characters or
-                                    ' Substring throws.
+                                    ' Unlike the other tags, BCODE pads and cuts to uptoleft, so no
+                                    ' space follows the inserted value.
+                                    SalesItem = SalesItem.PadRight(uptoleft, " ")
                                     SalesItem = SalesItem.Substring(0, uptoleft)
                                     SalesItem = SalesItem.Insert(uptoleft, Me.grd.Cell(j, 5).Text)
                                 End If
@@ -161,9 +162,11 @@ Partial Public Class frmPurchase
                 Next
             Next
         End If
+        Finally
         ' Closed before printing so all lines are on disk when BillPrint reads the file.
         objWriter.Close()
         objWriter.Dispose()
+        End Try
         Dim lp As New clsLinePrinter
         lp.BillPrint(cboPrinter.Text, "C:\TELRIZO\Data\BarcodePrint.txt")
     End Sub
