@@ -21,6 +21,8 @@ Public Class frmReports
                 Dim fnt As New Font(grd.Font.Name, grd.Font.Size, FontStyle.Bold)
                 Dim sz As SizeF
                 sz = g.MeasureString(ds.Tables(0).Columns(i).Caption, fnt)
+                fnt.Dispose()
+                g.Dispose()
                 If grd.Column(i + 1).Width < sz.Width + 10 Then
                     grd.Column(i + 1).Width = sz.Width + 10
                 End If
@@ -127,6 +129,8 @@ Public Class frmReports
                 Dim fnt As New Font(grd.Font.Name, grd.Font.Size, FontStyle.Bold)
                 Dim sz As SizeF
                 sz = g.MeasureString(ds.Tables(0).Columns(i).Caption, fnt)
+                fnt.Dispose()
+                g.Dispose()
                 If grd.Column(i + 1).Width < sz.Width + 10 Then
                     grd.Column(i + 1).Width = sz.Width + 10
                 End If
@@ -228,6 +232,8 @@ Public Class frmReports
                 Dim fnt As New Font(grd.Font.Name, grd.Font.Size, FontStyle.Bold)
                 Dim sz As SizeF
                 sz = g.MeasureString(ds.Tables(0).Columns(k).Caption, fnt)
+                fnt.Dispose()
+                g.Dispose()
                 If grd.Column(k + 1).Width < sz.Width + 10 Then
                     grd.Column(k + 1).Width = sz.Width + 10
                 End If
@@ -255,7 +261,7 @@ Public Class frmReports
             grd.Rows = 2
             For i = 0 To ds.Tables(0).Rows.Count - 1
                 For k = 0 To ds.Tables(0).Columns.Count - 1
-                    If ds.Tables(0).Columns(k).DataType Is dt.GetType Then
+                    If ds.Tables(0).Columns(k).DataType Is dt.GetType AndAlso Not IsDBNull(ds.Tables(0).Rows(i).Item(k)) Then
                         grd.Cell(i + 1, k + 1).Text = FormatDateTime(CType(ds.Tables(0).Rows(i).Item(k), Date), DateFormat.ShortDate)
                     ElseIf ds.Tables(0).Columns(k).DataType.ToString() = "System.Decimal" Or ds.Tables(0).Columns(k).DataType.ToString() = "System.Double" Then
                         If IsDBNull(ds.Tables(0).Rows(i).Item(k)) = False Then grd.Cell(i + 1, k + 1).Text = Val(ds.Tables(0).Rows(i).Item(k)).ToString("0.00")
@@ -296,6 +302,7 @@ Public Class frmReports
         Catch ex As Exception
             pb.Visible = False
             lblStatus.Visible = False
+            MsgBox(ex.Message)
         End Try
         For k = 1 To grd.Cols - 1
             grd.Column(k).Locked = True
@@ -329,7 +336,7 @@ Public Class frmReports
             condition = " AND [tblStockHistory].[CostCenterId]=" & CostCenterId
             strsql = "SELECT DISTINCT [tblItemMaster].[ItemID],[tblItemMaster].[ItemName] FROM tblStockHistory,tblItemMaster WHERE " & _
                      "tblStockHistory.ItemID=tblItemMaster.ItemID  AND " & _
-                     "[tblStockHistory].[VchDate] BETWEEN '" & FromDate & "' AND '" & ToDate & "' " & condition & " ORDER BY tblItemMaster.ItemName"
+                     "[tblStockHistory].[VchDate] BETWEEN '" & FromDate.ToString("yyyyMMdd HH:mm:ss.fff", Globalization.CultureInfo.InvariantCulture) & "' AND '" & ToDate.ToString("yyyyMMdd HH:mm:ss.fff", Globalization.CultureInfo.InvariantCulture) & "' " & condition & " ORDER BY tblItemMaster.ItemName"
             If Type = "Category" Then
                 strsql = "SELECT DISTINCT [tblItemMaster].[CategoryID],[tblItemMaster].[Category] FROM tblStockHistory,tblItemMaster WHERE " & _
                          "tblStockHistory.ItemID=tblItemMaster.ItemID  AND " & _
@@ -409,7 +416,7 @@ Public Class frmReports
                                 "BETWEEN '" & FromDate & "' AND '" & ToDate & "' AND tblItemMaster.[ItemID]=" & drow("ItemID").ToString & condition & ") AS Balance," & _
                              "(select SUM(tblStockHistory.QtyIN) From tblStockHistory,tblItemMaster " & _
                                 "where tblStockHistory.ItemID=tblItemMaster.ItemID  AND (VchType='OpeningStock' OR VchType='Opening' OR VchDate < '" & FromDate & _
-                                "') AND VchDate BETWEEN '" & FromDate & "' AND '" & ToDate & "' AND tblItemMaster.[ItemID]=" & drow("ItemID").ToString & condition & ") AS Opening," & _
+                                "') AND tblItemMaster.[ItemID]=" & drow("ItemID").ToString & condition & ") AS Opening," & _
                              "(select SUM(tblStockHistory.QtyOut) From tblStockHistory,tblItemMaster " & _
                                 "where tblStockHistory.ItemID=tblItemMaster.ItemID  AND (VchType='Sales' or VchType='PettySales' or VchType='POS') AND VchDate BETWEEN '" & FromDate & "' AND '" & ToDate & "' " & _
                                 "AND tblItemMaster.[ItemID]=" & drow("ItemID").ToString & condition & ") AS Sales," & _
@@ -579,7 +586,7 @@ Public Class frmReports
                                 "BETWEEN '" & FromDate & "' AND '" & ToDate & "' AND tblItemMaster.[ItemID]=" & drow("ItemID").ToString & condition & ") AS Balance," & _
                              "(select SUM(tblStockHistory.QtyIN) From tblStockHistory,tblItemMaster " & _
                                 "where tblStockHistory.ItemID=tblItemMaster.ItemID  AND (VchType='OpeningStock' OR VchType='Opening' OR VchDate < '" & FromDate & _
-                                "') AND VchDate BETWEEN '" & FromDate & "' AND '" & ToDate & "' AND tblItemMaster.[ItemID]=" & drow("ItemID").ToString & condition & ") AS Opening," & _
+                                "') AND tblItemMaster.[ItemID]=" & drow("ItemID").ToString & condition & ") AS Opening," & _
                              "(select SUM(tblStockHistory.QtyOut) From tblStockHistory,tblItemMaster " & _
                                 "where tblStockHistory.ItemID=tblItemMaster.ItemID  AND (VchType='Sales' or VchType='PettySales' or VchType='POS') AND VchDate BETWEEN '" & _
                                 FromDate & "' AND '" & ToDate & "' " & _
@@ -811,6 +818,8 @@ Public Class frmReports
                     Dim fnt As New Font(grd.Font.Name, grd.Font.Size, FontStyle.Bold)
                     Dim sz As SizeF
                     sz = g.MeasureString(ds.Tables(0).Columns(i).Caption, fnt)
+                    fnt.Dispose()
+                    g.Dispose()
                     If grd.Column(i + 1).Width < sz.Width + 10 Then
                         grd.Column(i + 1).Width = sz.Width + 10
                     End If
@@ -911,10 +920,10 @@ Public Class frmReports
             If rptType = "Sum" Then
                 If VchType = "Sales" Or VchType = "PettySales" Or VchType = "POS" Then
                     Condi1 = strTaxMode & strVchType & strBillType
-                    str1 = " GROUP BY CONVERT(VARCHAR(10),[tblSales].[InvDate],105)"
-                    strsql = "SELECT CONVERT(VARCHAR(10),[tblSales].[InvDate],105) AS [Date],SUM([tblSales].[NonTaxableAmt]) AS [NonTaxable]," & _
+                    str1 = " GROUP BY CONVERT(DATETIME,CONVERT(VARCHAR(8),[tblSales].[InvDate],112))"
+                    strsql = "SELECT CONVERT(DATETIME,CONVERT(VARCHAR(8),[tblSales].[InvDate],112)) AS [Date],SUM([tblSales].[NonTaxableAmt]) AS [NonTaxable]," & _
                              "SUM([tblSales].[CessAmt]) AS [Cess Amount],SUM([tblSales].[OtherExpense]) AS [Other Expense],SUM([tblSales].[Discount]) AS [Cash Discount],SUM([tblSales].[Roundoff]) AS [Roundoff],SUM([tblSales].[BillAmt]) AS [Bill Amount] " & _
-                             " FROM [tblSales] WHERE [tblSales].[InvDate] BETWEEN '" & DFrom & "' AND '" & DTo & "' " & Condi1 & str1 & " ORDER BY CONVERT(VARCHAR(10),[tblSales].[InvDate],105)"
+                             " FROM [tblSales] WHERE [tblSales].[InvDate] BETWEEN '" & DFrom & "' AND '" & DTo & "' " & Condi1 & str1 & " ORDER BY CONVERT(DATETIME,CONVERT(VARCHAR(8),[tblSales].[InvDate],112))"
                 End If
                 If VchType = "Purchase" Or VchType = "LocalPurchase" Then
                     Condi1 = strTaxMode & strVchType & strBillType
@@ -1046,10 +1055,10 @@ Public Class frmReports
                 Application.DoEvents()
                 For Each drow As Object In ds1.Tables(0).Rows
                     Try
-                        If Val(drow("TaxPer")) <> 0 Then ds.Tables(0).Columns.Add(drow("TaxPer").ToString & "% Taxable", GetType(Double))
-                        If Val(drow("IGSTPer")) <> 0 Then ds.Tables(0).Columns.Add(drow("IGSTPer").ToString & "% IGST Amt", GetType(Double))
-                        If Val(drow("CGSTPer")) <> 0 Then ds.Tables(0).Columns.Add(drow("CGSTPer").ToString & "% CGST Amt", GetType(Double))
-                        If Val(drow("SGSTPer")) <> 0 Then ds.Tables(0).Columns.Add(drow("SGSTPer").ToString & "% SGST Amt", GetType(Double))
+                        If Val(drow("TaxPer")) <> 0 AndAlso Not ds.Tables(0).Columns.Contains(drow("TaxPer").ToString & "% Taxable") Then ds.Tables(0).Columns.Add(drow("TaxPer").ToString & "% Taxable", GetType(Double))
+                        If Val(drow("IGSTPer")) <> 0 AndAlso Not ds.Tables(0).Columns.Contains(drow("IGSTPer").ToString & "% IGST Amt") Then ds.Tables(0).Columns.Add(drow("IGSTPer").ToString & "% IGST Amt", GetType(Double))
+                        If Val(drow("CGSTPer")) <> 0 AndAlso Not ds.Tables(0).Columns.Contains(drow("CGSTPer").ToString & "% CGST Amt") Then ds.Tables(0).Columns.Add(drow("CGSTPer").ToString & "% CGST Amt", GetType(Double))
+                        If Val(drow("SGSTPer")) <> 0 AndAlso Not ds.Tables(0).Columns.Contains(drow("SGSTPer").ToString & "% SGST Amt") Then ds.Tables(0).Columns.Add(drow("SGSTPer").ToString & "% SGST Amt", GetType(Double))
                     Catch ex As Exception
 
                     End Try
@@ -1068,6 +1077,8 @@ Public Class frmReports
                     Dim fnt As New Font(grd.Font.Name, grd.Font.Size, FontStyle.Bold)
                     Dim sz As SizeF
                     sz = g.MeasureString(ds.Tables(0).Columns(i).Caption, fnt)
+                    fnt.Dispose()
+                    g.Dispose()
                     If grd.Column(i + 1).Width < sz.Width + 10 Then
                         grd.Column(i + 1).Width = sz.Width + 10
                     End If
@@ -1212,7 +1223,7 @@ Public Class frmReports
         grd.PageSetup.CenterHorizontally = True
         grd.PageSetup.PrintFixedRow = True
         grd.PageSetup.PrintGridLines = True
-        Dim _papersz As Printing.PaperSize = New Printing.PaperSize("A4", 595, 842)
+        Dim _papersz As Printing.PaperSize = New Printing.PaperSize("A4", 827, 1169)
         grd.PageSetup.PaperSize = _papersz
     End Sub
 
