@@ -61,6 +61,7 @@ Public Class frmKOTWSPrint
             d.Document = pd
             d.ShowDialog()
             pd.Dispose()
+            d.Dispose()
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try

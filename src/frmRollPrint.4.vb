@@ -63,6 +63,7 @@ Partial Public Class frmRollPrint
             d.Document = pd
             d.ShowDialog()
             pd.Dispose()
+            d.Dispose()
 
         Catch ex As Exception
             MessageBox.Show(ex.Message)
@@ -87,7 +88,7 @@ Partial Public Class frmRollPrint
             pl.Size = New Size(nPaperWidth, nPaperHeight)
             Dim p As New Point(0, nMargin + nHeaderHeight)
             dgv.Location = p
-            dgv.Width = Me.Right - 3
+            dgv.Width = pl.Width - 3
 
             dgv.ColumnHeadersDefaultCellStyle.Font = New Font(cboItemFont.Text, Val(txtItemSize.Text))
             dgv.ColumnHeadersHeight = 25
