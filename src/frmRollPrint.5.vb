@@ -262,6 +262,7 @@ Partial Public Class frmRollPrint
                                     ' with this description line, not with the item name.
                                     yPos = yPos + printFont.Height + spacing
                                     Lines = Lines + 1
+                                    rect.Y = yPos
                                     If ColNameAlignment = "Right" Then
                                         measure = (e.Graphics.MeasureString(TEXT, printFont))
                                         printArea = New Point(Lx2 - measure.Width, yPos)
@@ -568,7 +569,7 @@ Partial Public Class frmRollPrint
                                     If childColName = "TaxableAmt" Then
                                         mystring = frm.lblTaxableAmt.Text
                                     End If
-                                    If childColName = "NonTaxableAmt" Then
+                                    If childColName = "NonTaxable" Then
                                         mystring = frm.lblNonTaxAmt.Text
                                     End If
                                     If childColName = "TaxAmt" Then
