@@ -174,14 +174,17 @@ Partial Public Class frmRollPrint
         TreeLoad()
         Try
             Dim LogoPath As String = Application.StartupPath() + "//Resources//Logo.jpg"
+            Dim SharedLogo As Image = Nothing
             If File.Exists(LogoPath) Then
-                Me.CompanyLogo.BackgroundImage = Image.FromFile(LogoPath)
+                SharedLogo = Image.FromFile(LogoPath)
+                Me.CompanyLogo.BackgroundImage = SharedLogo
             End If
             ' The company-specific logo is assigned after the shared one, so it wins when both
             ' exist. Any load error is swallowed, and the form keeps whatever image was set last.
             LogoPath = Application.StartupPath() + "//Resources//" + GCompanyCode + "//Logo.jpg"
             If File.Exists(LogoPath) Then
                 Me.CompanyLogo.BackgroundImage = Image.FromFile(LogoPath)
+                If SharedLogo IsNot Nothing Then SharedLogo.Dispose()
             End If
         Catch ex As Exception
         End Try
