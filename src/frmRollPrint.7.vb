@@ -363,6 +363,7 @@ Partial Public Class frmRollPrint
                     ' logo must be released before Logo.jpg is overwritten below. The empty catch
                     ' covers the case where no logo image is set yet.
                     CompanyLogo.BackgroundImage.Dispose()
+                    CompanyLogo.BackgroundImage = Nothing
                 Catch ex As Exception
                 End Try
                 Dim fname As String = System.IO.Path.GetFileName(txtPath.Text)
