@@ -33,6 +33,7 @@ Partial Public Class frmRollPrint
     ''' WindowsPrint root.
     ''' </summary>
     Sub Save()
+        Dim Writer As XmlTextWriter = Nothing
         Try
             ' The writer does not create folders, so the folder must exist before the file is
             ' opened.
@@ -43,7 +44,7 @@ Partial Public Class frmRollPrint
             ' scheme gives Path\Sales_ThermalWSPrint.xml.
             Dim FileName As String = Path & "\" & frm.VchType & "_" & SchemeName & ".xml"
             ' An existing template of the same name is overwritten.
-            Dim Writer As XmlTextWriter = New XmlTextWriter(FileName, System.Text.Encoding.UTF8)
+            Writer = New XmlTextWriter(FileName, System.Text.Encoding.UTF8)
             ' True writes standalone="yes" in the declaration.
             Writer.WriteStartDocument(True)
             Writer.Formatting = Formatting.Indented
@@ -269,6 +270,8 @@ Partial Public Class frmRollPrint
             MessageBox.Show("The template has been Saved")
         Catch ex As Exception
             MessageBox.Show(ex.Message)
+        Finally
+            If Writer IsNot Nothing Then Writer.Close()
         End Try
     End Sub
     ''' <summary>
