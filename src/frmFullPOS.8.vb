@@ -247,6 +247,7 @@ Partial Public Class frmFullPOS
                 ' call.
                 bln = obj.SQLBulkQuery(strKSql)
                 If bln = False Then
+                    strKSql = ""
                     Cursor = Cursors.Default
                     Savings = False
                     Exit Sub
@@ -323,6 +324,8 @@ Partial Public Class frmFullPOS
                 NewEntry()
                 Cursor = Cursors.Default
             Catch ex As Exception
+                strKSql = ""
+                Cursor = Cursors.Default
                 MsgBox(ex.Message, MsgBoxStyle.Information)
             End Try
             ' Savings is cleared after the try on both success and error.
@@ -844,6 +847,7 @@ Partial Public Class frmFullPOS
                 ' left as it was for another attempt.
                 bln = obj.SQLBulkQuery(strSql)
                 If bln = False Then
+                    strSql = ""
                     Cursor = Cursors.Default
                     Savings = False
                     Exit Sub
@@ -897,6 +901,8 @@ Partial Public Class frmFullPOS
                 Bind()
                 Cursor = Cursors.Default
             Catch ex As Exception
+                strSql = ""
+                Cursor = Cursors.Default
                 MsgBox(ex.Message, MsgBoxStyle.Information)
             End Try
         End If

@@ -194,6 +194,7 @@ Partial Public Class frmPurchase
             End If
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MsgBox(ex.Message, MsgBoxStyle.Information)
         End Try
     End Sub

@@ -176,7 +176,7 @@ Partial Public Class frmSales
             End If
 
             Dim Res As Boolean = obj.SQLBulkQuery(strSql)
-            If Res = False Then Cursor = Cursors.Default : Exit Sub
+            If Res = False Then strSql = "" : Cursor = Cursors.Default : Exit Sub
             If VchType = "Sales" Or VchType = "PettySales" Then
                 Dim TotalCount As Integer = clbKOT.Items.Count - 1
                 For i As Integer = 0 To TotalCount
@@ -221,6 +221,8 @@ Partial Public Class frmSales
             Cursor = Cursors.Default
             Exit Sub
         Catch ex As Exception
+            strSql = ""
+            Cursor = Cursors.Default
             MsgBox(ex.Message, MsgBoxStyle.Information)
         End Try
     End Sub
