@@ -277,7 +277,7 @@ Partial Public Class frmSales
                     ' must be built before this point.
                     CrLID = taxInc
 
-                    q = "INSERT INTO [tblAccounts] ([AccountID],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountD],[SalesManID],[Narration],[VchId],[Set]) VALUES(" & MaxID & ",'" & SqlText(txtInvNo.Text) & "','" & VchType & "','" & dtpDate.Value.Date & "'," & DrLID & ",'Cr'," & CrLID & ",'" & Particular & "','" & SqlText(tmpParty) & "'," & Val(lblTaxAmt.Text) & "," & DirectCast(Me.cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & SqlText(txtNarration.Text) & "'," & ID & "," & Set1 & ")"
+                    q = "INSERT INTO [tblAccounts] ([AccountID],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountD],[SalesManID],[Narration],[VchId],[Set]) VALUES(" & MaxID & ",'" & SqlText(txtInvNo.Text) & "','" & VchType & "','" & dtpDate.Value.Date & "'," & DrLID & ",'Dr'," & CrLID & ",'" & Particular & "','" & SqlText(tmpParty) & "'," & Val(lblTaxAmt.Text) & "," & DirectCast(Me.cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & SqlText(txtNarration.Text) & "'," & ID & "," & Set1 & ")"
                     strSql = strSql & q & vbCrLf
                     MaxID = MaxID + 1
 

@@ -38,6 +38,8 @@ Public Class SalesTests
         Assert.Equal(0.0, CDbl(TestApp.Scalar("SELECT [NonTaxable] FROM [tblSalesDetails] WHERE [InvId]=" & Id & " AND [ItemId]=4")))
         Assert.Equal(Before - 2, Stock(4))
         Assert.Equal(0.27, Math.Round(CDbl(TestApp.Scalar("SELECT SUM([AmountC]) FROM [tblAccounts] WHERE [TrType]='Sales' AND [VchId]=" & Id & " AND [DrLID]=22")), 2))
+        ' The debit row of each posted pair, the tax one too, reads Dr.
+        Assert.Equal(0, CInt(TestApp.Scalar("SELECT COUNT(*) FROM [tblAccounts] WHERE [TrType]='Sales' AND [VchId]=" & Id & " AND [AmountD]>0 AND [DrCr]<>'Dr'")))
     End Sub
 
     ' Job 25: the cash desk takes the tender and the sale keeps the cash and the balance.
