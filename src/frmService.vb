@@ -135,11 +135,11 @@ Public Class frmService
             ' and the whole voucher is then rolled back rather than partly saved.
             SQL = "INSERT INTO [tblService] " & _
                 " ([VchId],[VchNo],[AN],[VchDate],[ServiceTaxPer],[ServiceTax],[Amount],[SalesmanId],[SalesMan],[Narration],[UserId],[Date])" & _
-                "VALUES (" & ID & ",'" & txtVchNo.Text & "'," & AN & ",'" & dtpDate.Value.Date & "'," & Val(txtServiceTaxPer.Text) & "," & Val(txtServiceTax.Text) & "," & Val(lblAmount.Text) & "," & _
+                "VALUES (" & ID & ",'" & txtVchNo.Text.Replace("'", "''") & "'," & AN & ",'" & dtpDate.Value.Date & "'," & Val(txtServiceTaxPer.Text) & "," & Val(txtServiceTax.Text) & "," & Val(lblAmount.Text) & "," & _
                 CType(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & cboSalesMan.Text.Replace("'", "''") & "','" & txtNarration.Text.Replace("'", "''") & "'," & UserID & ",'" & Date.Now & "')"
             If EditMode = True Then
                 SQL = "UPDATE [tblService] SET " & _
-                   "[VchNo] = '" & txtVchNo.Text & "',[VchDate] ='" & dtpDate.Value.Date & "',[ServiceTaxPer]=" & Val(txtServiceTaxPer.Text) & ",[ServiceTax]=" & Val(txtServiceTax.Text) & ",[Amount]=" & Val(lblAmount.Text) & "," & _
+                   "[VchNo] = '" & txtVchNo.Text.Replace("'", "''") & "',[VchDate] ='" & dtpDate.Value.Date & "',[ServiceTaxPer]=" & Val(txtServiceTaxPer.Text) & ",[ServiceTax]=" & Val(txtServiceTax.Text) & ",[Amount]=" & Val(lblAmount.Text) & "," & _
                     "[SalesmanId] = " & CType(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",[SalesMan]='" & cboSalesMan.Text.Replace("'", "''") & "',[Narration] = '" & _
                     txtNarration.Text.Replace("'", "''") & "' " & _
                     " WHERE [VchId]=" & ID
@@ -213,7 +213,7 @@ Public Class frmService
             AccountID = obj.GetMaxID("[AccountID]", "[tblAccounts]")
             SQL = "INSERT INTO [tblAccounts] " & _
                 "([AccountID],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountD],[SalesManID],[Narration],[VchId],[Set]) VALUES(" & _
-                AccountID & ",'" & txtVchNo.Text & "','Service','" & dtpDate.Value.Date & "'," & CrLID & ",'Dr'," & DID & ",'" & Narr & "','" & Sn1 & "'," & Val(lblAmount.Text) - Val(txtServiceTax.Text) & "," & _
+                AccountID & ",'" & txtVchNo.Text.Replace("'", "''") & "','Service','" & dtpDate.Value.Date & "'," & CrLID & ",'Dr'," & DID & ",'" & Narr & "','" & Sn1 & "'," & Val(lblAmount.Text) - Val(txtServiceTax.Text) & "," & _
                 CType(Me.cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & Me.txtNarration.Text.Replace("'", "''") & "'," & ID & "," & SrNo & ")"
             If obj.ExecuteQuery(SQL) = 0 Then Err = True
 
@@ -222,7 +222,7 @@ Public Class frmService
             AccountID = obj.GetMaxID("[AccountID]", "[tblAccounts]")
             SQL = "INSERT INTO [tblAccounts] " & _
                   "([AccountID],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountC],[SalesManID],[Narration],[VchId],[Set]) VALUES(" & _
-                  AccountID & ",'" & txtVchNo.Text & "','Service','" & dtpDate.Value.Date & "'," & DID & ",'Cr'," & CrLID & ",'" & Narr & "','" & SN & "'," & Val(lblAmount.Text) - Val(txtServiceTax.Text) & "," & _
+                  AccountID & ",'" & txtVchNo.Text.Replace("'", "''") & "','Service','" & dtpDate.Value.Date & "'," & DID & ",'Cr'," & CrLID & ",'" & Narr & "','" & SN & "'," & Val(lblAmount.Text) - Val(txtServiceTax.Text) & "," & _
                   CType(Me.cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & Me.txtNarration.Text.Replace("'", "''") & "'," & _
                   ID & ",1)"
             If obj.ExecuteQuery(SQL) = 0 Then Err = True
@@ -235,14 +235,14 @@ Public Class frmService
                 AccountID = obj.GetMaxID("[AccountID]", "[tblAccounts]")
                 SQL = "INSERT INTO [tblAccounts] " & _
                     "([AccountID],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountD],[SalesManID],[Narration],[VchId],[Set]) VALUES(" & _
-                    AccountID & ",'" & txtVchNo.Text & "','Service','" & dtpDate.Value.Date & "'," & CrLID & ",'Cr'," & DID & ",'" & Narr & "','" & Sn1 & "'," & Val(txtServiceTax.Text) & "," & _
+                    AccountID & ",'" & txtVchNo.Text.Replace("'", "''") & "','Service','" & dtpDate.Value.Date & "'," & CrLID & ",'Dr'," & DID & ",'" & Narr & "','" & Sn1 & "'," & Val(txtServiceTax.Text) & "," & _
                     CType(Me.cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & Me.txtNarration.Text.Replace("'", "''") & "'," & ID & "," & SrNo & ")"
                 If obj.ExecuteQuery(SQL) = 0 Then Err = True
 
                 AccountID = obj.GetMaxID("[AccountID]", "[tblAccounts]")
                 SQL = "INSERT INTO [tblAccounts] " & _
                       "([AccountID],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountC],[SalesManID],[Narration],[VchId],[Set]) VALUES(" & _
-                      AccountID & ",'" & txtVchNo.Text & "','Service','" & dtpDate.Value.Date & "'," & DID & ",'Cr'," & CrLID & ",'" & Narr & "','" & SN & "'," & Val(txtServiceTax.Text) & "," & _
+                      AccountID & ",'" & txtVchNo.Text.Replace("'", "''") & "','Service','" & dtpDate.Value.Date & "'," & DID & ",'Cr'," & CrLID & ",'" & Narr & "','" & SN & "'," & Val(txtServiceTax.Text) & "," & _
                       CType(Me.cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & Me.txtNarration.Text.Replace("'", "''") & "'," & _
                       ID & ",1)"
                 If obj.ExecuteQuery(SQL) = 0 Then Err = True
@@ -275,15 +275,15 @@ Public Class frmService
         Me.Top = frmMain.Size.Height / 2 - Me.Size.Height / 2 - 42
     End Sub
     Sub NewEntry()
-        lblAmount.Text = "0.00"
-        txtServiceTaxPer.Text = "5"
-        txtServiceTax.Text = "0.00"
         For RI As Integer = Me.grd.Rows - 1 To 1 Step -1
             Me.grd.Row(RI).Delete()
         Next
         With Me.grd
             .Rows = 2
         End With
+        lblAmount.Text = "0.00"
+        txtServiceTaxPer.Text = "5"
+        txtServiceTax.Text = "0.00"
         txtVchNo.Text = (obj.GetVchID("AN", "tblService", ""))
         txtNarration.Text = ""
         dtpDate.Focus()
@@ -347,7 +347,7 @@ Public Class frmService
     End Sub
 
     Private Sub txtServiceTaxPer_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtServiceTaxPer.TextChanged
-        txtServiceTax.Text = (Val(lblAmount.Text) * Val(txtServiceTaxPer.Text) / 100).ToString("0.00")
+        Sum()
     End Sub
     ''' <summary>
     ''' Draws one page only, because HasMorePages is never set. The layout uses fixed bands: the
@@ -373,16 +373,19 @@ Public Class frmService
         ' Print Company Address
 
         TopMargin += BoldFont.Height + 5
+        BoldFont.Dispose()
         BoldFont = New Font("Microsoft Sans Serif", 10, FontStyle.Regular)
         prtCName = New RectangleF(e.MarginBounds.Left, TopMargin, e.MarginBounds.Width, BoldFont.Height)
         e.Graphics.DrawString(GCompanyAddress, BoldFont, Brushes.Black, prtCName, alignment)
 
         ' The receipt title sits just above the Top+150 rule, whatever the address height.
         TopMargin = e.MarginBounds.Top + 150 - BoldFont.Height - 5
+        BoldFont.Dispose()
         BoldFont = New Font("Times New Roman", 14, FontStyle.Bold)
         prtCName = New RectangleF(e.MarginBounds.Left, TopMargin, e.MarginBounds.Width, BoldFont.Height)
         e.Graphics.DrawString(CompName, BoldFont, Brushes.Black, prtCName, alignment)
 
+        BoldFont.Dispose()
         BoldFont = New Font("Microsoft Sans Serif", 10, FontStyle.Regular)
         BoldPoint = New Point(e.MarginBounds.Right - 200, e.MarginBounds.Top + 150 - BoldFont.Height * 2 - 10)
         e.Graphics.DrawString("Vch No : " & Me.txtVchNo.Text, BoldFont, Brushes.Black, BoldPoint)
@@ -391,6 +394,7 @@ Public Class frmService
 
         e.Graphics.DrawLine(BwPen, e.MarginBounds.Left, e.MarginBounds.Top + 150, e.MarginBounds.Right, e.MarginBounds.Top + 150)
 
+        BoldFont.Dispose()
         BoldFont = New Font("Microsoft Sans Serif", 10, FontStyle.Bold)
         '  Print Items Header
         TopMargin = e.MarginBounds.Top + 150 + 5
@@ -406,6 +410,7 @@ Public Class frmService
 
         e.Graphics.DrawLine(BwPen, e.MarginBounds.Left + 100, e.MarginBounds.Top + 150, e.MarginBounds.Left + 100, e.MarginBounds.Bottom - 100)
 
+        BoldFont.Dispose()
         BoldFont = New Font("Microsoft Sans Serif", 10, FontStyle.Regular)
         '  Print Items 
         TopMargin = e.MarginBounds.Top + 180 + 5
@@ -426,6 +431,7 @@ Public Class frmService
         e.Graphics.DrawLine(BwPen, e.MarginBounds.Left, e.MarginBounds.Bottom - 100, e.MarginBounds.Right, e.MarginBounds.Bottom - 100)
 
         TopMargin = e.MarginBounds.Bottom - 100 + 5
+        BoldFont.Dispose()
         BoldFont = New Font("Microsoft Sans Serif", 10, FontStyle.Bold)
         BoldPoint = New Point(e.MarginBounds.Right - 200, TopMargin)
         e.Graphics.DrawString(Val(Me.lblAmount.Text).ToString("0.00"), BoldFont, Brushes.Black, BoldPoint)
@@ -435,9 +441,12 @@ Public Class frmService
         ' The amount in words is taken from the tax-inclusive total.
         e.Graphics.DrawString(CStr(InWords(Me.lblAmount.Text)), BoldFont, Brushes.Black, BoldPoint)
 
+        BoldFont.Dispose()
         BoldFont = New Font("Times New Roman", 12, FontStyle.Bold)
         BoldPoint = New Point(e.MarginBounds.Right - 250, e.MarginBounds.Bottom - BoldFont.Height - 20)
         e.Graphics.DrawString("Authorized Signatory", BoldFont, Brushes.Black, BoldPoint)
+        BoldFont.Dispose()
+        BwPen.Dispose()
     End Sub
     Private Function PreparePrintDocument() As PrintDocument
         Dim pd As New PrintDocument
@@ -454,16 +463,20 @@ Public Class frmService
     End Function
     Public Sub PrintPreview()
         Try
-            Dim myPrintPreviewDlg As New PrintPreviewDialog()
-            myPrintPreviewDlg.PrintPreviewControl.Zoom = 1.0
-            myPrintPreviewDlg.Width = 1000
-            myPrintPreviewDlg.Height = 700
-            Dim pd As New Printing.PrintDocument
-            pd = PreparePrintDocument()
-            myPrintPreviewDlg.Document = pd
-            myPrintPreviewDlg.ShowDialog()
-            ' Disposed only after the preview dialog is closed.
-            pd.Dispose()
+            Using myPrintPreviewDlg As New PrintPreviewDialog()
+                myPrintPreviewDlg.PrintPreviewControl.Zoom = 1.0
+                myPrintPreviewDlg.Width = 1000
+                myPrintPreviewDlg.Height = 700
+                Dim pd As New Printing.PrintDocument
+                pd = PreparePrintDocument()
+                Try
+                    myPrintPreviewDlg.Document = pd
+                    myPrintPreviewDlg.ShowDialog()
+                Finally
+                    ' Disposed only after the preview dialog is closed.
+                    pd.Dispose()
+                End Try
+            End Using
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try

@@ -381,6 +381,10 @@ Public Class SalesTests
         Dim Id As Integer = New clsdbConnect("").GetMaxID("VchId", "tblService")
         Dim f = NewServiceReceipt(100)
         Assert.Equal(105.0, Val(f.lblAmount.Text))
+        ' A new tax percent taxes the lines again, not the taxed total.
+        f.txtServiceTaxPer.Text = "10"
+        Assert.Equal(110.0, Val(f.lblAmount.Text))
+        f.txtServiceTaxPer.Text = "5"
         f.SaveToolStripButton.PerformClick()
         f.Close()
         Assert.Equal(5.0, CDbl(TestApp.Scalar("SELECT [ServiceTax] FROM [tblService] WHERE [VchId]=" & Id)))
