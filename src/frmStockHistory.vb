@@ -94,6 +94,8 @@ Public Class frmStockHistory
                 Dim g As System.Drawing.Graphics = Me.CreateGraphics
                 Dim headerFont As New Font(grd.Font.Name, grd.Font.Size, FontStyle.Bold)
                 Dim drawSize As SizeF = g.MeasureString(DS.Tables(0).Columns(J).Caption, headerFont)
+                headerFont.Dispose()
+                g.Dispose()
 
                 ' Columns only ever widen here. A column keeps its width when its bold caption
                 ' plus 10 already fits.
@@ -116,8 +118,8 @@ Public Class frmStockHistory
                     Else
                         grd.Cell(rowCount + 1, ColCount + 1).Text = DS.Tables(0).Rows(rowCount).Item(ColCount).ToString
                     End If
-                    grd.Rows = grd.Rows + 1
                 Next
+                grd.Rows = grd.Rows + 1
             Next
             ' clmnWidth is a comma list of grid column numbers, which is the data column plus 1.
             ' Each listed column is forced to 200 wide. A non-numeric entry makes CInt throw, and
@@ -199,7 +201,7 @@ Public Class frmStockHistory
  "(SUM(tblStockHistory.QtyIN) * AVG([tblStockHistory].[" & Rate & "])) AS [Stock Value IN]," &
  "(SUM(tblStockHistory.QtyOut) * AVG([tblStockHistory].[" & Rate & "])) AS [Stock Value Out],((SUM(tblStockHistory.QtyIN)-SUM(tblStockHistory.QtyOut)) * AVG([tblStockHistory].[" & Rate & "])) AS [SOH Value] " &
  "FROM [tblItemMaster],[tblStockHistory] " &
- "WHERE [tblStockHistory].[ItemID]=[tblItemMaster].[ItemID] " & Condition & " AND [VchDate] BETWEEN '" & dtpFrom.Value.Date & "' AND '" & dtpTo.Value.Date & "'" &
+ "WHERE [tblStockHistory].[ItemID]=[tblItemMaster].[ItemID] " & Condition & " AND [VchDate] BETWEEN '" & dtpFrom.Value.Date.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture) & "' AND '" & dtpTo.Value.Date.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture) & "'" &
  " GROUP BY tblItemMaster.[ItemName],tblItemMaster.[ItemCode]"
 
             ' The batch filter only applies in this grouped-by-batch query. With the box
@@ -211,7 +213,7 @@ Public Class frmStockHistory
                 "(SUM(tblStockHistory.QtyIN) * AVG([tblStockHistory].[" & Rate & "])) AS [Stock Value IN]," &
                 "(SUM(tblStockHistory.QtyOut) * AVG([tblStockHistory].[" & Rate & "])) AS [Stock Value Out],((SUM(tblStockHistory.QtyIN)-SUM(tblStockHistory.QtyOut)) * AVG([tblStockHistory].[" & Rate & "])) AS [SOH Value] " &
                 "FROM [tblItemMaster],[tblStockHistory] " &
-                "WHERE [tblStockHistory].[ItemID]=[tblItemMaster].[ItemID] " & Condition & SelectBatchCode & " AND [VchDate] BETWEEN '" & dtpFrom.Value.Date & "' AND '" & dtpTo.Value.Date & "'" &
+                "WHERE [tblStockHistory].[ItemID]=[tblItemMaster].[ItemID] " & Condition & SelectBatchCode & " AND [VchDate] BETWEEN '" & dtpFrom.Value.Date.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture) & "' AND '" & dtpTo.Value.Date.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture) & "'" &
                 " GROUP BY [tblItemMaster].[ItemName],[tblItemMaster].[ItemCode],[tblStockHistory].[BatchCode]"
                 LoadWindow(strQuery, "", "1,2")
             Else
