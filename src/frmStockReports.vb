@@ -190,21 +190,21 @@ Public Class frmStockReports
                 ' Every report is limited to the single selected cost center. This form offers no
                 ' choice that spans all cost centers.
                 Dim strCC As String = " AND [tblStockHistory].[CostCenterId]=" & DirectCast(cboCostCenter.SelectedItem, ValueDescriptionPair).Value
-                ' FromTime and ToTime are put into the SQL through their default culture-formatted
-                ' string, so the server has to read the client's date-time format. The Expiry case
+                ' FromTime and ToTime are put into the SQL in the sortable "s" layout
+                ' (yyyy-MM-ddTHH:mm:ss), which does not follow the client's culture. The Expiry case
                 ' uses a fixed dd-MM-yyyy string instead. tp and strCC are repeated in every
                 ' subquery, so every column uses the same item and cost center filter.
                 sql = "SELECT DISTINCT [tblItemMaster].[Category],(Select SUM((tblStockHistory.QtyIN - tblStockHistory.QtyOut) + (tblStockHistory.FreeQtyIn-tblStockHistory.FreeQtyOut)) " & _
-                      "FROM [tblStockHistory],[tblItemMaster] WHERE [tblStockHistory].ItemID=tblItemMaster.ItemID  AND tblStockHistory.VchDate BETWEEN '" & FromTime & "' AND '" & ToTime & "' " & tp & strCC & ") AS Balance," & _
+                      "FROM [tblStockHistory],[tblItemMaster] WHERE [tblStockHistory].ItemID=tblItemMaster.ItemID  AND tblStockHistory.VchDate BETWEEN '" & FromTime.ToString("s") & "' AND '" & ToTime.ToString("s") & "' " & tp & strCC & ") AS Balance," & _
                       "(select SUM(tblStockHistory.QtyIN) From tblStockHistory,tblItemMaster where tblStockHistory.ItemID=tblItemMaster.ItemID  AND (VchType='OpeningStock'  OR VchType='Opening' " & _
-                      "OR  VchDate < '" & FromTime & "')" & tp & strCC & ") AS Opening,(select SUM(tblStockHistory.QtyOut) From tblStockHistory,tblItemMaster WHERE tblStockHistory.ItemID=tblItemMaster.ItemID  AND " & _
-                      "(VchType='Sales' OR VchType='PettySales' or VchType='POS') AND VchDate BETWEEN '" & FromTime & "' AND '" & ToTime & "' " & tp & strCC & ") AS Sales,(select SUM(tblStockHistory.QtyIN) From " & _
-                      "tblStockHistory,tblItemMaster where tblStockHistory.ItemID=tblItemMaster.ItemID AND (VchType='Purchase' OR VchType='LocalPurchase') AND  VchDate BETWEEN '" & FromTime & "' AND '" & ToTime & "' " & tp & strCC & ") AS Purchase,(select " & _
-                      "SUM(tblStockHistory.QtyIN) From tblStockHistory,tblItemMaster where tblStockHistory.ItemID=tblItemMaster.ItemID AND VchType='SalesReturn' AND VchDate BETWEEN '" & FromTime & "' AND '" & ToTime & "' " & tp & strCC & ") AS [Sales Return]," & _
-                      "(select SUM(tblStockHistory.QtyOut) From tblStockHistory,tblItemMaster where tblStockHistory.ItemID=tblItemMaster.ItemID AND VchType='PurchaseReturn' AND VchDate BETWEEN '" & FromTime & "' AND '" & ToTime & "' " & tp & strCC & ") AS [Purch.Return]," & _
-                      "(select SUM(tblStockHistory.FreeQtyIn) From tblStockHistory,tblItemMaster where tblStockHistory.ItemID=tblItemMaster.ItemID AND  VchDate BETWEEN '" & FromTime & "' AND '" & ToTime & "' " & tp & strCC & ") AS [Free In]," & _
-                      "(select SUM(tblStockHistory.FreeQtyOut) From tblStockHistory,tblItemMaster where tblStockHistory.ItemID=tblItemMaster.ItemID AND  VchDate BETWEEN '" & FromTime & "' AND '" & ToTime & "' " & tp & strCC & ") AS [Free Out] " & _
-                      "FROM [tblStockHistory],[tblItemMaster] WHERE tblStockHistory.ItemID=tblItemMaster.ItemID AND [VchDate] BETWEEN '" & FromTime & "' AND '" & ToTime & "' " & tp & strCC
+                      "OR  VchDate < '" & FromTime.ToString("s") & "')" & tp & strCC & ") AS Opening,(select SUM(tblStockHistory.QtyOut) From tblStockHistory,tblItemMaster WHERE tblStockHistory.ItemID=tblItemMaster.ItemID  AND " & _
+                      "(VchType='Sales' OR VchType='PettySales' or VchType='POS') AND VchDate BETWEEN '" & FromTime.ToString("s") & "' AND '" & ToTime.ToString("s") & "' " & tp & strCC & ") AS Sales,(select SUM(tblStockHistory.QtyIN) From " & _
+                      "tblStockHistory,tblItemMaster where tblStockHistory.ItemID=tblItemMaster.ItemID AND (VchType='Purchase' OR VchType='LocalPurchase') AND  VchDate BETWEEN '" & FromTime.ToString("s") & "' AND '" & ToTime.ToString("s") & "' " & tp & strCC & ") AS Purchase,(select " & _
+                      "SUM(tblStockHistory.QtyIN) From tblStockHistory,tblItemMaster where tblStockHistory.ItemID=tblItemMaster.ItemID AND VchType='SalesReturn' AND VchDate BETWEEN '" & FromTime.ToString("s") & "' AND '" & ToTime.ToString("s") & "' " & tp & strCC & ") AS [Sales Return]," & _
+                      "(select SUM(tblStockHistory.QtyOut) From tblStockHistory,tblItemMaster where tblStockHistory.ItemID=tblItemMaster.ItemID AND VchType='PurchaseReturn' AND VchDate BETWEEN '" & FromTime.ToString("s") & "' AND '" & ToTime.ToString("s") & "' " & tp & strCC & ") AS [Purch.Return]," & _
+                      "(select SUM(tblStockHistory.FreeQtyIn) From tblStockHistory,tblItemMaster where tblStockHistory.ItemID=tblItemMaster.ItemID AND  VchDate BETWEEN '" & FromTime.ToString("s") & "' AND '" & ToTime.ToString("s") & "' " & tp & strCC & ") AS [Free In]," & _
+                      "(select SUM(tblStockHistory.FreeQtyOut) From tblStockHistory,tblItemMaster where tblStockHistory.ItemID=tblItemMaster.ItemID AND  VchDate BETWEEN '" & FromTime.ToString("s") & "' AND '" & ToTime.ToString("s") & "' " & tp & strCC & ") AS [Free Out] " & _
+                      "FROM [tblStockHistory],[tblItemMaster] WHERE tblStockHistory.ItemID=tblItemMaster.ItemID AND [VchDate] BETWEEN '" & FromTime.ToString("s") & "' AND '" & ToTime.ToString("s") & "' " & tp & strCC
 
                 If cboCategory.Text = "<ALL>" Then
                     rep.MdiParent = frmMain
@@ -235,17 +235,17 @@ Public Class frmStockReports
                 ' Balance adds paid and free movement within the range. For example, QtyIN 10,
                 ' QtyOut 4, FreeQtyIn 2 and FreeQtyOut 0 give 8.
                 sql = "SELECT DISTINCT tblItemMaster.ItemName AS [Item Name],(select SUM((tblStockHistory.QtyIN-tblStockHistory.QtyOut) + (tblStockHistory.FreeQtyIn-tblStockHistory.FreeQtyOut)) AS Balance From tblStockHistory,tblItemMaster " & _
-                      "where tblStockHistory.ItemID=tblItemMaster.ItemID AND VchDate BETWEEN '" & FromTime & "' AND '" & ToTime & "'" & tp & strCC & ") AS Balance,(select SUM(tblStockHistory.QtyIN) From tblStockHistory,tblItemMaster " & _
-                      "where tblStockHistory.ItemID=tblItemMaster.ItemID  AND (VchType='OpeningStock' OR VchType='Opening' OR VchDate < '" & FromTime & "') AND VchDate BETWEEN '" & FromTime & "' AND '" & ToTime & "' " & tp & strCC & ") AS Opening," & _
-                      "(select SUM(tblStockHistory.QtyOut) From tblStockHistory,tblItemMaster where tblStockHistory.ItemID=tblItemMaster.ItemID  AND (VchType='Sales' or VchType='PettySales' or VchType='POS') AND VchDate BETWEEN '" & FromTime & "' AND '" & ToTime & "' " & tp & strCC & ") AS Sales," & _
-                      "(select SUM(tblStockHistory.QtyIN) From tblStockHistory,tblItemMaster where tblStockHistory.ItemID=tblItemMaster.ItemID AND (VchType='Purchase' OR VchType='LocalPurchase') AND VchDate BETWEEN '" & FromTime & "' AND '" & ToTime & "' " & tp & strCC & ") AS Purchase," & _
+                      "where tblStockHistory.ItemID=tblItemMaster.ItemID AND VchDate BETWEEN '" & FromTime.ToString("s") & "' AND '" & ToTime.ToString("s") & "'" & tp & strCC & ") AS Balance,(select SUM(tblStockHistory.QtyIN) From tblStockHistory,tblItemMaster " & _
+                      "where tblStockHistory.ItemID=tblItemMaster.ItemID  AND (VchType='OpeningStock' OR VchType='Opening' OR VchDate < '" & FromTime.ToString("s") & "') " & tp & strCC & ") AS Opening," & _
+                      "(select SUM(tblStockHistory.QtyOut) From tblStockHistory,tblItemMaster where tblStockHistory.ItemID=tblItemMaster.ItemID  AND (VchType='Sales' or VchType='PettySales' or VchType='POS') AND VchDate BETWEEN '" & FromTime.ToString("s") & "' AND '" & ToTime.ToString("s") & "' " & tp & strCC & ") AS Sales," & _
+                      "(select SUM(tblStockHistory.QtyIN) From tblStockHistory,tblItemMaster where tblStockHistory.ItemID=tblItemMaster.ItemID AND (VchType='Purchase' OR VchType='LocalPurchase') AND VchDate BETWEEN '" & FromTime.ToString("s") & "' AND '" & ToTime.ToString("s") & "' " & tp & strCC & ") AS Purchase," & _
                       "(select SUM(tblStockHistory.QtyIN)  From tblStockHistory,tblItemMaster " & _
-                      "where tblStockHistory.ItemID=tblItemMaster.ItemID  AND VchType='SalesReturn' AND VchDate BETWEEN '" & FromTime & "' AND '" & ToTime & "' " & tp & strCC & ") AS [Sales Return]," & _
+                      "where tblStockHistory.ItemID=tblItemMaster.ItemID  AND VchType='SalesReturn' AND VchDate BETWEEN '" & FromTime.ToString("s") & "' AND '" & ToTime.ToString("s") & "' " & tp & strCC & ") AS [Sales Return]," & _
                       "(select SUM(tblStockHistory.QtyOut)  From tblStockHistory,tblItemMaster " & _
-                      "where tblStockHistory.ItemID=tblItemMaster.ItemID  AND VchType='PurchaseReturn' AND  VchDate BETWEEN '" & FromTime & "' AND '" & ToTime & "' " & tp & strCC & ") AS [Purch.Return]," & _
+                      "where tblStockHistory.ItemID=tblItemMaster.ItemID  AND VchType='PurchaseReturn' AND  VchDate BETWEEN '" & FromTime.ToString("s") & "' AND '" & ToTime.ToString("s") & "' " & tp & strCC & ") AS [Purch.Return]," & _
                       "(select SUM(tblStockHistory.FreeQtyIn)  From tblStockHistory,tblItemMaster " & _
-                      "where tblStockHistory.ItemID=tblItemMaster.ItemID AND  VchDate BETWEEN '" & FromTime & "' AND '" & ToTime & "' " & tp & strCC & ") AS [Free In],(select SUM(tblStockHistory.FreeQtyOut)  From tblStockHistory,tblItemMaster " & _
-                      "where tblStockHistory.ItemID=tblItemMaster.ItemID AND  VchDate BETWEEN '" & FromTime & "' AND '" & ToTime & "' " & tp & strCC & ") AS [Free Out] From tblStockHistory,tblItemMaster where tblStockHistory.ItemID=tblItemMaster.ItemID  AND VchDate BETWEEN '" & FromTime & "' AND '" & ToTime & "' " & tp & strCC
+                      "where tblStockHistory.ItemID=tblItemMaster.ItemID AND  VchDate BETWEEN '" & FromTime.ToString("s") & "' AND '" & ToTime.ToString("s") & "' " & tp & strCC & ") AS [Free In],(select SUM(tblStockHistory.FreeQtyOut)  From tblStockHistory,tblItemMaster " & _
+                      "where tblStockHistory.ItemID=tblItemMaster.ItemID AND  VchDate BETWEEN '" & FromTime.ToString("s") & "' AND '" & ToTime.ToString("s") & "' " & tp & strCC & ") AS [Free Out] From tblStockHistory,tblItemMaster where tblStockHistory.ItemID=tblItemMaster.ItemID  AND VchDate BETWEEN '" & FromTime.ToString("s") & "' AND '" & ToTime.ToString("s") & "' " & tp & strCC
 
                 If cboItem.Text = "<ALL>" Then
                     rep.MdiParent = frmMain
@@ -271,13 +271,13 @@ Public Class frmStockReports
                 Dim strCC As String = " AND [tblStockHistory].[CostCenterId]=" & DirectCast(cboCostCenter.SelectedItem, ValueDescriptionPair).Value
                 ' Here Balance is QtyIN - QtyOut only. Free quantities show only in the Free In
                 ' and Free Out columns.
-                sql = "SELECT DISTINCT [tblItemMaster].[Mnf] AS Manufacturer,(select SUM(tblStockHistory.QtyIN-tblStockHistory.QtyOut) From tblStockHistory,tblItemMaster where tblStockHistory.ItemID=tblItemMaster.ItemID AND VchDate BETWEEN '" & FromTime & "' AND '" & ToTime & "' " & tp & strCC & ")AS Balance," & _
-                       "(select SUM(tblStockHistory.QtyIN)  From tblStockHistory,tblItemMaster where tblStockHistory.ItemID=tblItemMaster.ItemID  AND (VchType='OpeningStock' OR VchType='Opening' OR VchDate < '" & FromTime & "') " & tp & strCC & ") AS Opening," & _
-                       "(select SUM(tblStockHistory.QtyOut) From tblStockHistory,tblItemMaster where tblStockHistory.ItemID=tblItemMaster.ItemID  AND (VchType='Sales' or VchType='PettySales' or VchType='POS') AND VchDate BETWEEN '" & FromTime & "' AND '" & ToTime & "' " & tp & strCC & ") AS Sales," & _
-                       "(select SUM(tblStockHistory.QtyIN) From tblStockHistory,tblItemMaster where tblStockHistory.ItemID=tblItemMaster.ItemID  AND (VchType='Purchase' OR VchType='LocalPurchase') AND VchDate BETWEEN '" & FromTime & "' AND '" & ToTime & "' " & tp & strCC & ")AS Purchase,(select SUM(tblStockHistory.QtyIN) From tblStockHistory,tblItemMaster " & _
-                       "where tblStockHistory.ItemID=tblItemMaster.ItemID  AND VchType='SalesReturn' AND VchDate BETWEEN '" & FromTime & "' AND '" & ToTime & "' " & tp & strCC & ")AS [Sales Return],(select SUM(tblStockHistory.QtyOut)  From tblStockHistory,tblItemMaster where tblStockHistory.ItemID=tblItemMaster.ItemID " & _
-                       "AND  VchType='PurchaseReturn' AND VchDate BETWEEN '" & FromTime & "' AND '" & ToTime & "' " & tp & strCC & ")AS [Purch.Return],(select SUM(tblStockHistory.FreeQtyIn)  From tblStockHistory,tblItemMaster where tblStockHistory.ItemID=tblItemMaster.ItemID AND  VchDate BETWEEN '" & FromTime & "' AND '" & ToTime & "' " & tp & strCC & ")AS [Free In],(select SUM(tblStockHistory.FreeQtyOut)  " & _
-                       "From tblStockHistory,tblItemMaster where tblStockHistory.ItemID=tblItemMaster.ItemID  AND VchDate BETWEEN '" & FromTime & "' AND '" & ToTime & "' " & tp & strCC & ")AS [Free Out] From tblStockHistory,tblItemMaster where tblStockHistory.ItemID=tblItemMaster.ItemID  AND VchDate BETWEEN '" & FromTime & "' AND '" & ToTime & "' " & tp & strCC
+                sql = "SELECT DISTINCT [tblItemMaster].[Mnf] AS Manufacturer,(select SUM(tblStockHistory.QtyIN-tblStockHistory.QtyOut) From tblStockHistory,tblItemMaster where tblStockHistory.ItemID=tblItemMaster.ItemID AND VchDate BETWEEN '" & FromTime.ToString("s") & "' AND '" & ToTime.ToString("s") & "' " & tp & strCC & ")AS Balance," & _
+                       "(select SUM(tblStockHistory.QtyIN)  From tblStockHistory,tblItemMaster where tblStockHistory.ItemID=tblItemMaster.ItemID  AND (VchType='OpeningStock' OR VchType='Opening' OR VchDate < '" & FromTime.ToString("s") & "') " & tp & strCC & ") AS Opening," & _
+                       "(select SUM(tblStockHistory.QtyOut) From tblStockHistory,tblItemMaster where tblStockHistory.ItemID=tblItemMaster.ItemID  AND (VchType='Sales' or VchType='PettySales' or VchType='POS') AND VchDate BETWEEN '" & FromTime.ToString("s") & "' AND '" & ToTime.ToString("s") & "' " & tp & strCC & ") AS Sales," & _
+                       "(select SUM(tblStockHistory.QtyIN) From tblStockHistory,tblItemMaster where tblStockHistory.ItemID=tblItemMaster.ItemID  AND (VchType='Purchase' OR VchType='LocalPurchase') AND VchDate BETWEEN '" & FromTime.ToString("s") & "' AND '" & ToTime.ToString("s") & "' " & tp & strCC & ")AS Purchase,(select SUM(tblStockHistory.QtyIN) From tblStockHistory,tblItemMaster " & _
+                       "where tblStockHistory.ItemID=tblItemMaster.ItemID  AND VchType='SalesReturn' AND VchDate BETWEEN '" & FromTime.ToString("s") & "' AND '" & ToTime.ToString("s") & "' " & tp & strCC & ")AS [Sales Return],(select SUM(tblStockHistory.QtyOut)  From tblStockHistory,tblItemMaster where tblStockHistory.ItemID=tblItemMaster.ItemID " & _
+                       "AND  VchType='PurchaseReturn' AND VchDate BETWEEN '" & FromTime.ToString("s") & "' AND '" & ToTime.ToString("s") & "' " & tp & strCC & ")AS [Purch.Return],(select SUM(tblStockHistory.FreeQtyIn)  From tblStockHistory,tblItemMaster where tblStockHistory.ItemID=tblItemMaster.ItemID AND  VchDate BETWEEN '" & FromTime.ToString("s") & "' AND '" & ToTime.ToString("s") & "' " & tp & strCC & ")AS [Free In],(select SUM(tblStockHistory.FreeQtyOut)  " & _
+                       "From tblStockHistory,tblItemMaster where tblStockHistory.ItemID=tblItemMaster.ItemID  AND VchDate BETWEEN '" & FromTime.ToString("s") & "' AND '" & ToTime.ToString("s") & "' " & tp & strCC & ")AS [Free Out] From tblStockHistory,tblItemMaster where tblStockHistory.ItemID=tblItemMaster.ItemID  AND VchDate BETWEEN '" & FromTime.ToString("s") & "' AND '" & ToTime.ToString("s") & "' " & tp & strCC
 
                 If cboMnf.Text = "<ALL>" Then
                     rep.MdiParent = frmMain
@@ -309,7 +309,7 @@ Public Class frmStockReports
                     ' in 10 at rate 5 and one row out 4 at rate 7 give Qty 6, Unit Cost 6 and
                     ' Value 36.
                     sql = "SELECT DISTINCT [tblItemMaster].[Category],[tblItemMaster].[ItemName] AS [Item Name],SUM(tblStockHistory.QtyIN-tblStockHistory.QtyOut) AS Qty,AVG(" & strPR & ") AS [Unit Cost],(SUM(tblStockHistory.QtyIN-tblStockHistory.QtyOut)* AVG(" & strPR & ")) AS Value " & _
-                          "FROM [tblItemMaster],[tblStockHistory],[tblCategories] WHERE [tblStockHistory].[ItemID]=[tblItemMaster].[ItemID] AND [tblItemMaster].[CategoryID]=[tblCategories].[CategoryID] " & tp & strCC & " AND VchDate BETWEEN '" & FromTime & "' AND '" & ToTime & "' GROUP BY [tblItemMaster].[Category],[tblItemMaster].[ItemName],[tblItemMaster].[Unit] ORDER BY [tblItemMaster].[Category],[tblItemMaster].[ItemName]"
+                          "FROM [tblItemMaster],[tblStockHistory],[tblCategories] WHERE [tblStockHistory].[ItemID]=[tblItemMaster].[ItemID] AND [tblItemMaster].[CategoryID]=[tblCategories].[CategoryID] " & tp & strCC & " AND VchDate BETWEEN '" & FromTime.ToString("s") & "' AND '" & ToTime.ToString("s") & "' GROUP BY [tblItemMaster].[Category],[tblItemMaster].[ItemName],[tblItemMaster].[Unit] ORDER BY [tblItemMaster].[Category],[tblItemMaster].[ItemName]"
                     rep.MdiParent = frmMain
                     rep.Show()
                     rep.Activate()
@@ -318,7 +318,7 @@ Public Class frmStockReports
                     tp = " AND [tblCategories].[CategoryID] = " & DirectCast(cboCategory.SelectedItem, ValueDescriptionPair).Value
                     gp = "Stock Value Report - Category Wise From [" & FromTime.ToShortDateString & "] To [" & dtpTo.Text & "]"
                     sql = "SELECT DISTINCT  [tblItemMaster].[ItemName] AS [Item Name],SUM(tblStockHistory.QtyIN-tblStockHistory.QtyOut) AS [Qty],AVG(" & strPR & ") AS [Unit Cost],(SUM(tblStockHistory.QtyIN-tblStockHistory.QtyOut)* AVG(" & strPR & ")) AS Value FROM [tblItemMaster],[tblStockHistory],[tblCategories] WHERE [tblStockHistory].[ItemID]=[tblItemMaster].[ItemID] " & _
-                          "AND [tblItemMaster].[CategoryID]=tblCategories.CategoryID " & tp & strCC & " AND VchDate BETWEEN '" & FromTime & "' AND '" & ToTime & "' GROUP BY [tblItemMaster].[ItemName],[tblItemMaster].[Unit] ORDER BY [tblItemMaster].[ItemName]"
+                          "AND [tblItemMaster].[CategoryID]=tblCategories.CategoryID " & tp & strCC & " AND VchDate BETWEEN '" & FromTime.ToString("s") & "' AND '" & ToTime.ToString("s") & "' GROUP BY [tblItemMaster].[ItemName],[tblItemMaster].[Unit] ORDER BY [tblItemMaster].[ItemName]"
                     rep.MdiParent = frmMain
                     rep.Show()
                     rep.Activate()
@@ -339,7 +339,7 @@ Public Class frmStockReports
                 If cboStockValue.Text = "MRP" Then strPR = "tblStockHistory.[MRP]"
                 Dim strCC As String = " AND [tblStockHistory].[CostCenterId]=" & DirectCast(cboCostCenter.SelectedItem, ValueDescriptionPair).Value
                 sql = "SELECT DISTINCT [tblItemMaster].[ItemName] AS [Item Name],tblItemMaster.ItemCode AS [Item Code],SUM(tblStockHistory.QtyIN-tblStockHistory.QtyOut) AS [Qty],[tblItemMaster].[Unit],AVG(" & strPR & ") AS Cost,(SUM(tblStockHistory.QtyIN-tblStockHistory.QtyOut)* AVG(" & strPR & ")) AS Value  FROM tblItemMaster,tblStockHistory WHERE " & _
-                      "tblStockHistory.ItemID=tblItemMaster.ItemID " & tp & strCC & " AND VchDate BETWEEN '" & FromTime & "' AND '" & ToTime & "' GROUP BY tblItemMaster.[ItemName],tblItemMaster.[ItemCode],[tblItemMaster].[Unit]"
+                      "tblStockHistory.ItemID=tblItemMaster.ItemID " & tp & strCC & " AND VchDate BETWEEN '" & FromTime.ToString("s") & "' AND '" & ToTime.ToString("s") & "' GROUP BY tblItemMaster.[ItemName],tblItemMaster.[ItemCode],[tblItemMaster].[Unit]"
                 rep.MdiParent = frmMain
                 rep.Show()
                 rep.Activate()
@@ -356,7 +356,7 @@ Public Class frmStockReports
                     tp = ""
                     gp = "Stock Report - Manufacturer Wise [<ALL>] From [" & dtpFrom.Text & "] To [" & dtpTo.Text & "]"
                     sql = "SELECT DISTINCT [tblMnf].[Mnf] AS [Manufacturer],[tblItemMaster].[ItemName] AS [Item Name],SUM([tblStockHistory].[QtyIN]-[tblStockHistory].[QtyOut]) AS [Qty],[tblItemMaster].[Unit],AVG(" & strPR & ") AS [Unit Cost],(SUM(tblStockHistory.QtyIN-tblStockHistory.QtyOut)* AVG(" & strPR & ")) AS Value " & _
-                          "FROM tblMnf,tblItemMaster,tblStockHistory  WHERE [tblStockHistory].[ItemID]=[tblItemMaster].[ItemID] AND tblItemMaster.MnfID=tblMnf.MnfID " & tp & strCC & " AND VchDate BETWEEN '" & FromTime & "' AND '" & ToTime & "' " & _
+                          "FROM tblMnf,tblItemMaster,tblStockHistory  WHERE [tblStockHistory].[ItemID]=[tblItemMaster].[ItemID] AND tblItemMaster.MnfID=tblMnf.MnfID " & tp & strCC & " AND VchDate BETWEEN '" & FromTime.ToString("s") & "' AND '" & ToTime.ToString("s") & "' " & _
                           "GROUP BY [tblMnf].[Mnf],[tblItemMaster].[ItemName],[tblItemMaster].[Unit] ORDER BY [tblMnf].[Mnf],[tblItemMaster].[ItemName]"
                     rep.MdiParent = frmMain
                     rep.Show()
@@ -365,7 +365,7 @@ Public Class frmStockReports
                 Else
                     tp = " AND tblMnf.MnfID = " & DirectCast(cboMnf.SelectedItem, ValueDescriptionPair).Value
                     gp = "Stock Report - Manufacturer Wise From [" & dtpFrom.Text & "] To [" & dtpTo.Text & "]"
-                    sql = "SELECT DISTINCT [tblItemMaster].[ItemName] AS [Item Name],SUM([tblStockHistory].[QtyIN]-[tblStockHistory].[QtyOut]) AS Qty,[tblItemMaster].[Unit],AVG(" & strPR & ") AS [Unit Cost],(SUM(tblStockHistory.QtyIN-tblStockHistory.QtyOut)* AVG(" & strPR & ")) AS Value FROM tblMnf,tblItemMaster,tblStockHistory  WHERE tblStockHistory.ItemID=tblItemMaster.ItemID AND tblItemMaster.MnfID=tblMnf.MnfID " & tp & strCC & " AND VchDate BETWEEN '" & FromTime & "' AND '" & ToTime & "' GROUP BY [tblItemMaster].[ItemName],[tblItemMaster].[Unit] ORDER BY [tblItemMaster].[ItemName]"
+                    sql = "SELECT DISTINCT [tblItemMaster].[ItemName] AS [Item Name],SUM([tblStockHistory].[QtyIN]-[tblStockHistory].[QtyOut]) AS Qty,[tblItemMaster].[Unit],AVG(" & strPR & ") AS [Unit Cost],(SUM(tblStockHistory.QtyIN-tblStockHistory.QtyOut)* AVG(" & strPR & ")) AS Value FROM tblMnf,tblItemMaster,tblStockHistory  WHERE tblStockHistory.ItemID=tblItemMaster.ItemID AND tblItemMaster.MnfID=tblMnf.MnfID " & tp & strCC & " AND VchDate BETWEEN '" & FromTime.ToString("s") & "' AND '" & ToTime.ToString("s") & "' GROUP BY [tblItemMaster].[ItemName],[tblItemMaster].[Unit] ORDER BY [tblItemMaster].[ItemName]"
                     rep.MdiParent = frmMain
                     rep.Show()
                     rep.Activate()
@@ -386,7 +386,7 @@ Public Class frmStockReports
                 If cboStockValue.Text = "MRP" Then strPR = "tblStockHistory.[MRP]"
                 Dim strCC As String = " AND [tblStockHistory].[CostCenterId]=" & DirectCast(cboCostCenter.SelectedItem, ValueDescriptionPair).Value
                 sql = "SELECT  [tblItemMaster].[ItemName] AS [Item Name],[tblItemMaster].[ItemCode] AS [Item Code],[tblStockHistory].[BatchCode],SUM(tblStockHistory.QtyIN-tblStockHistory.QtyOut) AS Qty,[tblItemMaster].[Unit],AVG(" & strPR & ") AS Cost,(SUM(tblStockHistory.QtyIN-tblStockHistory.QtyOut)* AVG(" & strPR & ")) AS Value " & _
-                      " FROM tblItemMaster,tblStockHistory WHERE [tblStockHistory].[ItemID]=[tblItemMaster].[ItemID] " & tp & strCC & " AND VchDate BETWEEN '" & FromTime & "' AND '" & ToTime & "' GROUP BY [tblItemMaster].[ItemName],[tblItemMaster].[ItemCode],[tblStockHistory].[BatchCode],[tblItemMaster].[Unit]"
+                      " FROM tblItemMaster,tblStockHistory WHERE [tblStockHistory].[ItemID]=[tblItemMaster].[ItemID] " & tp & strCC & " AND VchDate BETWEEN '" & FromTime.ToString("s") & "' AND '" & ToTime.ToString("s") & "' GROUP BY [tblItemMaster].[ItemName],[tblItemMaster].[ItemCode],[tblStockHistory].[BatchCode],[tblItemMaster].[Unit]"
                 rep.MdiParent = frmMain
                 rep.Show()
                 rep.Activate()
@@ -432,7 +432,7 @@ Public Class frmStockReports
                 If cboStockValue.Text = "MRP" Then strPR = "tblStockHistory.[MRP]"
                 Dim strCC As String = " AND [tblStockHistory].[CostCenterId]=" & DirectCast(cboCostCenter.SelectedItem, ValueDescriptionPair).Value
                 sql = "SELECT  [tblItemMaster].[ItemName] AS [Item Name],[tblItemMaster].[ItemCode] AS [Item Code],[tblStockHistory].[SerialNo] AS [Serial No],SUM(tblStockHistory.QtyIN-tblStockHistory.QtyOut) AS Qty,[tblItemMaster].[Unit],AVG(" & strPR & ") AS Cost,(SUM(tblStockHistory.QtyIN-tblStockHistory.QtyOut)* AVG(" & strPR & ")) AS Value " & _
-                      " FROM tblItemMaster,tblStockHistory WHERE [tblStockHistory].[ItemID]=[tblItemMaster].[ItemID] " & tp & strCC & " AND VchDate BETWEEN '" & FromTime & "' AND '" & ToTime & "' GROUP BY [tblItemMaster].[ItemName],[tblItemMaster].[ItemCode],[tblStockHistory].[SerialNo],[tblItemMaster].[Unit]"
+                      " FROM tblItemMaster,tblStockHistory WHERE [tblStockHistory].[ItemID]=[tblItemMaster].[ItemID] " & tp & strCC & " AND VchDate BETWEEN '" & FromTime.ToString("s") & "' AND '" & ToTime.ToString("s") & "' GROUP BY [tblItemMaster].[ItemName],[tblItemMaster].[ItemCode],[tblStockHistory].[SerialNo],[tblItemMaster].[Unit]"
                 rep.MdiParent = frmMain
                 rep.Show()
                 rep.Activate()
@@ -450,7 +450,7 @@ Public Class frmStockReports
                 ' outflow down. SOH is the net in minus out within the range only, not the total
                 ' on hand.
                 sql = "SELECT DISTINCT [tblItemMaster].[ItemName] AS [Item Name],[tblItemMaster].[ItemCode] AS [Item Code],[tblItemMaster].[Mnf] AS [Manufacturer],SUM(tblStockHistory.QtyOut) AS [Qty],AVG([tblStockHistory].[SRate]) AS [Rate],SUM(tblStockHistory.QtyIN-tblStockHistory.QtyOut) AS SOH " & _
-                      " FROM [tblItemMaster],[tblStockHistory] WHERE [tblStockHistory].[ItemID]=[tblItemMaster].[ItemID] " & tp & strCC & " AND [VchDate] BETWEEN '" & FromTime & "' AND '" & ToTime & "' GROUP BY [tblItemMaster].[ItemName],[tblItemMaster].[ItemCode],[tblItemMaster].[Mnf] ORDER BY SUM(tblStockHistory.QtyOut) DESC"
+                      " FROM [tblItemMaster],[tblStockHistory] WHERE [tblStockHistory].[ItemID]=[tblItemMaster].[ItemID] " & tp & strCC & " AND [VchDate] BETWEEN '" & FromTime.ToString("s") & "' AND '" & ToTime.ToString("s") & "' GROUP BY [tblItemMaster].[ItemName],[tblItemMaster].[ItemCode],[tblItemMaster].[Mnf] ORDER BY SUM(tblStockHistory.QtyOut) DESC"
                 rep.MdiParent = frmMain
                 rep.Show()
                 rep.Activate()
@@ -467,7 +467,7 @@ Public Class frmStockReports
                 ' This is the same shape as Fast Moving, but sorted ascending, so the smallest
                 ' outflow comes first.
                 sql = "SELECT DISTINCT [tblItemMaster].[ItemName] AS [Item Name],[tblItemMaster].[ItemCode] AS [Item Code],[tblItemMaster].[Mnf] AS [Manufacturer],SUM(tblStockHistory.QtyOut) AS [Qty],AVG([tblStockHistory].[SRate]) AS Rate,SUM([tblStockHistory].[QtyIN]-[tblStockHistory].[QtyOut]) AS [SOH] " & _
-                      "FROM [tblItemMaster],[tblStockHistory] WHERE [tblStockHistory].[ItemID]=[tblItemMaster].[ItemID] " & tp & strCC & " AND VchDate BETWEEN '" & FromTime & "' AND '" & ToTime & "' GROUP BY tblItemMaster.[ItemName],tblItemMaster.[ItemCode],[tblItemMaster].[Mnf] ORDER BY SUM(tblStockHistory.QtyOut)"
+                      "FROM [tblItemMaster],[tblStockHistory] WHERE [tblStockHistory].[ItemID]=[tblItemMaster].[ItemID] " & tp & strCC & " AND VchDate BETWEEN '" & FromTime.ToString("s") & "' AND '" & ToTime.ToString("s") & "' GROUP BY tblItemMaster.[ItemName],tblItemMaster.[ItemCode],[tblItemMaster].[Mnf] ORDER BY SUM(tblStockHistory.QtyOut)"
                 rep.MdiParent = frmMain
                 rep.Show()
                 rep.Activate()
@@ -485,7 +485,7 @@ Public Class frmStockReports
                 ' Rows are sorted by net quantity within the range, largest first. No row is
                 ' dropped for having outflow.
                 sql = "SELECT DISTINCT [tblItemMaster].[ItemName] AS [Item Name],[tblItemMaster].[ItemCode] AS [Item Code],[tblItemMaster].[Mnf] AS [Manufacturer],AVG([tblStockHistory].[SRate]) AS [Rate],SUM([tblStockHistory].[QtyIN]-[tblStockHistory].[QtyOut]) AS [SOH] " & _
-                      " FROM [tblItemMaster],[tblStockHistory] WHERE [tblStockHistory].[ItemID]=[tblItemMaster].[ItemID] " & tp & strCC & " AND [tblStockHistory].[VchDate] BETWEEN '" & FromTime & "' AND '" & ToTime & "' GROUP BY [tblItemMaster].[ItemName],[tblItemMaster].[ItemCode],[tblItemMaster].[Mnf] ORDER BY SUM([tblStockHistory].[QtyIN]-[tblStockHistory].[QtyOut]) DESC"
+                      " FROM [tblItemMaster],[tblStockHistory] WHERE [tblStockHistory].[ItemID]=[tblItemMaster].[ItemID] " & tp & strCC & " AND [tblStockHistory].[VchDate] BETWEEN '" & FromTime.ToString("s") & "' AND '" & ToTime.ToString("s") & "' GROUP BY [tblItemMaster].[ItemName],[tblItemMaster].[ItemCode],[tblItemMaster].[Mnf] ORDER BY SUM([tblStockHistory].[QtyIN]-[tblStockHistory].[QtyOut]) DESC"
                 rep.MdiParent = frmMain
                 rep.Show()
                 rep.Activate()
@@ -503,7 +503,7 @@ Public Class frmStockReports
                 ' ROL > 0 leaves out items with no reorder level. The query does not compare SOH
                 ' with ROL; it returns both columns side by side.
                 sql = "SELECT DISTINCT [tblItemMaster].[ItemName] AS [Item Name],[tblItemMaster].[ItemCode] AS [Item Code],[tblItemMaster].[Mnf] AS [Manufacturer],[tblItemMaster].[ROL],SUM([tblStockHistory].[QtyIN]-[tblStockHistory].[QtyOut]) AS [SOH] FROM [tblItemMaster],[tblStockHistory] " & _
-                      "WHERE [tblStockHistory].[ItemID]=[tblItemMaster].[ItemID] " & tp & strCC & " AND [tblStockHistory].[VchDate] BETWEEN '" & FromTime & "' AND '" & ToTime & "' AND [tblItemMaster].[ROL]>0 " & _
+                      "WHERE [tblStockHistory].[ItemID]=[tblItemMaster].[ItemID] " & tp & strCC & " AND [tblStockHistory].[VchDate] BETWEEN '" & FromTime.ToString("s") & "' AND '" & ToTime.ToString("s") & "' AND [tblItemMaster].[ROL]>0 " & _
                       "GROUP BY [tblItemMaster].[ItemName],[tblItemMaster].[ItemCode],[tblItemMaster].[Mnf],[tblItemMaster].[ROL]"
                 rep.MdiParent = frmMain
                 rep.Show()
@@ -574,10 +574,12 @@ Public Class frmStockReports
     End Sub
     Private Sub bw_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bw.RunWorkerCompleted
         Try
-            ' e.Error is Nothing when DoWork succeeds, so reading Message throws and the empty
-            ' Catch absorbs it. When DoWork fails, the message goes into a local variable only, so
-            ' in neither case does anything reach the user.
-            Dim errormessage As String = e.Error.Message
+            ' e.Error is Nothing when DoWork succeeds. When DoWork fails, its message is shown
+            ' to the user.
+            If e.Error IsNot Nothing Then
+                Dim errormessage As String = e.Error.Message
+                MsgBox(errormessage, MsgBoxStyle.Information)
+            End If
         Catch
         End Try
     End Sub

@@ -115,7 +115,7 @@ Public Class ReportTests
     End Function
 
     ' Job 62: the item-wise stock report counts a day's purchase and sale of the item and leaves
-    ' out the next day's sale.
+    ' out the next day's sale; the day before's purchase goes into the opening.
     <Fact>
     Public Sub StockReportCountsTheDaysMovements()
         TestApp.Login()
@@ -129,11 +129,14 @@ Public Class ReportTests
         Purchase(2, 6, D)
         Sale("Sales", 2, 2, D)
         Sale("Sales", 2, 5, D.AddDays(1))
+        Purchase(2, 3, D.AddDays(-1))
         Dim After = Run()
         f.Close()
         For Each c In {New With {.Name = "Balance", .Change = 4.0}, New With {.Name = "Purchase", .Change = 6.0}, New With {.Name = "Sales", .Change = 2.0}}
             Assert.Equal(c.Change, Val(After.Cell(1, ColOf(After, c.Name)).Text) - Val(Before.Cell(1, ColOf(Before, c.Name)).Text))
         Next
+        Dim Earlier As Double = Val(TestApp.Scalar("SELECT SUM([QtyIN]) FROM [tblStockHistory] WHERE [ItemID]=2 AND [CostCenterId]=1 AND ([VchType] IN ('Opening','OpeningStock') OR [VchDate]<'" & D.ToString("s") & "')") & "")
+        Assert.Equal(Earlier, Val(After.Cell(1, ColOf(After, "Opening")).Text))
     End Sub
 
     ' Jobs 71 and 94: the printed item-wise stock report carries its titles, captions, rows and
