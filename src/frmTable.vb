@@ -55,13 +55,13 @@ Public Class frmTable
                 If CheckPermission("Table", 1, True) = False Then
                     Exit Sub
                 End If
+            End If
 
-                ' Duplicate names are checked only when adding, and before the empty-name check,
-                ' so editing can rename a table to a name already in use.
-                If obj.isExist("SELECT [Table] FROM [tblTable] WHERE [Table] ='" & txtTable.Text.Replace("'", "''") & "'") = True Then
-                    MsgBox("Table already Exist")
-                    Exit Sub
-                End If
+            ' Duplicate names are checked before the empty-name check; when editing, the table
+            ' being edited is not counted.
+            If obj.isExist("SELECT [Table] FROM [tblTable] WHERE [Table] ='" & txtTable.Text.Replace("'", "''") & "'" & If(EditMode, " AND [TableID]<>" & RefId, "")) = True Then
+                MsgBox("Table already Exist")
+                Exit Sub
             End If
             If txtTable.Text = "" Then
                 MsgBox("You please enter Table", MsgBoxStyle.Information)
