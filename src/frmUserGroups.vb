@@ -586,6 +586,7 @@ Public Class frmUserGroups
     ''' </summary>
     Private Sub cboUserGroup_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboUserGroup.SelectedIndexChanged
         Dim pair As ValueDescriptionPair = cboUserGroup.SelectedItem
+        If pair Is Nothing Then Exit Sub
         Dim iID As Integer = CInt(pair.Value)
         LoadData(iID)
     End Sub
