@@ -46,14 +46,14 @@ Public Class frmVATReport
 
                         strTitle = "VAT Report" & " - " & "TaxType [" & cboTaxType.Text & _
                             "] From [" & dtpFrom.Text & "] To [" & dtpTo.Text & "]"
-                        ' Dates are joined into the SQL text through the default Date-to-String
-                        ' conversion, so their layout follows the current culture.
+                        ' Dates are joined into the SQL text in a fixed ISO 8601 layout, so their
+                        ' layout does not follow the current culture.
                         strDbQry = "SELECT [tblSales].[InvNo],[tblSales].[InvDate] AS [Date],[tblSales].[Party]," & _
                             "[tblLedger].[TRN] AS [Tax Reg.No]," & _
                             "[tblSales].[TaxableAmt] as [Taxable Amt],[tblSales].[TaxAmt] as [VAT]," & _
                             "[tblSales].[BillAmt] as [Bill Amount] " & _
                             "  FROM [tblSales],[tblLedger] WHERE [tblSales].[LedgerId]=[tblLedger].[LedgerId] " & _
-                            "AND [tblSales].[InvDate] BETWEEN '" & dtmSDate & "' AND '" & dtmEDate & "'" & _
+                            "AND [tblSales].[InvDate] BETWEEN '" & dtmSDate.ToString("yyyy-MM-ddTHH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "' AND '" & dtmEDate.ToString("yyyy-MM-ddTHH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "'" & _
                             strExtraDbQry & strExtra & strExtraX & " ORDER BY [tblSales].[InvDate],[tblSales].[InvNo]"
 
                     End If
@@ -75,7 +75,7 @@ Public Class frmVATReport
                             "[tblLedger].[TRN] AS [Tax Reg.No],[tblPurchase].[TaxableAmt] as [Taxable Amt],[tblPurchase].[TaxAmt] as [VAT]," & _
                             "[tblPurchase].[BillAmount] as [Bill Amount] " & _
                             " FROM [tblPurchase],[tblLedger] WHERE [tblPurchase].[LedgerID]=[tblLedger].[LedgerID] " & _
-                            strExtra & " AND [tblPurchase].[VchDate] BETWEEN '" & dtmSDate & "' AND '" & dtmEDate & "' " & _
+                            strExtra & " AND [tblPurchase].[VchDate] BETWEEN '" & dtmSDate.ToString("yyyy-MM-ddTHH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "' AND '" & dtmEDate.ToString("yyyy-MM-ddTHH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "' " & _
                             strExtraDbQry & strExtraX & " ORDER BY [tblPurchase].[VchDate],[tblPurchase].[VchNo]"
                         ' Only the purchase report carries a different title.
                         strTitle = "Purchase Tax Report" & " - " & "TaxType [" & cboTaxType.Text & _
@@ -99,7 +99,7 @@ Public Class frmVATReport
                             "[tblLedger].[TRN] AS [Tax Reg.No],[tblStockJournal].[TaxableAmt] as [Taxable Amt],[tblStockJournal].[TaxAmt] as [VAT]," & _
                             "[tblStockJournal].[BillAmount] as [Bill Amount] " & _
                             " FROM [tblStockJournal],[tblLedger] WHERE [tblStockJournal].[LedgerId]=[tblLedger].[LedgerId] " & _
-                            "AND [tblStockJournal].[VchDate] BETWEEN '" & dtmSDate & "' AND '" & dtmEDate & "'" & _
+                            "AND [tblStockJournal].[VchDate] BETWEEN '" & dtmSDate.ToString("yyyy-MM-ddTHH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "' AND '" & dtmEDate.ToString("yyyy-MM-ddTHH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "'" & _
                              strExtraDbQry & strExtra & strExtraX & " ORDER BY [tblStockJournal].[VchDate],[tblStockJournal].[VchNo]"
                     End If
                     ' Payments filter the tax choice against TaxMode and take no MOP filter. The
@@ -119,7 +119,7 @@ Public Class frmVATReport
                         "[tblAccountsVoucher].[TRN] AS [Tax Reg.No],[tblAccountsVoucherDetails].[Amount],[tblAccountsVoucherDetails].[TaxAmt] AS [VAT],[tblAccountsVoucherDetails].[NetAmt] " & _
                             "  FROM [tblAccountsVoucher],[tblAccountsVoucherDetails],[tblLedger] WHERE [tblAccountsVoucher].[VchID]=[tblAccountsVoucherDetails].[VchID] " & _
                             "AND [tblAccountsVoucherDetails].[DrLId]=[tblLedger].[LedgerId] " & _
-                            " AND [tblAccountsVoucher].[VchDate] BETWEEN '" & dtmSDate & "' AND '" & dtmEDate & "'" & _
+                            " AND [tblAccountsVoucher].[VchDate] BETWEEN '" & dtmSDate.ToString("yyyy-MM-ddTHH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "' AND '" & dtmEDate.ToString("yyyy-MM-ddTHH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "'" & _
                             strExtraDbQry & strExtra & " ORDER BY [tblAccountsVoucher].[VchDate]"
                     End If
                     ' The flag is set only by a branch that built a query. Without it, LoadWindow
