@@ -47,7 +47,7 @@ Public Class frmVoucherReport
                             ' and contras below come from tblJournal.
                             strSQL = "SELECT [VchID],[VchDate],[VchNo],[VchType],[Amount],[SalesMan],[Narration]" & _
                                     " FROM [tblAccountsVoucher] WHERE [VchType]='" & cboVchType.Text & _
-                                    "' AND [VchDate] BETWEEN '" & dateFrom & "' AND '" & dateTo & "'" & strFilter & _
+                                    "' AND [VchDate] BETWEEN '" & dateFrom.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "' AND '" & dateTo.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "'" & strFilter & _
                                     " ORDER BY [VchDate],[VchNo]"
 
                             wnd.grd.Column(1).Visible = False
@@ -61,7 +61,7 @@ Public Class frmVoucherReport
 
                             strSQL = "SELECT [VchID],[VchDate],[VchNo],[VchType],[Amount],[SalesMan],[Narration]" & _
                                     " FROM [tblJournal] WHERE [VchType]='" & cboVchType.Text & _
-                                    "' AND [VchDate] BETWEEN '" & dateFrom & "' AND '" & dateTo & "'" & strFilter & _
+                                    "' AND [VchDate] BETWEEN '" & dateFrom.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "' AND '" & dateTo.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "'" & strFilter & _
                                     " ORDER BY [VchDate],[VchNo]"
 
                             wnd.grd.Column(1).Visible = False
