@@ -89,9 +89,12 @@ Public Class frmWebAPI
         Dim bytes() As Byte = File.ReadAllBytes(LocalPath)
         Dim stream As Stream = request.GetRequestStream()
 
-        stream.Write(bytes, 0, bytes.Length)
-        stream.Close()
-        stream.Dispose()
+        Try
+            stream.Write(bytes, 0, bytes.Length)
+        Finally
+            stream.Close()
+            stream.Dispose()
+        End Try
 
     End Sub
 
