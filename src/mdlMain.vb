@@ -210,11 +210,11 @@ Module mdlMain
     ''' Enter moves focus to the next control by sending Tab.
     ''' </summary>
     Public Sub SetFocus(e As KeyEventArgs)
-        If e.KeyCode = Keys.Enter Then
+        If e.KeyCode = Keys.Enter And Not e.Shift Then
             SendKeys.Send("{TAB}")
         End If
-        If e.KeyCode = Keys.Enter + Keys.Shift Then
-            SendKeys.Send("+{TAB)")
+        If e.KeyCode = Keys.Enter And e.Shift Then
+            SendKeys.Send("+{TAB}")
         End If
     End Sub
 
@@ -375,11 +375,11 @@ Module mdlMain
         End If
 
         ' Skips the tens, the units and the point, leaving only the two fraction digits. The
-        ' currency word and the "And ... Paise" part are chosen from these.
+        ' currency word is chosen from the integer part and the "And ... Paise" part from these.
         SS = Mid(SS, 4)
-        If Val(Left(SS, 9)) > 1 Then
+        If Fix(Val(Format(amt, "FIXED"))) > 1 Then
             NA = NA & " " & GRupees & " "
-        ElseIf Val(Left(SS, 9)) = 1 Then
+        ElseIf Fix(Val(Format(amt, "FIXED"))) = 1 Then
             NA = NA & " " & GRupee & " "
         End If
 
@@ -401,7 +401,7 @@ Module mdlMain
         SS = Format(SS, "FIXED")
 
         If Val(SS) > 0 Then
-            InWords = NA & " " & GRupees & " Only"
+            InWords = NA & "Only"
         Else
             InWords = "Zero"
         End If
@@ -596,16 +596,16 @@ Module mdlMain
 
         Q = "ALTER TABLE [tblEOD] ADD [OpeningDate] [DateTime] NULL,[ClosingDate] [DateTime] NULL,[UserID] [Int] NULL,[UserName] [varchar](50) NULL,[CounterId] [Int] NULL,[Counter] [varchar](50) NULL"
         If cDbConnect.Execute(Q, False) Then
-            ' Now is inlined in the machine's date format, so SQL Server must be able to parse
-            ' that format for this backfill to succeed.
-            Q = "UPDATE [tblEOD] SET [OpeningDate]='" & Now & "',[ClosingDate]='" & Now & "',[UserID]=1,[UserName]='admin',[CounterId]=1,[Counter]='<COUNTER>'"
+            ' Now is inlined in a fixed ISO 8601 layout, so the server reads it whatever the
+            ' machine's date format.
+            Q = "UPDATE [tblEOD] SET [OpeningDate]='" & Now.ToString("s") & "',[ClosingDate]='" & Now.ToString("s") & "',[UserID]=1,[UserName]='admin',[CounterId]=1,[Counter]='<COUNTER>'"
             cDbConnect.Execute(Q, False)
             F = True
         End If
 
         Q = "ALTER TABLE [tblCompanyMaster] ADD [TSStartDate] [DateTime] NULL,[TSEndDate] [DateTime] NULL"
         If cDbConnect.Execute(Q, False) Then
-            Q = "UPDATE [tblCompanyMaster] SET [TSStartDate]='" & FyStartDate & "',[TSEndDate]='" & FyEndDate & "'"
+            Q = "UPDATE [tblCompanyMaster] SET [TSStartDate]='" & FyStartDate.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture) & "',[TSEndDate]='" & FyEndDate.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture) & "'"
             cDbConnect.Execute(Q, False)
             F = True
         End If
