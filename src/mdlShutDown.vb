@@ -28,6 +28,7 @@ Module mdlShutDown
             dbConnect.CloseConnection()
 
         Catch ex As Exception
+            MessageBox.Show("The automatic backup was not made." + vbCrLf + ex.Message, "Auto Backup", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End Try
 
