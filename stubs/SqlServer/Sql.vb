@@ -232,7 +232,7 @@ Public Module Sql
             End Try
         End If
         Dim r As DateTime
-        If Regex.IsMatch(s, "^\s*\d{8}\s*$") AndAlso DateTime.TryParseExact(s.Trim(), "yyyyMMdd", CultureInfo.InvariantCulture, DateTimeStyles.None, r) Then Return r
+        If Regex.IsMatch(s, "^\s*\d{8}(\s+[\d:.]+)?\s*$") AndAlso DateTime.TryParseExact(s.Trim(), {"yyyyMMdd", "yyyyMMdd HH:mm", "yyyyMMdd HH:mm:ss", "yyyyMMdd HH:mm:ss.fff"}, CultureInfo.InvariantCulture, DateTimeStyles.None, r) Then Return r
         If Regex.IsMatch(s, "[A-Za-z]{3}") AndAlso DateTime.TryParse(s, CultureInfo.InvariantCulture, DateTimeStyles.AllowWhiteSpaces, r) Then Return r
         Return Nothing
     End Function
