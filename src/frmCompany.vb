@@ -35,9 +35,9 @@ Public Class frmCompany
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         If EditMode Then
-            If CheckPermission("Company", 2, True) = False Then Exit Sub
+            If CheckPermission("Company", PermissionAction.Edit, True) = False Then Exit Sub
         Else
-            If CheckPermission("Company", 1, True) = False Then Exit Sub
+            If CheckPermission("Company", PermissionAction.Create, True) = False Then Exit Sub
         End If
         If txtCompanyCode.Text.Trim = "" Then
             MsgBox("You should enter Company Code")

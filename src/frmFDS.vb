@@ -9,9 +9,9 @@ Public Class frmFDS
         Dim Flag As Boolean
         Try
             If EditMode Then
-                If CheckPermission("FDS", 2, True) = False Then Exit Sub
+                If CheckPermission("FDS", PermissionAction.Edit, True) = False Then Exit Sub
             Else
-                If CheckPermission("FDS", 1, True) = False Then Exit Sub
+                If CheckPermission("FDS", PermissionAction.Create, True) = False Then Exit Sub
                 If obj.isExist("SELECT [FDS] FROM [tblFDS] WHERE [FDS] ='" & txtFDS.Text.Replace("'", "''") & "'") Then
                     MsgBox("FDS already Exist")
                     Exit Sub

@@ -535,12 +535,12 @@ Partial Public Class frmFullPOS
       For Each r As DataRow In dt.Rows
         Dim i As Integer = grd.Rows - 1
         grd.Cell(i, KOT).Text = OrderId
-        grd.Cell(i, 3).Text = r.Item("ItemId").ToString
-        grd.Cell(i, 4).Text = r.Item("ItemCode").ToString
-        grd.Cell(i, 5).Text = r.Item("ItemName").ToString
-        grd.Cell(i, 6).Text = r.Item("MRP").ToString
-        grd.Cell(i, 7).Text = r.Item("Qty").ToString
-        grd.Cell(i, 9).Text = r.Item("PRate").ToString
+        grd.Cell(i, IId).Text = r.Item("ItemId").ToString
+        grd.Cell(i, ICo).Text = r.Item("ItemCode").ToString
+        grd.Cell(i, INa).Text = r.Item("ItemName").ToString
+        grd.Cell(i, MRP).Text = r.Item("MRP").ToString
+        grd.Cell(i, Qty).Text = r.Item("Qty").ToString
+        grd.Cell(i, prt).Text = r.Item("PRate").ToString
         grd.Cell(i, Rat).Text = r.Item("Rate").ToString
         grd.Cell(i, CRat).Text = r.Item("CRate").ToString
         grd.Cell(i, taxInc).Text = r.Item("SIncl").ToString

@@ -1,6 +1,6 @@
 Public Class frmSalesReport
     Private Sub btnShow_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnShow.Click
-        If CheckPermission("SalesReport", 0, True) = False Then Exit Sub
+        If CheckPermission("SalesReport", PermissionAction.View, True) = False Then Exit Sub
         Dim mSql As String, mWhere As String, mHeading As String, mWhereVchType As String
         Dim mFromDate As Date = dtpFrom.Value.Date, mToDate As Date = dtpTo.Value.Date
         mToDate = mToDate.AddHours(23)

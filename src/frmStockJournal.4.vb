@@ -27,7 +27,7 @@ Partial Public Class frmStockJournal
         txtNarration.Text = ""
         txtVchNo.Text = obj.GetVchID("AN", "tblStockJournal", VchType)
         dtpDate.Focus()
-        If BarCode Then grd.Cell(grd.Rows - 1, 2).SetFocus()
+        If BarCode Then grd.Cell(grd.Rows - 1, BCo).SetFocus()
     End Sub
 
     ''' <summary>
@@ -173,7 +173,7 @@ Partial Public Class frmStockJournal
     Private Sub grd_KeyUp(ByVal Sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles grd.KeyUp
         If e.KeyCode = Keys.Enter And grd.ActiveCell.Col = txbl Then
             If BarCode Then
-                grd.Cell(grd.Rows - 1, 2).SetFocus()
+                grd.Cell(grd.Rows - 1, BCo).SetFocus()
             Else
                 grd.Cell(grd.Rows - 1, ICo).SetFocus()
             End If

@@ -29,7 +29,7 @@ Public Class frmStockTransfer
 
     Sub SetWindow()
         With grd
-            .Cell(0, 0).Text = "SlNo"
+            .Cell(0, SNo).Text = "SlNo"
             .Cell(0, BCo).Text = "BatchCode"
             .Cell(0, ICo).Text = "Item Code"
             .Cell(0, INa).Text = "Item Name"

@@ -7,9 +7,9 @@ Public Class frmSubcategory
         Dim Updt As Boolean
         Try
             If EditMode Then
-                If CheckPermission("Subcategory", 2, True) = False Then Exit Sub
+                If CheckPermission("Subcategory", PermissionAction.Edit, True) = False Then Exit Sub
             Else
-                If CheckPermission("Subcategory", 1, True) = False Then Exit Sub
+                If CheckPermission("Subcategory", PermissionAction.Create, True) = False Then Exit Sub
                 If obj.isExist("SELECT [Subcategory] FROM [tblSubcategory] WHERE [Subcategory] ='" & txtSubcategory.Text.Replace("'", "''") & "' AND [ItemCode]='" & cboItem.Text.Replace("'", "''") & "'") Then
                     MsgBox("Subcategory already Exist")
                     Exit Sub
