@@ -5,7 +5,7 @@ Public Class AccountsTests
         g.Cell(r, c).Text = Amount
     End Sub
 
-    ' Job 50: a receipt into cash from a ledger writes the voucher, its lines and a Dr/Cr pair.
+    ' A receipt into cash from a ledger writes the voucher, its lines and a Dr/Cr pair.
     <Fact>
     Public Sub ReceiptPostsBalancedAccounts()
         TestApp.Login()
@@ -24,7 +24,7 @@ Public Class AccountsTests
         Assert.Equal(125.0, CDbl(TestApp.Scalar("SELECT SUM([AmountC]) FROM [tblAccounts] WHERE [TrType]='Receipt' AND [VchId]=" & Id & " AND [DrLID]=24")))
     End Sub
 
-    ' Jobs 52 and 57: a journal must balance; a balanced one keeps the trial balance equal.
+    ' A journal must balance; a balanced one keeps the trial balance equal.
     <Fact>
     Public Sub JournalMustBalanceAndTrialBalanceAgrees()
         TestApp.Login()
@@ -102,7 +102,7 @@ Public Class AccountsTests
         Return 0
     End Function
 
-    ' Jobs 51, 54 and 55: a payment debits its line and credits cash; a credit note debits sales
+    ' A payment debits its line and credits cash; a credit note debits sales
     ' return and credits the customer; a debit note debits the supplier and credits purchase
     ' return.
     <Theory>
@@ -118,7 +118,7 @@ Public Class AccountsTests
         Assert.Equal(64.0, CDbl(TestApp.Scalar("SELECT SUM([AmountC]) FROM [tblAccounts]" & Where & " AND [DrLID]=" & CrL & " AND [CrLID]=" & DrL)))
     End Sub
 
-    ' Job 50: a receipt against a credit sale's bill offers the bill with its balance, adds what it
+    ' A receipt against a credit sale's bill offers the bill with its balance, adds what it
     ' receives to the sale's ReceiptAmt, and the bill comes back with the rest still due.
     <Fact>
     Public Sub ReceiptAgainstBillPaysTheSale()
@@ -149,7 +149,7 @@ Public Class AccountsTests
         f.Close()
     End Sub
 
-    ' Job 53: a contra offers only cash and bank ledgers and posts the bank debit against the cash
+    ' A contra offers only cash and bank ledgers and posts the bank debit against the cash
     ' credit (the cash side kept out of the daybook).
     <Fact>
     Public Sub ContraMovesCashToBank()
@@ -168,7 +168,7 @@ Public Class AccountsTests
         Assert.Equal(70.0, CDbl(TestApp.Scalar("SELECT SUM([AmountC])" & Where & " AND [DrLID]=3 AND [Set]=0")))
     End Sub
 
-    ' Job 56: the daybook lists the other side of each cash entry of the chosen days, once, and
+    ' The daybook lists the other side of each cash entry of the chosen days, once, and
     ' nothing of the next day.
     <Fact>
     Public Sub DaybookListsTheDaysEntries()
@@ -197,7 +197,7 @@ Public Class AccountsTests
         f.Close()
     End Sub
 
-    ' Job 58: profit and loss puts an expense under indirect expenses and an income under
+    ' Profit and loss puts an expense under indirect expenses and an income under
     ' indirect incomes, and its net result is the gross result plus incomes less expenses.
     <Fact>
     Public Sub ProfitLossShowsIndirectExpenseAndIncome()
@@ -217,7 +217,7 @@ Public Class AccountsTests
         After.Close()
     End Sub
 
-    ' Job 59: cash paid out shows in the balance sheet as less cash in hand and less profit, so
+    ' Cash paid out shows in the balance sheet as less cash in hand and less profit, so
     ' the difference in opening balance stays and both sides total the same.
     <Fact>
     Public Sub BalanceSheetMovesCashAndProfitTogether()
@@ -235,7 +235,7 @@ Public Class AccountsTests
         After.Close()
     End Sub
 
-    ' Job 60: year end makes next year's company TVR<code> from the template, carries each
+    ' Year end makes next year's company TVR<code> from the template, carries each
     ' ledger's balance and each item's stock into it as opening entries and lists it at login.
     <Fact>
     Public Sub YearEndCarriesBalancesIntoNextYear()

@@ -1,5 +1,5 @@
 Public Class AdminTests
-    ' Job 5: a new company gets its database from the template and is listed at login.
+    ' A new company gets its database from the template and is listed at login.
     <Fact>
     Public Sub NewCompanyGetsItsDatabase()
         TestApp.Login()
@@ -19,7 +19,7 @@ Public Class AdminTests
         Company = New clsdbConnect("")
     End Sub
 
-    ' Job 72: a setting saved on its tab is read back at the next login.
+    ' A setting saved on its tab is read back at the next login.
     <Fact>
     Public Sub SettingIsReadBackAtLogin()
         TestApp.Login()
@@ -36,7 +36,7 @@ Public Class AdminTests
         f.Close()
     End Sub
 
-    ' Jobs 80-82: a group without a right, a user in it refused that right, and a changed
+    ' A group without a right, a user in it refused that right, and a changed
     ' password that the login then wants.
     <Fact>
     Public Sub RestrictedUserIsRefusedAndChangesPassword()
@@ -94,7 +94,7 @@ Public Class AdminTests
         TestApp.Login()
     End Sub
 
-    ' Job 83: the licence stays in force: activation fails and the copy stays unregistered.
+    ' The licence stays in force: activation fails and the copy stays unregistered.
     <Fact>
     Public Sub ActivationFails()
         TestApp.Login()
@@ -109,7 +109,7 @@ Public Class AdminTests
         Assert.False(mdlMain.IsRegistered)
     End Sub
 
-    ' Job 73: the system update runs again on an updated database without harm.
+    ' The system update runs again on an updated database without harm.
     <Fact>
     Public Sub SystemUpdateIsRepeatable()
         TestApp.Login()
@@ -234,7 +234,7 @@ Public Class AdminTests
         Return CInt(TestApp.Scalar("SELECT COUNT(*) FROM [" & Table & "] WHERE " & Where))
     End Function
 
-    ' Job 75: clear transactions empties the vouchers, stock and accounts and keeps the
+    ' Clear transactions empties the vouchers, stock and accounts and keeps the
     ' masters.
     <Fact>
     Public Sub ClearTransactionsKeepsMasters()
@@ -253,7 +253,7 @@ Public Class AdminTests
                      End Sub)
     End Sub
 
-    ' Job 76: clear all data also removes the items and the category made with them, and keeps
+    ' Clear all data also removes the items and the category made with them, and keeps
     ' the seed rows.
     <Fact>
     Public Sub ClearAllDataKeepsSeedRows()
@@ -274,7 +274,7 @@ Public Class AdminTests
                      End Sub)
     End Sub
 
-    ' Job 77: clearing the sales of one type removes its invoices, lines, stock and accounts
+    ' Clearing the sales of one type removes its invoices, lines, stock and accounts
     ' and leaves the other types' bills.
     <Fact>
     Public Sub ClearSalesOfOneType()
@@ -297,7 +297,7 @@ Public Class AdminTests
                      End Sub)
     End Sub
 
-    ' Job 74: after an invoice is deleted, reindexing numbers the sales invoices from 1 again.
+    ' After an invoice is deleted, reindexing numbers the sales invoices from 1 again.
     <Fact>
     Public Sub ReindexNumbersFromOne()
         InNewCompany(Sub()
@@ -324,7 +324,7 @@ Public Class AdminTests
                      End Sub)
     End Sub
 
-    ' Job 78: every item's sale rate is set tax-inclusive, then tax-exclusive.
+    ' Every item's sale rate is set tax-inclusive, then tax-exclusive.
     <Fact>
     Public Sub SaleRatesSetInclusiveThenExclusive()
         InNewCompany(Sub()
@@ -340,7 +340,7 @@ Public Class AdminTests
                      End Sub)
     End Sub
 
-    ' Job 79: Setup Tax, offered to the "trader" user, recomputes the tax of the POS bills of
+    ' Setup Tax, offered to the "trader" user, recomputes the tax of the POS bills of
     ' 1-Apr-2023 to 10-May-2023 from their amounts and the items' rates; later bills are left.
     <Fact>
     Public Sub SetupTaxRecomputesPosBillsInItsDates()
@@ -377,7 +377,7 @@ Public Class AdminTests
                      End Sub)
     End Sub
 
-    ' Jobs 74-78: each maintenance button refuses a wrong password and changes nothing.
+    ' Each maintenance button refuses a wrong password and changes nothing.
     <Fact>
     Public Sub MaintenanceRefusesWrongPassword()
         InNewCompany(Sub()

@@ -1,7 +1,7 @@
 Imports System.IO
 
 Public Class LoginTests
-    ' Job 4: login opens the chosen company's database, loads the user and the settings, and
+    ' Login opens the chosen company's database, loads the user and the settings, and
     ' enables the menus.
     <Fact>
     Public Sub LoginLoadsCompanyUserAndSettings()
@@ -27,7 +27,7 @@ Public Class LoginTests
         f.Dispose()
     End Sub
 
-    ' Job 7: at exit a company other than DEMO is backed up into the backup folder.
+    ' At exit a company other than DEMO is backed up into the backup folder.
     <Fact>
     Public Sub ExitBacksUpTheCompany()
         TestApp.Login()

@@ -1,7 +1,7 @@
 Imports System.Reflection
 
 Public Class MainWindowTests
-    ' Job 3 (issue 6): after login the main window's worker fills the item and ledger caches.
+    ' After login the main window's worker fills the item and ledger caches.
     <Fact>
     Public Sub LoginFillsItemAndLedgerCaches()
         TestApp.Login()

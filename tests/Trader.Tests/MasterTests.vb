@@ -58,7 +58,7 @@ Public Class MasterTests
         Return Id
     End Function
 
-    ' Jobs 8, 11, 12, 16, 17, 18, 19, 20, 21, 23: a name saves one row and the window clears for
+    ' A name saves one row and the window clears for
     ' the next; the same name again and an empty name add no row.
     <Theory>
     <InlineData(GetType(frmCategory), "txtCategory", "", "btnSave", "tblCategories", "Category")>
@@ -93,7 +93,7 @@ Public Class MasterTests
         Assert.Contains(TestApp.Messages, Function(m) m.EndsWith("already Exist"))
     End Sub
 
-    ' Job 12: a group edited without a new name keeps its name and takes the new base group.
+    ' A group edited without a new name keeps its name and takes the new base group.
     <Fact>
     Public Sub AccountGroupEditWithoutRenameSaves()
         TestApp.Login()
@@ -115,7 +115,7 @@ Public Class MasterTests
         Assert.Equal(1, Count("tblAccountGroup", "[AccountGroup]='" & Name & "'"))
     End Sub
 
-    ' Job 9: an item with a new category and maker adds both and its opening stock; an edit
+    ' An item with a new category and maker adds both and its opening stock; an edit
     ' replaces the opening stock row.
     <Fact>
     Public Sub ItemSavesNewCategoryMakerAndOpeningStock()
@@ -135,7 +135,7 @@ Public Class MasterTests
         Assert.Equal(60.0, CDbl(TestApp.Scalar("SELECT SUM([QtyIN]) FROM [tblStockHistory] WHERE [VchType]='Opening' AND [ItemID]=" & Id)))
     End Sub
 
-    ' Job 10: a subcategory is tied to the item chosen by code; the same name on the same item
+    ' A subcategory is tied to the item chosen by code; the same name on the same item
     ' is refused.
     <Fact>
     Public Sub SubcategorySavesWithItemOnce()
@@ -157,7 +157,7 @@ Public Class MasterTests
         Assert.Contains("Subcategory already Exist", TestApp.Messages)
     End Sub
 
-    ' Job 13: a ledger with an opening balance posts it as a Dr/Cr pair keyed by the ledger.
+    ' A ledger with an opening balance posts it as a Dr/Cr pair keyed by the ledger.
     <Fact>
     Public Sub LedgerPostsOpeningBalance()
         TestApp.Login()
@@ -167,7 +167,7 @@ Public Class MasterTests
         Assert.Equal(100.0, CDbl(TestApp.Scalar("SELECT SUM([AmountC]) FROM [tblAccounts] WHERE [TrType]='OpeningBalance' AND [VchId]=" & Id)))
     End Sub
 
-    ' Jobs 14 and 15: a customer or supplier lands in its group with its side, its new area and
+    ' A customer or supplier lands in its group with its side, its new area and
     ' its opening balance.
     <Theory>
     <InlineData("Customer", "Dr")>
@@ -182,7 +182,7 @@ Public Class MasterTests
         Assert.Equal(2, OpeningRows(Id))
     End Sub
 
-    ' Jobs 13 and 14: an edit replaces the opening balance pair; a balance of 0 leaves none.
+    ' An edit replaces the opening balance pair; a balance of 0 leaves none.
     <Fact>
     Public Sub OpeningBalanceIsReplacedOnEdit()
         TestApp.Login()
@@ -209,7 +209,7 @@ Public Class MasterTests
         Assert.Equal(5.0, CDbl(TestApp.Scalar("SELECT [DiscountPer] FROM [tblLedger] WHERE [LedgerID]=" & Id)))
     End Sub
 
-    ' Job 13: an edit cannot rename a ledger to the name of another one.
+    ' An edit cannot rename a ledger to the name of another one.
     <Fact>
     Public Sub LedgerEditRefusesAnotherLedgersName()
         TestApp.Login()
@@ -225,7 +225,7 @@ Public Class MasterTests
         Assert.Contains("Ledger already Exist", TestApp.Messages)
     End Sub
 
-    ' Job 22: a saved recipe reopens with its lines, and saving it again updates it in place.
+    ' A saved recipe reopens with its lines, and saving it again updates it in place.
     <Fact>
     Public Sub RecipeReopensAndUpdatesInPlace()
         TestApp.Login()
@@ -253,7 +253,7 @@ Public Class MasterTests
         Assert.Equal(3.0, CDbl(TestApp.Scalar("SELECT [Qty] FROM [tblPackDetails] WHERE [PackId]=" & Pack)))
     End Sub
 
-    ' Job 24: a delivery service saves, and a rename reaches the bills that name it.
+    ' A delivery service saves, and a rename reaches the bills that name it.
     <Fact>
     Public Sub DeliveryServiceRenameReachesBills()
         TestApp.Login()
@@ -279,7 +279,7 @@ Public Class MasterTests
         End Try
     End Sub
 
-    ' Jobs 8, 18 and 24: a category an item uses, and a price list and a delivery service a bill
+    ' A category an item uses, and a price list and a delivery service a bill
     ' uses, are not deleted (the category and the service from the Analysis window, the price
     ' list from its own window).
     <Fact>

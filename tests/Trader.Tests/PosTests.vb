@@ -52,7 +52,7 @@ Public Class PosTests
         Return Id
     End Function
 
-    ' Job 40: a cash bill of two touched items (5% GST on top) saves the bill with its tax, its
+    ' A cash bill of two touched items (5% GST on top) saves the bill with its tax, its
     ' lines, the stock and the cash/sales and tax pairs.
     <Fact>
     Public Sub PosBillSavesSaleStockAndAccounts()
@@ -78,7 +78,7 @@ Public Class PosTests
         Assert.Equal("Dr", TestApp.Scalar("SELECT [DrCr] FROM [tblAccounts] WHERE [TrType]='POS' AND [VchId]=" & Id & " AND [DrLID]=3 AND [CrLID]=22"))
     End Sub
 
-    ' Job 40: a Mixed bill paid 7.60 cash and 5.00 card posts 7.00 of the sales to cash and 5.00
+    ' A Mixed bill paid 7.60 cash and 5.00 card posts 7.00 of the sales to cash and 5.00
     ' to the bank, so the sales credits still make the 12.00 net.
     <Fact>
     Public Sub MixedPosBillPostsCashAndCardParts()
@@ -102,7 +102,7 @@ Public Class PosTests
         Assert.Equal(12.0, CDbl(TestApp.Scalar("SELECT SUM([AmountC]) FROM [tblAccounts] WHERE [TrType]='POS' AND [VchId]=" & Id & " AND [DrLID]=5")))
     End Sub
 
-    ' Job 40: a bill with no items, or on no table, is refused.
+    ' A bill with no items, or on no table, is refused.
     <Fact>
     Public Sub EmptyPosBillIsRefused()
         TestApp.Login()
@@ -117,7 +117,7 @@ Public Class PosTests
         Assert.Equal(0, CInt(TestApp.Scalar("SELECT COUNT(*) FROM [tblSales] WHERE [InvId]=" & Id)))
     End Sub
 
-    ' Job 40: service charge and discount follow their percentages of the net, the total adds
+    ' Service charge and discount follow their percentages of the net, the total adds
     ' the charges and takes off the discount, and auto round-off rounds it to a whole amount.
     <Fact>
     Public Sub BillTotalTakesChargesDiscountAndRoundOff()
@@ -141,7 +141,7 @@ Public Class PosTests
         f.Close()
     End Sub
 
-    ' Job 40: the thermal receipt carries the bill number and total on paper as wide as its
+    ' The thermal receipt carries the bill number and total on paper as wide as its
     ' layout.
     <Fact>
     Public Sub ThermalReceiptCarriesBillNumberAndTotal()
@@ -159,7 +159,7 @@ Public Class PosTests
         f.Close()
     End Sub
 
-    ' Job 41 (and the POS side of 40): a KOT taken for a table is stored unprocessed; billed from
+    ' A KOT taken for a table is stored unprocessed; billed from
     ' the table's KOT list in POS mode, its lines come onto the bill and the KOT is processed.
     <Fact>
     Public Sub KotIsTakenThenBilled()
@@ -185,7 +185,7 @@ Public Class PosTests
         Assert.True(CBool(TestApp.Scalar("SELECT [Processed] FROM [tblOrder] WHERE [OrderId]=" & Order)))
     End Sub
 
-    ' Job 42: a KOT is moved to another table, then cancelled.
+    ' A KOT is moved to another table, then cancelled.
     <Fact>
     Public Sub KotMovesTableAndCancels()
         TestApp.Login()
@@ -201,7 +201,7 @@ Public Class PosTests
         Assert.True(CBool(TestApp.Scalar("SELECT [Cancelled] FROM [tblOrder] WHERE [OrderId]=" & Order)))
     End Sub
 
-    ' Job 43: a bill saved open waits unsettled with no accounts; Close Bill settles it and
+    ' A bill saved open waits unsettled with no accounts; Close Bill settles it and
     ' posts it.
     <Fact>
     Public Sub PendingBillIsSettled()
@@ -227,7 +227,7 @@ Public Class PosTests
         Assert.Equal(5.0, CDbl(TestApp.Scalar("SELECT SUM([AmountD]) FROM [tblAccounts] WHERE [TrType]='POS' AND [VchId]=" & Id & " AND [DrLID]=3 AND [CrLID]=5")))
     End Sub
 
-    ' Job 43: a discount given at Close Bill is what the accounts post, as the stored bill.
+    ' A discount given at Close Bill is what the accounts post, as the stored bill.
     <Fact>
     Public Sub PendingBillIsSettledWithDiscount()
         TestApp.Login()
@@ -251,7 +251,7 @@ Public Class PosTests
         Assert.Equal(Bill, CDbl(TestApp.Scalar("SELECT SUM([AmountD]) FROM [tblAccounts] WHERE [TrType]='POS' AND [VchId]=" & Id & " AND [DrLID]=3")), 2)
     End Sub
 
-    ' Job 44: the drawer button sends the drawer kick to the receipt printer.
+    ' The drawer button sends the drawer kick to the receipt printer.
     <Fact>
     Public Sub DrawerKickGoesToThePrinter()
         TestApp.Login()
@@ -274,7 +274,7 @@ Public Class PosTests
         Assert.Contains(Kick, Sent)
     End Sub
 
-    ' Job 45: the KOT entry form saves an order with its lines.
+    ' The KOT entry form saves an order with its lines.
     <Fact>
     Public Sub KotEntrySavesOrder()
         TestApp.Login()
@@ -293,7 +293,7 @@ Public Class PosTests
         Assert.Equal(3.0, CDbl(TestApp.Scalar("SELECT [Qty] FROM [tblOrderDetails] WHERE [OrderId]=" & Id & " AND [ItemId]=2")))
     End Sub
 
-    ' Job 46: the order list shows a pending KOT with its lines, and Ready marks it.
+    ' The order list shows a pending KOT with its lines, and Ready marks it.
     <Fact>
     Public Sub OrderListShowsPendingKotAndMarksReady()
         TestApp.Login()
@@ -315,7 +315,7 @@ Public Class PosTests
         Assert.True(CBool(TestApp.Scalar("SELECT [Ready] FROM [tblOrder] WHERE [OrderId]=" & Order)))
     End Sub
 
-    ' Job 47: a category ticked for a printer is mapped to it and shows ticked again.
+    ' A category ticked for a printer is mapped to it and shows ticked again.
     <Fact>
     Public Sub PrinterCategoryMappingIsSaved()
         TestApp.Login()
@@ -336,7 +336,7 @@ Public Class PosTests
         f.Close()
     End Sub
 
-    ' Job 48: day end keeps the opening cash of the counter.
+    ' Day end keeps the opening cash of the counter.
     <Fact>
     Public Sub DayEndIsRecorded()
         TestApp.Login()
@@ -355,7 +355,7 @@ Public Class PosTests
         Assert.Equal(1, CInt(TestApp.Scalar("SELECT COUNT(*) FROM [tblEOD] WHERE [OpCashAmt]=" & Cash)))
     End Sub
 
-    ' Job 49: the item menu lists the sales items under their category with their price.
+    ' The item menu lists the sales items under their category with their price.
     <Fact>
     Public Sub ItemMenuListsPricedItems()
         TestApp.Login()

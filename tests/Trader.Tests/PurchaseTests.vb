@@ -3,7 +3,7 @@ Public Class PurchaseTests
         Return CInt(TestApp.Scalar("SELECT COUNT(*) FROM [tblAccounts] WHERE [TrType]='" & TrType & "' AND [VchId]=" & Id))
     End Function
 
-    ' Job 32: a purchase of two items saves its lines, stock and accounts, and reopens.
+    ' A purchase of two items saves its lines, stock and accounts, and reopens.
     <Fact>
     Public Sub PurchaseSavesLinesStockAndAccounts()
         TestApp.Login()
@@ -27,7 +27,7 @@ Public Class PurchaseTests
         f.Close()
     End Sub
 
-    ' Job 32: a purchase with no lines is refused.
+    ' A purchase with no lines is refused.
     <Fact>
     Public Sub EmptyPurchaseIsRefused()
         TestApp.Login()
@@ -39,7 +39,7 @@ Public Class PurchaseTests
         Assert.Contains("Please enter items to save", TestApp.Messages)
     End Sub
 
-    ' Job 38: a stock transfer moves stock out of one cost centre into the other.
+    ' A stock transfer moves stock out of one cost centre into the other.
     <Fact>
     Public Sub StockTransferMovesStockBetweenCentres()
         TestApp.Login()
@@ -58,7 +58,7 @@ Public Class PurchaseTests
         Assert.Equal(Kitchen + 3, Stock(4, 2))
     End Sub
 
-    ' Job 37: production adds the finished item and consumes the raw ones.
+    ' Production adds the finished item and consumes the raw ones.
     <Fact>
     Public Sub ProductionAddsFinishedAndConsumesRaw()
         TestApp.Login()
@@ -80,7 +80,7 @@ Public Class PurchaseTests
         Assert.Equal(Tea - 2, Stock(1))
     End Sub
 
-    ' Jobs 31 and 33: a purchase order saves its lines with no stock; a receipt note takes the
+    ' A purchase order saves its lines with no stock; a receipt note takes the
     ' stock in. Neither posts to the accounts.
     <Theory>
     <InlineData("PurchaseOrder", 0.0)>
@@ -105,7 +105,7 @@ Public Class PurchaseTests
         Assert.Equal(0, Posted(VchType, Id))
     End Sub
 
-    ' Job 34: a purchase return takes the stock out and credits purchases with the return.
+    ' A purchase return takes the stock out and credits purchases with the return.
     <Fact>
     Public Sub PurchaseReturnTakesStockOut()
         TestApp.Login()
@@ -124,7 +124,7 @@ Public Class PurchaseTests
         Assert.Equal(7.5, Math.Round(CDbl(TestApp.Scalar("SELECT SUM([AmountC]) FROM [tblAccounts] WHERE [TrType]='PurchaseReturn' AND [VchId]=" & Id & " AND [DrLID]=8")), 2))
     End Sub
 
-    ' Job 36: the physical stock register adds the excess counted and takes out the shortage,
+    ' The physical stock register adds the excess counted and takes out the shortage,
     ' with no postings.
     <Fact>
     Public Sub PhysicalStockAdjustsBothWays()

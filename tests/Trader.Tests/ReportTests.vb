@@ -76,7 +76,7 @@ Public Class ReportTests
         Return If(r < 0, 0, Val(g.Cell(r, ColOf(g, Header)).Text))
     End Function
 
-    ' Job 61: the sales day book lists the invoices dated within From..To only, and totals them
+    ' The sales day book lists the invoices dated within From..To only, and totals them
     ' two rows under the last.
     <Fact>
     Public Sub SalesReportKeepsToItsDates()
@@ -114,7 +114,7 @@ Public Class ReportTests
         Return f
     End Function
 
-    ' Job 62: the item-wise stock report counts a day's purchase and sale of the item and leaves
+    ' The item-wise stock report counts a day's purchase and sale of the item and leaves
     ' out the next day's sale; the day before's purchase goes into the opening.
     <Fact>
     Public Sub StockReportCountsTheDaysMovements()
@@ -139,7 +139,7 @@ Public Class ReportTests
         Assert.Equal(Earlier, Val(After.Cell(1, ColOf(After, "Opening")).Text))
     End Sub
 
-    ' Jobs 71 and 94: the printed item-wise stock report carries its titles, captions, rows and
+    ' The printed item-wise stock report carries its titles, captions, rows and
     ' totals, each whole. It is printed through the printer's Graphics into a PostScript file, whose
     ' page's strings are the text the page shows. Cairo, which writes the page, clips a text to the
     ' rectangle it may fill (re W n) only where the text passes that rectangle: the only texts cut
@@ -176,7 +176,7 @@ Public Class ReportTests
         r.Close()
     End Sub
 
-    ' Job 63: the purchase day book lists the purchases of the day with their amounts.
+    ' The purchase day book lists the purchases of the day with their amounts.
     <Fact>
     Public Sub PurchaseReportListsTheDaysPurchases()
         TestApp.Login()
@@ -199,7 +199,7 @@ Public Class ReportTests
         TestApp.Forms.frmReports.Close()
     End Sub
 
-    ' Job 64: the ledger report lists the ledger's entries of the period and carries the earlier
+    ' The ledger report lists the ledger's entries of the period and carries the earlier
     ' ones into its opening balance.
     <Fact>
     Public Sub LedgerReportCarriesEarlierEntriesIntoOpening()
@@ -222,7 +222,7 @@ Public Class ReportTests
         Assert.Equal(-1, RowOf(After, 8, Early))
     End Sub
 
-    ' Job 65: the order report lists the sales orders of the day, not its sales.
+    ' The order report lists the sales orders of the day, not its sales.
     <Fact>
     Public Sub OrderReportListsOrdersOnly()
         TestApp.Login()
@@ -256,7 +256,7 @@ Public Class ReportTests
         TestApp.Forms.frmReports.Close()
     End Sub
 
-    ' Job 66: the return report lists the day's sales returns with their quantity.
+    ' The return report lists the day's sales returns with their quantity.
     <Fact>
     Public Sub ReturnReportListsTheDaysReturns()
         TestApp.Login()
@@ -286,7 +286,7 @@ Public Class ReportTests
         TestApp.Forms.frmReports.Close()
     End Sub
 
-    ' Job 67: the voucher report reads payments from the accounts vouchers and contras from the
+    ' The voucher report reads payments from the accounts vouchers and contras from the
     ' journals.
     <Fact>
     Public Sub VoucherReportListsPaymentsAndContras()
@@ -307,7 +307,7 @@ Public Class ReportTests
         f.Close()
     End Sub
 
-    ' Job 68: the VAT report shows the taxable amount and the VAT of the day's sales.
+    ' The VAT report shows the taxable amount and the VAT of the day's sales.
     <Fact>
     Public Sub VatReportShowsTheSalesTax()
         TestApp.Login()
@@ -326,7 +326,7 @@ Public Class ReportTests
         Assert.Equal(0.6, Value(g, 1, No, "VAT"))
     End Sub
 
-    ' Job 69: stock history shows an item's quantities in and out over the period.
+    ' Stock history shows an item's quantities in and out over the period.
     <Fact>
     Public Sub StockHistoryShowsTheItemsMovements()
         TestApp.Login()
@@ -349,7 +349,7 @@ Public Class ReportTests
         f.Close()
     End Sub
 
-    ' Job 70: the log window lists the CREATE line of a voucher saved within its dates, and not
+    ' The log window lists the CREATE line of a voucher saved within its dates, and not
     ' outside them.
     <Fact>
     Public Sub LogWindowListsTheVouchersCreateLine()
@@ -372,7 +372,7 @@ Public Class ReportTests
         f.Close()
     End Sub
 
-    ' Job 71: a double-click on a line of a sales report opens that invoice; Excel export writes
+    ' A double-click on a line of a sales report opens that invoice; Excel export writes
     ' the grid to the file chosen.
     <Fact>
     Public Sub ReportLineOpensItsVoucherAndExports()

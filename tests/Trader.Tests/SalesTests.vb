@@ -15,7 +15,7 @@ Public Class SalesTests
         Return f
     End Function
 
-    ' Job 25: a cash sale totals its lines with tax, saves the invoice, takes the stock out and
+    ' A cash sale totals its lines with tax, saves the invoice, takes the stock out and
     ' posts sales and tax; a discounted taxed line is not non-taxable, a zero-rate line is.
     <Fact>
     Public Sub SaleSavesInvoiceStockAndAccounts()
@@ -42,7 +42,7 @@ Public Class SalesTests
         Assert.Equal(0, CInt(TestApp.Scalar("SELECT COUNT(*) FROM [tblAccounts] WHERE [TrType]='Sales' AND [VchId]=" & Id & " AND [AmountD]>0 AND [DrCr]<>'Dr'")))
     End Sub
 
-    ' Job 25: the cash desk takes the tender and the sale keeps the cash and the balance.
+    ' The cash desk takes the tender and the sale keeps the cash and the balance.
     <Fact>
     Public Sub CashDeskTakesTheTender()
         TestApp.Login()
@@ -67,7 +67,7 @@ Public Class SalesTests
         Assert.Equal(5.05, Val(Keyed))
     End Sub
 
-    ' Job 27: a quotation moves no stock and posts nothing.
+    ' A quotation moves no stock and posts nothing.
     <Fact>
     Public Sub QuotationMovesNoStock()
         TestApp.Login()
@@ -81,7 +81,7 @@ Public Class SalesTests
         Assert.Equal(0, CInt(TestApp.Scalar("SELECT COUNT(*) FROM [tblAccounts] WHERE [TrType]='Quotation' AND [VchId]=" & Id)))
     End Sub
 
-    ' Job 25: an invoice with no lines is refused.
+    ' An invoice with no lines is refused.
     <Fact>
     Public Sub EmptySaleIsRefused()
         TestApp.Login()
@@ -93,7 +93,7 @@ Public Class SalesTests
         Assert.Contains("Please Enter Items to Save", TestApp.Messages)
     End Sub
 
-    ' Jobs 30 and 35: a sales return brings stock back; opening stock adds it.
+    ' A sales return brings stock back; opening stock adds it.
     <Theory>
     <InlineData("SalesReturn", 2)>
     <InlineData("OpeningStock", 7)>
@@ -112,7 +112,7 @@ Public Class SalesTests
         Assert.Equal(Before + Qty, Stock(2))
     End Sub
 
-    ' Jobs 26 and 29: petty sales take the stock out and post like a sale; a delivery note takes
+    ' Petty sales take the stock out and post like a sale; a delivery note takes
     ' the stock out and posts nothing.
     <Theory>
     <InlineData("PettySales", 6.0)>
@@ -129,7 +129,7 @@ Public Class SalesTests
         Assert.Equal(SalesCredit, Val(TestApp.Scalar("SELECT SUM([AmountC]) FROM [tblAccounts] WHERE [TrType]='" & VchType & "' AND [VchId]=" & Id & " AND [DrLID]=5") & ""))
     End Sub
 
-    ' Job 28: a sales order moves no stock; with order processing on, the sales window lists it
+    ' A sales order moves no stock; with order processing on, the sales window lists it
     ' for its party, the sale takes its lines and the order is marked processed.
     <Fact>
     Public Sub SaleTakesUpSalesOrder()
@@ -173,7 +173,7 @@ Public Class SalesTests
         End Try
     End Sub
 
-    ' Job 25: a tax-inclusive rate holds the tax (6.00 at 5% is 5.71 + 0.29); an exclusive rate
+    ' A tax-inclusive rate holds the tax (6.00 at 5% is 5.71 + 0.29); an exclusive rate
     ' has it added (6.00 + 0.30).
     <Theory>
     <InlineData("True", 0.29, 5.71, 6.0)>
@@ -190,7 +190,7 @@ Public Class SalesTests
         f.Close()
     End Sub
 
-    ' Job 25: an unregistered copy saves 100 vouchers of a type and refuses the next one.
+    ' An unregistered copy saves 100 vouchers of a type and refuses the next one.
     <Fact>
     Public Sub TrialCopyRefusesVoucherOverTheLimit()
         TestApp.Login()
@@ -220,7 +220,7 @@ Public Class SalesTests
         End Try
     End Sub
 
-    ' Job 25: the "Line Print" scheme sends the invoice's lines and the amount in words raw to the
+    ' The "Line Print" scheme sends the invoice's lines and the amount in words raw to the
     ' chosen printer (the LINE queue hands them to the raw printer, which writes them to TRADER_LINE_PRN).
     <Fact>
     Public Sub LinePrintSendsInvoiceToPrinter()
@@ -305,7 +305,7 @@ Public Class SalesTests
         Return r.Pages
     End Function
 
-    ' Job 25: the "A4 PRINT" and "Thermal Print" schemes print the invoice through a
+    ' The "A4 PRINT" and "Thermal Print" schemes print the invoice through a
     ' PrintDocument: its page renders, and the invoice's lines put more on it than a blank one.
     <Theory>
     <InlineData("A4 PRINT")>
@@ -329,7 +329,7 @@ Public Class SalesTests
         Assert.True(Ink(Invoice(0)) > Ink(Blank(0)) + 100)
     End Sub
 
-    ' Job 25: the A4 page prints with the NonTaxable total and column checked in its layout.
+    ' The A4 page prints with the NonTaxable total and column checked in its layout.
     <Fact>
     Public Sub A4PrintWithNonTaxableTotal()
         TestApp.Login()
@@ -373,7 +373,7 @@ Public Class SalesTests
         Return f
     End Function
 
-    ' Job 39: a service receipt saves its lines with the service tax and posts sales and tax; it
+    ' A service receipt saves its lines with the service tax and posts sales and tax; it
     ' reopens with its lines.
     <Fact>
     Public Sub ServiceReceiptSavesPostsAndReopens()

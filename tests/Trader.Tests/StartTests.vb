@@ -1,7 +1,7 @@
 Imports System.IO
 
 Public Class StartTests
-    ' Jobs 1-3: the start reads ServerName.ini, restores the databases on the first run, and the
+    ' The start reads ServerName.ini, restores the databases on the first run, and the
     ' main window opens with the login window inside it.
     <Fact>
     Public Sub StartReadsServerNameAndShowsLogin()
@@ -19,7 +19,7 @@ Public Class StartTests
 End Class
 
 Public Class FirstRunTests
-    ' Job 1: with no ServerName.ini the server dialog comes first and writes it.
+    ' With no ServerName.ini the server dialog comes first and writes it.
     <Fact>
     Public Sub ServerDialogWritesServerName()
         TestApp.Start()

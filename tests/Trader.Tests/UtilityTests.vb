@@ -76,7 +76,7 @@ Public Class UtilityTests
         Return CInt(TestApp.Scalar("SELECT [BatchId] FROM [tblBatch] WHERE [BatchCode]='" & Code & "'"))
     End Function
 
-    ' Job 85: a batch is created, renamed, re-rated and deleted on the manager's tabs.
+    ' A batch is created, renamed, re-rated and deleted on the manager's tabs.
     <Fact>
     Public Sub BatchIsCreatedChangedAndDeleted()
         TestApp.Login()
@@ -105,7 +105,7 @@ Public Class UtilityTests
         Assert.Contains("Batch Successfully Deleted", TestApp.Messages)
     End Sub
 
-    ' Job 85: a batch that has stock is not deleted.
+    ' A batch that has stock is not deleted.
     <Fact>
     Public Sub BatchInStockIsNotDeleted()
         TestApp.Login()
@@ -129,7 +129,7 @@ Public Class UtilityTests
         End Try
     End Sub
 
-    ' Job 86: the label template is filled with the item, batch code, price and count and sent raw
+    ' The label template is filled with the item, batch code, price and count and sent raw
     ' to the label printer (the LINE queue hands it to the raw printer, which writes it to TRADER_LINE_PRN).
     <Fact>
     Public Sub LabelGoesToThePrinter()
@@ -165,7 +165,7 @@ Public Class UtilityTests
         Assert.Contains("P3", Label)
     End Sub
 
-    ' Job 87: the weighed items' batches are listed; a changed rate is saved and exported to the
+    ' The weighed items' batches are listed; a changed rate is saved and exported to the
     ' scale's PLU file.
     <Fact>
     Public Sub WeighingMachineSavesAndExports()
@@ -191,7 +191,7 @@ Public Class UtilityTests
         End Try
     End Sub
 
-    ' Job 88: the print designers save their templates: thermal into tblPrintScheme, line and order
+    ' The print designers save their templates: thermal into tblPrintScheme, line and order
     ' print into their text files, A4 into its file, read back when the designer opens again.
     <Fact>
     Public Sub PrintDesignsAreSaved()
@@ -254,7 +254,7 @@ Public Class UtilityTests
         k.Dispose()
     End Sub
 
-    ' Job 89: from the message window an SMS goes to the gateway with the number and the encoded
+    ' From the message window an SMS goes to the gateway with the number and the encoded
     ' text, and a mail to the mail server with its address, subject and body; with no number, or
     ' no gateway, no SMS is sent.
     <Fact>
@@ -296,7 +296,7 @@ Public Class UtilityTests
         End Try
     End Sub
 
-    ' Job 89: the mail account is saved in the settings of this machine.
+    ' The mail account is saved in the settings of this machine.
     <Fact>
     Public Sub MailSettingsAreSaved()
         TestApp.Login()
@@ -315,7 +315,7 @@ Public Class UtilityTests
         f.Close()
     End Sub
 
-    ' Job 90: the Live App address is saved; Sync uploads the XML files it writes to that server.
+    ' The Live App address is saved; Sync uploads the XML files it writes to that server.
     <Fact>
     Public Sub LiveAppSavesUrlAndSyncs()
         TestApp.Login()
@@ -336,7 +336,7 @@ Public Class UtilityTests
         Assert.Contains("Sync Completed", TestApp.Messages)
     End Sub
 
-    ' Job 91: the Analysis window lists the sales, opens one in its voucher form, and searches items.
+    ' The Analysis window lists the sales, opens one in its voucher form, and searches items.
     <Fact>
     Public Sub AnalysisOpensAVoucherAndSearchesItems()
         TestApp.Login()
@@ -359,7 +359,7 @@ Public Class UtilityTests
         w.Close()
     End Sub
 
-    ' Jobs 92 and 93: cancelling a sale keeps it marked Cancelled but takes out its stock and
+    ' Cancelling a sale keeps it marked Cancelled but takes out its stock and
     ' accounts; deleting a sale removes it with its lines, stock and accounts.
     <Fact>
     Public Sub AnalysisCancelsAndDeletesSales()
@@ -383,7 +383,7 @@ Public Class UtilityTests
         Assert.Contains("Cancelled your sales Invoice", TestApp.Messages)
     End Sub
 
-    ' Job 94: the list is exported to an Excel file named in the save dialog.
+    ' The list is exported to an Excel file named in the save dialog.
     <Fact>
     Public Sub AnalysisExportsTheList()
         TestApp.Login()
@@ -402,7 +402,7 @@ Public Class UtilityTests
         Assert.Contains(">" & TestApp.Scalar("SELECT [InvNo] FROM [tblSales] WHERE [InvId]=" & Id).ToString & "</Data>", Sheet)
     End Sub
 
-    ' Jobs 95 and 98: the item search finds items by code; the batch search finds a batch by its
+    ' The item search finds items by code; the batch search finds a batch by its
     ' code.
     <Fact>
     Public Sub ItemAndBatchSearchFindRows()
@@ -432,7 +432,7 @@ Public Class UtilityTests
         End Try
     End Sub
 
-    ' Jobs 96 and 97: the party search lists only the customers, or only the suppliers.
+    ' The party search lists only the customers, or only the suppliers.
     <Theory>
     <InlineData("Customer", "<GENERAL CUSTOMER>")>
     <InlineData("Supplier", "<GENERAL SUPPLIER>")>
@@ -446,7 +446,7 @@ Public Class UtilityTests
         f.Close()
     End Sub
 
-    ' Job 99: the older search window lists the sales under its Sales node.
+    ' The older search window lists the sales under its Sales node.
     <Fact>
     Public Sub SearchWindowListsSales()
         TestApp.Login()
@@ -458,7 +458,7 @@ Public Class UtilityTests
         f.Close()
     End Sub
 
-    ' Job 102: Close All closes the open windows but not the login window.
+    ' Close All closes the open windows but not the login window.
     <Fact>
     Public Sub CloseAllClosesTheWindows()
         TestApp.Login()
@@ -474,7 +474,7 @@ Public Class UtilityTests
         Assert.Equal(Login, Main.MdiChildren.OfType(Of frmLogin).ToList)
     End Sub
 
-    ' Job 103: the Menu button hides and shows the side menu and keeps the state for the next start.
+    ' The Menu button hides and shows the side menu and keeps the state for the next start.
     <Fact>
     Public Sub MenuButtonTogglesTheSideMenu()
         TestApp.Login()
@@ -490,7 +490,7 @@ Public Class UtilityTests
         Main.Hide()
     End Sub
 
-    ' Job 104: data migration brings each company database up to this build.
+    ' Data migration brings each company database up to this build.
     <Fact>
     Public Sub DataMigrationUpdatesTheCompanies()
         TestApp.Login()
@@ -504,7 +504,7 @@ Public Class UtilityTests
         End Try
     End Sub
 
-    ' Job 105: the query analyser runs the typed query into a report window.
+    ' The query analyser runs the typed query into a report window.
     <Fact>
     Public Sub QueryAnalyserShowsTheResult()
         TestApp.Login()
@@ -520,8 +520,8 @@ Public Class UtilityTests
         r.Close()
     End Sub
 
-    ' Job 110: About shows the about box with the version of the running program (Product Info,
-    ' job 109, opens the same box: MainWindowTests).
+    ' About shows the about box with the version of the running program (Product Info
+    ' opens the same box: MainWindowTests).
     <Fact>
     Public Sub AboutShowsTheVersion()
         TestApp.Login()
@@ -535,7 +535,7 @@ Public Class UtilityTests
         Main.Hide()
     End Sub
 
-    ' Job 99: Windows > Search Window lists today's sales and service receipts and opens a service
+    ' Windows > Search Window lists today's sales and service receipts and opens a service
     ' receipt into frmService with its lines.
     <Fact>
     Public Sub SearchWindowOpensAServiceReceipt()
