@@ -577,8 +577,7 @@ Public Class frmStockReports
             ' e.Error is Nothing when DoWork succeeds. When DoWork fails, its message is shown
             ' to the user.
             If e.Error IsNot Nothing Then
-                Dim errormessage As String = e.Error.Message
-                MsgBox(errormessage, MsgBoxStyle.Information)
+                MsgBox(e.Error.Message, MsgBoxStyle.Information)
             End If
         Catch
         End Try
