@@ -1,7 +1,7 @@
 Public Class AccountsTests
     Private Shared Sub Line(ByVal g As FlexCell.Grid, ByVal r As Integer, ByVal Ledger As Integer, ByVal Name As String, ByVal c As Integer, ByVal Amount As Double)
-        g.Cell(r, 1).Text = Ledger
-        g.Cell(r, 2).Text = Name
+        g.Cell(r, frmAccounts.LId).Text = Ledger
+        g.Cell(r, frmAccounts.LNa).Text = Name
         g.Cell(r, c).Text = Amount
     End Sub
 
@@ -14,14 +14,14 @@ Public Class AccountsTests
         f.Show()
         f.cboLedger.SelectedIndex = 0
         f.grd.Rows = 3
-        Line(f.grd, 1, 24, "OTHER INCOME", frmAccounts.Amt, 125)
+        Line(f.grd, 1, LI.OtherIncome, "OTHER INCOME", frmAccounts.Amt, 125)
         f.Sum()
         Dim Id As Integer = New clsdbConnect("").GetMaxID("VchId", "tblAccountsVoucher")
         f.SaveToolStripButton.PerformClick()
         f.Close()
         Assert.Equal(125.0, CDbl(TestApp.Scalar("SELECT [Amount] FROM [tblAccountsVoucher] WHERE [VchId]=" & Id & " AND [VchType]='Receipt'")))
-        Assert.Equal(125.0, CDbl(TestApp.Scalar("SELECT SUM([AmountD]) FROM [tblAccounts] WHERE [TrType]='Receipt' AND [VchId]=" & Id & " AND [DrLID]=3")))
-        Assert.Equal(125.0, CDbl(TestApp.Scalar("SELECT SUM([AmountC]) FROM [tblAccounts] WHERE [TrType]='Receipt' AND [VchId]=" & Id & " AND [DrLID]=24")))
+        Assert.Equal(125.0, CDbl(TestApp.Scalar("SELECT SUM([AmountD]) FROM [tblAccounts] WHERE [TrType]='Receipt' AND [VchId]=" & Id & " AND [DrLID]=" & LI.Cash)))
+        Assert.Equal(125.0, CDbl(TestApp.Scalar("SELECT SUM([AmountC]) FROM [tblAccounts] WHERE [TrType]='Receipt' AND [VchId]=" & Id & " AND [DrLID]=" & LI.OtherIncome)))
     End Sub
 
     ' A journal must balance; a balanced one keeps the trial balance equal.
@@ -32,8 +32,8 @@ Public Class AccountsTests
         f.LoadWindow("Journal", False, 0)
         f.Show()
         f.grd.Rows = 4
-        Line(f.grd, 1, 25, "OTHER EXPENSE", frmJournal.DAmt, 100)
-        Line(f.grd, 2, 2, "CAPITAL", frmJournal.CAmt, 90)
+        Line(f.grd, 1, LI.OtherExpense, "OTHER EXPENSE", frmJournal.DAmt, 100)
+        Line(f.grd, 2, LI.Capital, "CAPITAL", frmJournal.CAmt, 90)
         f.Sum()
         Dim Before As Integer = TestApp.Scalar("SELECT COUNT(*) FROM [tblJournal]")
         f.SaveToolStripButton.PerformClick()
@@ -106,9 +106,9 @@ Public Class AccountsTests
     ' return and credits the customer; a debit note debits the supplier and credits purchase
     ' return.
     <Theory>
-    <InlineData("Payment", 25, 25, 3)>
-    <InlineData("CreditNote", 100, 7, 100)>
-    <InlineData("DebitNote", 101, 101, 8)>
+    <InlineData("Payment", LI.OtherExpense, LI.OtherExpense, LI.Cash)>
+    <InlineData("CreditNote", 100, LI.SalesReturn, 100)>
+    <InlineData("DebitNote", 101, 101, LI.PurchaseReturn)>
     Public Sub VoucherPostsItsSides(ByVal VchType As String, ByVal Ledger As Integer, ByVal DrL As Integer, ByVal CrL As Integer)
         TestApp.Login()
         Dim Id As Integer = Voucher(VchType, Ledger, 64, mdlMain.LoginDate)
@@ -164,8 +164,8 @@ Public Class AccountsTests
         Dim Id As Integer = Contra(LI.Bank, LI.Cash, 70, mdlMain.LoginDate)
         Assert.Equal("Contra", TestApp.Scalar("SELECT [VchType] FROM [tblJournal] WHERE [VchId]=" & Id))
         Dim Where As String = " FROM [tblAccounts] WHERE [TrType]='Contra' AND [VchId]=" & Id
-        Assert.Equal(70.0, CDbl(TestApp.Scalar("SELECT SUM([AmountD])" & Where & " AND [DrLID]=4 AND [Set]=1")))
-        Assert.Equal(70.0, CDbl(TestApp.Scalar("SELECT SUM([AmountC])" & Where & " AND [DrLID]=3 AND [Set]=0")))
+        Assert.Equal(70.0, CDbl(TestApp.Scalar("SELECT SUM([AmountD])" & Where & " AND [DrLID]=" & LI.Bank & " AND [Set]=1")))
+        Assert.Equal(70.0, CDbl(TestApp.Scalar("SELECT SUM([AmountC])" & Where & " AND [DrLID]=" & LI.Cash & " AND [Set]=0")))
     End Sub
 
     ' The daybook lists the other side of each cash entry of the chosen days, once, and
@@ -174,8 +174,8 @@ Public Class AccountsTests
     Public Sub DaybookListsTheDaysEntries()
         TestApp.Login()
         Dim D As Date = ReportTests.FyDay(11, 5)
-        Dim No As String = TestApp.Scalar("SELECT [VchNo] FROM [tblAccountsVoucher] WHERE [VchId]=" & Voucher("Payment", 25, 27, D))
-        Dim NextNo As String = TestApp.Scalar("SELECT [VchNo] FROM [tblAccountsVoucher] WHERE [VchId]=" & Voucher("Payment", 25, 31, D.AddDays(1)))
+        Dim No As String = TestApp.Scalar("SELECT [VchNo] FROM [tblAccountsVoucher] WHERE [VchId]=" & Voucher("Payment", LI.OtherExpense, 27, D))
+        Dim NextNo As String = TestApp.Scalar("SELECT [VchNo] FROM [tblAccountsVoucher] WHERE [VchId]=" & Voucher("Payment", LI.OtherExpense, 31, D.AddDays(1)))
         Dim f As New frmAccountsDisplay
         f.LoadWindow("Daybook")
         f.Show()
@@ -204,8 +204,8 @@ Public Class AccountsTests
         TestApp.Login()
         Dim D As Date = ReportTests.FyDay(11, 9)
         Dim Before = Statement("ProfitLoss", D, D)
-        Voucher("Payment", 25, 40, D)
-        Voucher("Receipt", 24, 90, D)
+        Voucher("Payment", LI.OtherExpense, 40, D)
+        Voucher("Receipt", LI.OtherIncome, 90, D)
         Dim After = Statement("ProfitLoss", D, D)
         Dim g = After.grd
         Assert.Equal(40.0, Amount(g, 1, "INDIRECT EXPENSES") - Amount(Before.grd, 1, "INDIRECT EXPENSES"))
@@ -224,7 +224,7 @@ Public Class AccountsTests
         TestApp.Login()
         Dim D As Date = ReportTests.FyDay(12, 3)
         Dim Before = Statement("BalanceSheet", D, D)
-        Voucher("Payment", 25, 60, D)
+        Voucher("Payment", LI.OtherExpense, 60, D)
         Dim After = Statement("BalanceSheet", D, D)
         Dim g = After.grd
         Assert.Equal(-60.0, Amount(g, 3, "CASH-IN-HAND") - Amount(Before.grd, 3, "CASH-IN-HAND"))
@@ -240,7 +240,7 @@ Public Class AccountsTests
     <Fact>
     Public Sub YearEndCarriesBalancesIntoNextYear()
         TestApp.Login()
-        Voucher("Receipt", 24, 75, mdlMain.LoginDate)
+        Voucher("Receipt", LI.OtherIncome, 75, mdlMain.LoginDate)
         Dim Code As String = "Y" & Now.ToString("HHmmssfff")
         Dim Carried = Function(Db As String, Query As String) New clsdbConnect(Db).GetDataTable(Query).Rows.Cast(Of DataRow).
                           Where(Function(r) Math.Round(Val(r(1).ToString), 2) <> 0).

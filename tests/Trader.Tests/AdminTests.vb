@@ -55,7 +55,7 @@ Public Class AdminTests
                    End Function
         Dim Ticked As String = Shot()
         For r As Integer = 1 To g.grd.Rows - 1
-            If g.grd.Cell(r, 1).Text = "Sales" Then g.grd.Cell(r, 3).Text = "0"
+            If g.grd.Cell(r, frmUserGroups.ID).Text = "Sales" Then g.grd.Cell(r, frmUserGroups.N).Text = "0"
         Next
         Assert.NotEqual(Ticked, Shot())
         g.btnSave.PerformClick()

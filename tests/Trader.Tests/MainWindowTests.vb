@@ -5,7 +5,7 @@ Public Class MainWindowTests
     <Fact>
     Public Sub LoginFillsItemAndLedgerCaches()
         TestApp.Login()
-        Assert.Equal("CASH", mdlMain.dtLedger.Select("[LedgerID]=3")(0)("LedgerName"))
+        Assert.Equal("CASH", mdlMain.dtLedger.Select("[LedgerID]=" & LI.Cash)(0)("LedgerName"))
         Assert.True(mdlMain.dtIM.Select("[ItemName]='SAMOSA'").Length = 1)
         Assert.Contains("TEA", mdlMain.acsItem.Cast(Of String))
     End Sub

@@ -72,10 +72,10 @@ Public Class PosTests
         Assert.Equal(0.6, CDbl(TestApp.Scalar("SELECT SUM([TaxAmount]) FROM [tblSalesDetails] WHERE [InvId]=" & Id)))
         Assert.Equal(2, CInt(TestApp.Scalar("SELECT COUNT(*) FROM [tblSalesDetails] WHERE [InvId]=" & Id)))
         Assert.Equal(Tea - 1, Stock(1))
-        Assert.Equal(12.0, CDbl(TestApp.Scalar("SELECT SUM([AmountD]) FROM [tblAccounts] WHERE [TrType]='POS' AND [VchId]=" & Id & " AND [DrLID]=3 AND [CrLID]=5")))
-        Assert.Equal(12.0, CDbl(TestApp.Scalar("SELECT SUM([AmountC]) FROM [tblAccounts] WHERE [TrType]='POS' AND [VchId]=" & Id & " AND [DrLID]=5 AND [CrLID]=3")))
-        Assert.Equal(0.6, CDbl(TestApp.Scalar("SELECT SUM([AmountC]) FROM [tblAccounts] WHERE [TrType]='POS' AND [VchId]=" & Id & " AND [DrLID]=22 AND [CrLID]=3")))
-        Assert.Equal("Dr", TestApp.Scalar("SELECT [DrCr] FROM [tblAccounts] WHERE [TrType]='POS' AND [VchId]=" & Id & " AND [DrLID]=3 AND [CrLID]=22"))
+        Assert.Equal(12.0, CDbl(TestApp.Scalar("SELECT SUM([AmountD]) FROM [tblAccounts] WHERE [TrType]='POS' AND [VchId]=" & Id & " AND [DrLID]=" & LI.Cash & " AND [CrLID]=" & LI.Sales)))
+        Assert.Equal(12.0, CDbl(TestApp.Scalar("SELECT SUM([AmountC]) FROM [tblAccounts] WHERE [TrType]='POS' AND [VchId]=" & Id & " AND [DrLID]=" & LI.Sales & " AND [CrLID]=" & LI.Cash)))
+        Assert.Equal(0.6, CDbl(TestApp.Scalar("SELECT SUM([AmountC]) FROM [tblAccounts] WHERE [TrType]='POS' AND [VchId]=" & Id & " AND [DrLID]=" & LI.GSTCollected & " AND [CrLID]=" & LI.Cash)))
+        Assert.Equal("Dr", TestApp.Scalar("SELECT [DrCr] FROM [tblAccounts] WHERE [TrType]='POS' AND [VchId]=" & Id & " AND [DrLID]=" & LI.Cash & " AND [CrLID]=" & LI.GSTCollected))
     End Sub
 
     ' A Mixed bill paid 7.60 cash and 5.00 card posts 7.00 of the sales to cash and 5.00
@@ -98,8 +98,8 @@ Public Class PosTests
         f.btnSave1.PerformClick()
         TestApp.Answer = Nothing
         f.Close()
-        Assert.Equal(7.0, CDbl(TestApp.Scalar("SELECT SUM([AmountD]) FROM [tblAccounts] WHERE [TrType]='POS' AND [VchId]=" & Id & " AND [DrLID]=3 AND [CrLID]=5")))
-        Assert.Equal(12.0, CDbl(TestApp.Scalar("SELECT SUM([AmountC]) FROM [tblAccounts] WHERE [TrType]='POS' AND [VchId]=" & Id & " AND [DrLID]=5")))
+        Assert.Equal(7.0, CDbl(TestApp.Scalar("SELECT SUM([AmountD]) FROM [tblAccounts] WHERE [TrType]='POS' AND [VchId]=" & Id & " AND [DrLID]=" & LI.Cash & " AND [CrLID]=" & LI.Sales)))
+        Assert.Equal(12.0, CDbl(TestApp.Scalar("SELECT SUM([AmountC]) FROM [tblAccounts] WHERE [TrType]='POS' AND [VchId]=" & Id & " AND [DrLID]=" & LI.Sales)))
     End Sub
 
     ' A bill with no items, or on no table, is refused.
@@ -224,7 +224,7 @@ Public Class PosTests
         c.btnOK.PerformClick()
         c.Close()
         Assert.True(CBool(TestApp.Scalar("SELECT [Processed] FROM [tblSales] WHERE [InvId]=" & Id)))
-        Assert.Equal(5.0, CDbl(TestApp.Scalar("SELECT SUM([AmountD]) FROM [tblAccounts] WHERE [TrType]='POS' AND [VchId]=" & Id & " AND [DrLID]=3 AND [CrLID]=5")))
+        Assert.Equal(5.0, CDbl(TestApp.Scalar("SELECT SUM([AmountD]) FROM [tblAccounts] WHERE [TrType]='POS' AND [VchId]=" & Id & " AND [DrLID]=" & LI.Cash & " AND [CrLID]=" & LI.Sales)))
     End Sub
 
     ' A discount given at Close Bill is what the accounts post, as the stored bill.
@@ -248,7 +248,7 @@ Public Class PosTests
         c.btnOK.PerformClick()
         c.Close()
         Dim Bill As Double = CDbl(TestApp.Scalar("SELECT [BillAmt] FROM [tblSales] WHERE [InvId]=" & Id))
-        Assert.Equal(Bill, CDbl(TestApp.Scalar("SELECT SUM([AmountD]) FROM [tblAccounts] WHERE [TrType]='POS' AND [VchId]=" & Id & " AND [DrLID]=3")), 2)
+        Assert.Equal(Bill, CDbl(TestApp.Scalar("SELECT SUM([AmountD]) FROM [tblAccounts] WHERE [TrType]='POS' AND [VchId]=" & Id & " AND [DrLID]=" & LI.Cash)), 2)
     End Sub
 
     ' The drawer button sends the drawer kick to the receipt printer.

@@ -21,7 +21,7 @@ Public Class PurchaseTests
         f.SaveToolStripButton.PerformClick()
         Assert.Equal(2, CInt(TestApp.Scalar("SELECT COUNT(*) FROM [tblPurchaseDetails] WHERE [VchID]=" & Id)))
         Assert.Equal(Before + 4, Stock(2))
-        Assert.Equal(20.0, CDbl(TestApp.Scalar("SELECT SUM([AmountD]) FROM [tblAccounts] WHERE [TrType]='Purchase' AND [VchId]=" & Id & " AND [DrLID]=6")))
+        Assert.Equal(20.0, CDbl(TestApp.Scalar("SELECT SUM([AmountD]) FROM [tblAccounts] WHERE [TrType]='Purchase' AND [VchId]=" & Id & " AND [DrLID]=" & LI.Purchase)))
         f.LoadData(Id)
         Assert.Equal("COFFEE", f.grd.Cell(2, frmPurchase.INa).Text)
         f.Close()
@@ -48,7 +48,7 @@ Public Class PurchaseTests
         f.LoadWindow(False, 0)
         f.Show()
         f.cboToCostCenter.SelectedIndex = 1
-        f.grd.Cell(1, 4).SetFocus()
+        f.grd.Cell(1, frmStockTransfer.ICo).SetFocus()
         f.ItemLoad(4)
         f.grd.Cell(1, frmStockTransfer.Qty).Text = 3
         f.Calculation(1)
@@ -66,11 +66,11 @@ Public Class PurchaseTests
         Dim f As New frmProduction
         f.LoadWindow("Production", False, 0)
         f.Show()
-        f.grd.Cell(1, 4).SetFocus()
+        f.grd.Cell(1, frmProduction.ICo).SetFocus()
         f.ItemLoad(3)
         f.grd.Cell(1, frmProduction.QtyIn).Text = 5
         f.Calculation(1)
-        f.grd.Cell(2, 4).SetFocus()
+        f.grd.Cell(2, frmProduction.ICo).SetFocus()
         f.ItemLoad(1)
         f.grd.Cell(2, frmProduction.QtyOut).Text = 2
         f.Calculation(2)
@@ -121,7 +121,7 @@ Public Class PurchaseTests
         f.SaveToolStripButton.PerformClick()
         f.Close()
         Assert.Equal(Before - 3, Stock(2))
-        Assert.Equal(7.5, Math.Round(CDbl(TestApp.Scalar("SELECT SUM([AmountC]) FROM [tblAccounts] WHERE [TrType]='PurchaseReturn' AND [VchId]=" & Id & " AND [DrLID]=8")), 2))
+        Assert.Equal(7.5, Math.Round(CDbl(TestApp.Scalar("SELECT SUM([AmountC]) FROM [tblAccounts] WHERE [TrType]='PurchaseReturn' AND [VchId]=" & Id & " AND [DrLID]=" & LI.PurchaseReturn)), 2))
     End Sub
 
     ' The physical stock register adds the excess counted and takes out the shortage,

@@ -37,7 +37,7 @@ Public Class SalesTests
         Assert.Equal(2.0, CDbl(TestApp.Scalar("SELECT [NonTaxableAmt] FROM [tblSales] WHERE [InvId]=" & Id)))
         Assert.Equal(0.0, CDbl(TestApp.Scalar("SELECT [NonTaxable] FROM [tblSalesDetails] WHERE [InvId]=" & Id & " AND [ItemId]=4")))
         Assert.Equal(Before - 2, Stock(4))
-        Assert.Equal(0.27, Math.Round(CDbl(TestApp.Scalar("SELECT SUM([AmountC]) FROM [tblAccounts] WHERE [TrType]='Sales' AND [VchId]=" & Id & " AND [DrLID]=22")), 2))
+        Assert.Equal(0.27, Math.Round(CDbl(TestApp.Scalar("SELECT SUM([AmountC]) FROM [tblAccounts] WHERE [TrType]='Sales' AND [VchId]=" & Id & " AND [DrLID]=" & LI.GSTCollected)), 2))
         ' The debit row of each posted pair, the tax one too, reads Dr.
         Assert.Equal(0, CInt(TestApp.Scalar("SELECT COUNT(*) FROM [tblAccounts] WHERE [TrType]='Sales' AND [VchId]=" & Id & " AND [AmountD]>0 AND [DrCr]<>'Dr'")))
     End Sub
@@ -126,7 +126,7 @@ Public Class SalesTests
         f.Close()
         Assert.Equal(VchType, TestApp.Scalar("SELECT [VchType] FROM [tblSales] WHERE [InvId]=" & Id))
         Assert.Equal(Before - 2, Stock(4))
-        Assert.Equal(SalesCredit, Val(TestApp.Scalar("SELECT SUM([AmountC]) FROM [tblAccounts] WHERE [TrType]='" & VchType & "' AND [VchId]=" & Id & " AND [DrLID]=5") & ""))
+        Assert.Equal(SalesCredit, Val(TestApp.Scalar("SELECT SUM([AmountC]) FROM [tblAccounts] WHERE [TrType]='" & VchType & "' AND [VchId]=" & Id & " AND [DrLID]=" & LI.Sales) & ""))
     End Sub
 
     ' A sales order moves no stock; with order processing on, the sales window lists it
@@ -389,8 +389,8 @@ Public Class SalesTests
         f.Close()
         Assert.Equal(5.0, CDbl(TestApp.Scalar("SELECT [ServiceTax] FROM [tblService] WHERE [VchId]=" & Id)))
         Assert.Equal(1, CInt(TestApp.Scalar("SELECT [ItemId] FROM [tblServiceDetails] WHERE [VchId]=" & Id)))
-        Assert.Equal(100.0, CDbl(TestApp.Scalar("SELECT SUM([AmountC]) FROM [tblAccounts] WHERE [TrType]='Service' AND [VchId]=" & Id & " AND [DrLID]=5")))
-        Assert.Equal(5.0, CDbl(TestApp.Scalar("SELECT SUM([AmountC]) FROM [tblAccounts] WHERE [TrType]='Service' AND [VchId]=" & Id & " AND [DrLID]=22")))
+        Assert.Equal(100.0, CDbl(TestApp.Scalar("SELECT SUM([AmountC]) FROM [tblAccounts] WHERE [TrType]='Service' AND [VchId]=" & Id & " AND [DrLID]=" & LI.Sales)))
+        Assert.Equal(5.0, CDbl(TestApp.Scalar("SELECT SUM([AmountC]) FROM [tblAccounts] WHERE [TrType]='Service' AND [VchId]=" & Id & " AND [DrLID]=" & LI.GSTCollected)))
         Dim g As New frmService
         g.LoadWindow(True, Id)
         g.Show()
