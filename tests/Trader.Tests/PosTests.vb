@@ -203,8 +203,10 @@ Public Class PosTests
 
     ' A bill saved open waits unsettled with no accounts; Close Bill settles it and
     ' posts it.
-    <Fact>
-    Public Sub PendingBillIsSettled()
+    <Theory>
+    <InlineData("", 5.0)>
+    <InlineData("1", 4.0)>
+    Public Sub PendingBillIsSettled(Discount As String, Posted As Double)
         TestApp.Login()
         Dim f = OpenPos()
         f.chkClosedBill.Checked = False
@@ -220,35 +222,12 @@ Public Class PosTests
             If Val(c.grd.Cell(r, 1).Text) = Id Then c.grd.Cell(r, 2).SetFocus()
         Next
         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c.grd, {EventArgs.Empty})
+        c.txtDiscount.Text = Discount
         c.txtCash.Text = "5.25"
         c.btnOK.PerformClick()
         c.Close()
         Assert.True(CBool(TestApp.Scalar("SELECT [Processed] FROM [tblSales] WHERE [InvId]=" & Id)))
-        Assert.Equal(5.0, CDbl(TestApp.Scalar("SELECT SUM([AmountD]) FROM [tblAccounts] WHERE [TrType]='POS' AND [VchId]=" & Id & " AND [DrLID]=" & LI.Cash & " AND [CrLID]=" & LI.Sales)))
-    End Sub
-
-    ' A discount given at Close Bill is what the accounts post, as the stored bill.
-    <Fact>
-    Public Sub PendingBillIsSettledWithDiscount()
-        TestApp.Login()
-        Dim f = OpenPos()
-        f.chkClosedBill.Checked = False
-        f.ItemLoad(2)
-        Dim Id = SaveBill(f)
-        f.chkClosedBill.Checked = True
-        f.Close()
-        Dim c As New frmCloseBill
-        c.Show()
-        For r As Integer = 1 To c.grd.Rows - 2
-            If Val(c.grd.Cell(r, 1).Text) = Id Then c.grd.Cell(r, 2).SetFocus()
-        Next
-        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c.grd, {EventArgs.Empty})
-        c.txtDiscount.Text = "1"
-        c.txtCash.Text = "10"
-        c.btnOK.PerformClick()
-        c.Close()
-        Dim Bill As Double = CDbl(TestApp.Scalar("SELECT [BillAmt] FROM [tblSales] WHERE [InvId]=" & Id))
-        Assert.Equal(Bill, CDbl(TestApp.Scalar("SELECT SUM([AmountD]) FROM [tblAccounts] WHERE [TrType]='POS' AND [VchId]=" & Id & " AND [DrLID]=" & LI.Cash)), 2)
+        Assert.Equal(Posted, CDbl(TestApp.Scalar("SELECT SUM([AmountD]) FROM [tblAccounts] WHERE [TrType]='POS' AND [VchId]=" & Id & " AND [DrLID]=" & LI.Cash & " AND [CrLID]=" & LI.Sales)))
     End Sub
 
     ' The drawer button sends the drawer kick to the receipt printer.
