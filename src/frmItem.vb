@@ -153,11 +153,7 @@ Public Class frmItem
                    chkRawMaterial.Checked & "','" & chkExpiry.Checked & "','" & SqlText(cboBarcodeType.Text) & "','" & SqlText(txtBatchCode.Text) & "','" & SqlText(txtPLUNo.Text) & "','" & _
                    chkStatus.Checked & "')"
             End If
-            Dim isSaveFailed As Boolean
-            If obj.ExecuteQuery(Query) = False Then
-                isSaveFailed = True
-                Exit Sub
-            End If
+            If obj.ExecuteQuery(Query) = False Then Exit Sub
             Dim ItemId As Integer = obj.getItemID(txtItemCode.Text)
             If EditMode Then
                 Query = "DELETE FROM [tblStockHistory] WHERE  [VchType]='Opening' AND [RefId]=" & RefId
@@ -187,28 +183,26 @@ Public Class frmItem
                     End If
                 End If
             End If
-            If Not isSaveFailed Then
-                If EditMode = True Then
-                    If tp = True Then
-                        If objWindow.IsDisposed = False Then
-                            objWindow.ThirdParty(txtItemCode.Text)
-                        End If
+            If EditMode = True Then
+                If tp = True Then
+                    If objWindow.IsDisposed = False Then
+                        objWindow.ThirdParty(txtItemCode.Text)
+                    End If
+                End If
+                Me.Close()
+            Else
+                If tp = True Then
+                    If objWindow.IsDisposed = False Then
+                        objWindow.ThirdParty(txtItemCode.Text)
                     End If
                     Me.Close()
                 Else
-                    If tp = True Then
-                        If objWindow.IsDisposed = False Then
-                            objWindow.ThirdParty(txtItemCode.Text)
-                        End If
-                        Me.Close()
+                    If chkReset.Checked Then
+                        NewEntry()
                     Else
-                        If chkReset.Checked Then
-                            NewEntry()
-                        Else
-                            txtItemCode.Text = "" : txtItemName.Text = "" : txtOpStock.Text = "0"
-                            txtItemName.Focus()
-                            Exit Sub
-                        End If
+                        txtItemCode.Text = "" : txtItemName.Text = "" : txtOpStock.Text = "0"
+                        txtItemName.Focus()
+                        Exit Sub
                     End If
                 End If
             End If
