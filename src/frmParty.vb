@@ -371,11 +371,11 @@ Public Class frmParty
         Dim _Id As Integer = obj.GetMaxID("[AccountID]", "[tblAccounts]")
         Qry = "INSERT INTO [tblAccounts] ([AccountID],[VchNo],[TrType],[TrDate],[DrLID],[CrLID],[Particulars],[Particulars1]," & DR & ",[VchId],[Set])" & _
                                   " VALUES(" & _Id & ",'','OpeningBalance','" & FyStartDate.Date & "'," & ACID & "," & PTYID & ",'" & SqlText(Particulars) & "','" & SqlText(txtCode.Text) & "'," & Val(txtOpBalance.Text) & "," & ID & ",0)"
-        If obj.ExecuteQuery(Qry) <> 0 Then Ok = True
+        If obj.ExecuteQuery(Qry) = 0 Then Ok = True
         'For Credite--------------------
         Qry = "INSERT INTO [tblAccounts] ([AccountID],[VchNo],[TrType],[TrDate],[DrLID],[CrLID],[Particulars],[Particulars1]," & CR & ",[VchId],[Set])" & _
                          " VALUES(" & _Id & ",'','OpeningBalance','" & FyStartDate.Date & "'," & PTYID & "," & ACID & ",'" & VchNo & "','" & SqlText(txtCode.Text) & "'," & Val(txtOpBalance.Text) & "," & ID & ",0)"
-        If obj.ExecuteQuery(Qry) = 0 Then Ok = False
+        If obj.ExecuteQuery(Qry) = 0 Then Ok = True
         Return Ok
     End Function
 #End Region
