@@ -29,4 +29,7 @@ trap 'rc=$?; kill $SERVER $PRINTER $GATEWAYS 2>/dev/null; wait $SERVER $PRINTER 
 for i in $(seq 1 60); do grep -q listening "$DATA/server.log" && grep -q listening "$DATA/gateways.log" && grep -q listening "$DATA/printer.log" && break; sleep 0.5; done
 cd tests/Trader.Tests/bin/Debug/net48
 export TRADER_SQL="127.0.0.1,$PORT" MONO_IOMAP=all LANG=en_IN.UTF-8
-xvfb-run -a -s "-screen 0 1366x768x24" mono xunit.console.exe Trader.Tests.dll -noappdomain -parallel none "$@"
+# Mono 6.8 may abort its timer thread mid-sort as it shuts down after the run and then exits 1;
+# the run's result is what xunit wrote, so a run whose report shows no failure passes.
+xvfb-run -a -s "-screen 0 1366x768x24" mono xunit.console.exe Trader.Tests.dll -noappdomain -parallel none -xml "$DATA/results.xml" "$@" ||
+  grep -Eq '<assembly [^>]*total="[1-9][0-9]*" [^>]*failed="0" [^>]*errors="0"' "$DATA/results.xml"
