@@ -41,6 +41,11 @@ Public Class MainWindowTests
         Assert.Empty(TestApp.Messages)
         Assert.NotEmpty(Opened)
         For Each f In Opened
+            ' A window whose worker still loads it would show that worker's error in a later test.
+            Dim Worker = TryCast(f.GetType.GetProperty("bw", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(f), ComponentModel.BackgroundWorker)
+            While Worker IsNot Nothing AndAlso Worker.IsBusy
+                Application.DoEvents()
+            End While
             f.Close()
         Next
     End Sub
