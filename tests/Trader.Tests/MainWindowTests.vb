@@ -43,8 +43,10 @@ Public Class MainWindowTests
         For Each f In Opened
             ' A window whose worker still loads it would show that worker's error in a later test.
             Dim Worker = TryCast(f.GetType.GetProperty("bw", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(f), ComponentModel.BackgroundWorker)
-            While Worker IsNot Nothing AndAlso Worker.IsBusy
+            Dim Until As Date = Now.AddSeconds(15)
+            While Worker IsNot Nothing AndAlso Worker.IsBusy And Now < Until
                 Application.DoEvents()
+                Threading.Thread.Sleep(20)
             End While
             f.Close()
         Next
