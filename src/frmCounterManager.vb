@@ -46,11 +46,10 @@ Public Class frmCounterManager
 
                 Dim OpenDate, CloseDate As Date
                 ' Joins the date of one picker with the time of another, dropping seconds.
-                ' ToString uses the current culture while ParseExact uses the invariant one, so
-                ' both must give the same month abbreviations and AM/PM markers, or ParseExact
-                ' throws into the Catch below.
-                OpenDate = Date.ParseExact(dtpOpeningDate.Value.ToString("dd-MMM-yyyy") & " " & dtpOpeningTime.Value.ToString("hh:mm tt"), "dd-MMM-yyyy hh:mm tt", System.Globalization.CultureInfo.InvariantCulture)
-                CloseDate = Date.ParseExact(dtpClosingDate.Value.ToString("dd-MMM-yyyy") & " " & dtpClosingTime.Value.ToString("hh:mm tt"), "dd-MMM-yyyy hh:mm tt", System.Globalization.CultureInfo.InvariantCulture)
+                ' Both parts are written and read back in InvariantCulture, so the machine's month
+                ' names and AM/PM markers do not matter.
+                OpenDate = Date.ParseExact(dtpOpeningDate.Value.ToString("dd-MMM-yyyy", System.Globalization.CultureInfo.InvariantCulture) & " " & dtpOpeningTime.Value.ToString("hh:mm tt", System.Globalization.CultureInfo.InvariantCulture), "dd-MMM-yyyy hh:mm tt", System.Globalization.CultureInfo.InvariantCulture)
+                CloseDate = Date.ParseExact(dtpClosingDate.Value.ToString("dd-MMM-yyyy", System.Globalization.CultureInfo.InvariantCulture) & " " & dtpClosingTime.Value.ToString("hh:mm tt", System.Globalization.CultureInfo.InvariantCulture), "dd-MMM-yyyy hh:mm tt", System.Globalization.CultureInfo.InvariantCulture)
 
                 ' Day is written as the closing date and time. Single quotes in the user and
                 ' counter names are doubled so they stay inside their SQL literals.
@@ -110,8 +109,8 @@ Public Class frmCounterManager
         Dim qry As String
         Dim Title As String
         ' BETWEEN includes both ends, so a bill stamped exactly at TTime is counted.
-        FTime = Date.ParseExact(dtpFrom.Value.Date.ToString("dd-MMM-yyyy") & " " & dtpFTime.Value.ToString("hh:mm tt"), "dd-MMM-yyyy hh:mm tt", System.Globalization.CultureInfo.InvariantCulture)
-        TTime = Date.ParseExact(dtpTo.Value.Date.ToString("dd-MMM-yyyy") & " " & dtpTTime.Value.ToString("hh:mm tt"), "dd-MMM-yyyy hh:mm tt", System.Globalization.CultureInfo.InvariantCulture)
+        FTime = Date.ParseExact(dtpFrom.Value.Date.ToString("dd-MMM-yyyy", System.Globalization.CultureInfo.InvariantCulture) & " " & dtpFTime.Value.ToString("hh:mm tt", System.Globalization.CultureInfo.InvariantCulture), "dd-MMM-yyyy hh:mm tt", System.Globalization.CultureInfo.InvariantCulture)
+        TTime = Date.ParseExact(dtpTo.Value.Date.ToString("dd-MMM-yyyy", System.Globalization.CultureInfo.InvariantCulture) & " " & dtpTTime.Value.ToString("hh:mm tt", System.Globalization.CultureInfo.InvariantCulture), "dd-MMM-yyyy hh:mm tt", System.Globalization.CultureInfo.InvariantCulture)
         ' Default COUNTER query. It is used when cboType is "COUNTER" or any other text.
         qry = "SELECT [EID],[Day],[UserName] AS [User Name],[OpeningDate] AS [Opening Date],[OpeningDate] AS [Time],[OpCashAmt] AS [Op.Counter Cash],[CashAmt] AS [Cash PAID],[CardAmt] AS [Card PAID],[UPIAmt] AS [UPI PAID],([OpCashAmt]+[CashAmt]+[CardAmt]+[UPIAmt]) AS [Counter Balance],[ClosingDate] AS [Closing Date],[ClosingDate] AS [Time]  FROM [tblEOD] WHERE [Day] BETWEEN '" & FTime & "' AND '" & TTime & "' ORDER BY [EID]"
         Title = "Counter Cash Report"
@@ -180,20 +179,21 @@ Public Class frmCounterManager
 
         NewEntry()
         Sum()
-        ' The loop leaves the opening cash of the last row returned for that day.
-        If EditMode = True Then
-            Dim ds As DataSet
-            ds = obj.ExcuteSelectQuery("SELECT [EId],[Day],[CounterID],[Counter],[EOD],[OpCashAmt] FROM [tblEOD] WHERE [Day]='" & dtpOpeningDate.Value.Date & "'")
-            For Each i In ds.Tables(0).Rows
-                txtOpCashAmt.Text = i("OpCashAmt").ToString
-            Next
-        End If
 
         ' From here on, the combo and date handlers reload the totals.
         iLoad = False
         ' Sum runs again afterwards because LoadData sets the cash, card and UPI boxes after
         ' opening cash, and those changes do not call Sum.
         LoadData()
+        ' After LoadData, which clears the boxes. The loop leaves the opening cash of the last
+        ' row returned for that day.
+        If EditMode = True Then
+            Dim ds As DataSet
+            ds = obj.ExcuteSelectQuery("SELECT [EId],[Day],[CounterID],[Counter],[EOD],[OpCashAmt] FROM [tblEOD] WHERE [Day]>='" & dtpOpeningDate.Value.Date & "' AND [Day]<'" & dtpOpeningDate.Value.Date.AddDays(1) & "'")
+            For Each i In ds.Tables(0).Rows
+                txtOpCashAmt.Text = i("OpCashAmt").ToString
+            Next
+        End If
         Sum()
 
         For Each printer As String In PrinterSettings.InstalledPrinters
@@ -347,8 +347,8 @@ Public Class frmCounterManager
         Dim qry As String
         Dim FTime, TTime As Date
 
-        FTime = Date.ParseExact(dtpFrom.Value.Date.ToString("dd-MMM-yyyy") & " " & dtpFTime.Value.ToString("hh:mm tt"), "dd-MMM-yyyy hh:mm tt", System.Globalization.CultureInfo.InvariantCulture)
-        TTime = Date.ParseExact(dtpTo.Value.Date.ToString("dd-MMM-yyyy") & " " & dtpTTime.Value.ToString("hh:mm tt"), "dd-MMM-yyyy hh:mm tt", System.Globalization.CultureInfo.InvariantCulture)
+        FTime = Date.ParseExact(dtpFrom.Value.Date.ToString("dd-MMM-yyyy", System.Globalization.CultureInfo.InvariantCulture) & " " & dtpFTime.Value.ToString("hh:mm tt", System.Globalization.CultureInfo.InvariantCulture), "dd-MMM-yyyy hh:mm tt", System.Globalization.CultureInfo.InvariantCulture)
+        TTime = Date.ParseExact(dtpTo.Value.Date.ToString("dd-MMM-yyyy", System.Globalization.CultureInfo.InvariantCulture) & " " & dtpTTime.Value.ToString("hh:mm tt", System.Globalization.CultureInfo.InvariantCulture), "dd-MMM-yyyy hh:mm tt", System.Globalization.CultureInfo.InvariantCulture)
 
         ' Groups by name only, so items with different IDs and the same name print as one line.
         qry = "SELECT [tblSalesDetails].[ItemName],SUM([tblSalesDetails].[Qty]) AS Qty,AVG([tblSalesDetails].[Rate]) AS Rate,(SUM([tblSalesDetails].[Qty]) * AVG([tblSalesDetails].[Rate])) AS Amount " &
@@ -427,8 +427,8 @@ Public Class frmCounterManager
         Dim qry As String
         Dim FTime, TTime As Date
 
-        FTime = Date.ParseExact(dtpFrom.Value.Date.ToString("dd-MMM-yyyy") & " " & dtpFTime.Value.ToString("hh:mm tt"), "dd-MMM-yyyy hh:mm tt", System.Globalization.CultureInfo.InvariantCulture)
-        TTime = Date.ParseExact(dtpTo.Value.Date.ToString("dd-MMM-yyyy") & " " & dtpTTime.Value.ToString("hh:mm tt"), "dd-MMM-yyyy hh:mm tt", System.Globalization.CultureInfo.InvariantCulture)
+        FTime = Date.ParseExact(dtpFrom.Value.Date.ToString("dd-MMM-yyyy", System.Globalization.CultureInfo.InvariantCulture) & " " & dtpFTime.Value.ToString("hh:mm tt", System.Globalization.CultureInfo.InvariantCulture), "dd-MMM-yyyy hh:mm tt", System.Globalization.CultureInfo.InvariantCulture)
+        TTime = Date.ParseExact(dtpTo.Value.Date.ToString("dd-MMM-yyyy", System.Globalization.CultureInfo.InvariantCulture) & " " & dtpTTime.Value.ToString("hh:mm tt", System.Globalization.CultureInfo.InvariantCulture), "dd-MMM-yyyy hh:mm tt", System.Globalization.CultureInfo.InvariantCulture)
 
         qry = "SELECT [InvID],[InvNo],[MOP],[BillAmt] FROM [tblSales] WHERE [Cancelled]='False' AND [InvDate] BETWEEN '" & FTime & "' AND '" & TTime & "' ORDER BY [InvId]"
         dsDB = obj.ExcuteSelectQuery(qry)
@@ -472,8 +472,8 @@ Public Class frmCounterManager
         Dim qry As String
         Dim FTime, TTime As Date
 
-        FTime = Date.ParseExact(dtpFrom.Value.Date.ToString("dd-MMM-yyyy") & " " & dtpFTime.Value.ToString("hh:mm tt"), "dd-MMM-yyyy hh:mm tt", System.Globalization.CultureInfo.InvariantCulture)
-        TTime = Date.ParseExact(dtpTo.Value.Date.ToString("dd-MMM-yyyy") & " " & dtpTTime.Value.ToString("hh:mm tt"), "dd-MMM-yyyy hh:mm tt", System.Globalization.CultureInfo.InvariantCulture)
+        FTime = Date.ParseExact(dtpFrom.Value.Date.ToString("dd-MMM-yyyy", System.Globalization.CultureInfo.InvariantCulture) & " " & dtpFTime.Value.ToString("hh:mm tt", System.Globalization.CultureInfo.InvariantCulture), "dd-MMM-yyyy hh:mm tt", System.Globalization.CultureInfo.InvariantCulture)
+        TTime = Date.ParseExact(dtpTo.Value.Date.ToString("dd-MMM-yyyy", System.Globalization.CultureInfo.InvariantCulture) & " " & dtpTTime.Value.ToString("hh:mm tt", System.Globalization.CultureInfo.InvariantCulture), "dd-MMM-yyyy hh:mm tt", System.Globalization.CultureInfo.InvariantCulture)
 
         qry = "SELECT [tblSalesDetails].[ItemName],SUM([tblSalesDetails].[Qty]) AS Qty,AVG([tblSalesDetails].[Rate]) AS Rate,(SUM([tblSalesDetails].[Qty]) * AVG([tblSalesDetails].[Rate])) AS Amount " &
         " FROM [tblSales],[tblSalesDetails]" &
@@ -971,8 +971,8 @@ Public Class frmCounterManager
 
         Dim OpenDate, CloseDate As Date
 
-        OpenDate = Date.ParseExact(dtpOpeningDate.Value.ToString("dd-MMM-yyyy") & " " & dtpOpeningTime.Value.ToString("hh:mm tt"), "dd-MMM-yyyy hh:mm tt", System.Globalization.CultureInfo.InvariantCulture)
-        CloseDate = Date.ParseExact(dtpClosingDate.Value.ToString("dd-MMM-yyyy") & " " & dtpClosingTime.Value.ToString("hh:mm tt"), "dd-MMM-yyyy hh:mm tt", System.Globalization.CultureInfo.InvariantCulture)
+        OpenDate = Date.ParseExact(dtpOpeningDate.Value.ToString("dd-MMM-yyyy", System.Globalization.CultureInfo.InvariantCulture) & " " & dtpOpeningTime.Value.ToString("hh:mm tt", System.Globalization.CultureInfo.InvariantCulture), "dd-MMM-yyyy hh:mm tt", System.Globalization.CultureInfo.InvariantCulture)
+        CloseDate = Date.ParseExact(dtpClosingDate.Value.ToString("dd-MMM-yyyy", System.Globalization.CultureInfo.InvariantCulture) & " " & dtpClosingTime.Value.ToString("hh:mm tt", System.Globalization.CultureInfo.InvariantCulture), "dd-MMM-yyyy hh:mm tt", System.Globalization.CultureInfo.InvariantCulture)
 
 
         ' Adds opening and cash amounts from tblEOD rows for this counter in the window, across

@@ -12,11 +12,11 @@ Partial Public Class frmFullPOS
         ' The date comes from dtpDate, but the time of day comes from the clock at save time.
         ' Because hh is a 12-hour field, the AM/PM marker (tt) is needed to tell morning from
         ' afternoon.
-        tym = DateTime.Now.ToString("hh:mm:ss tt") 'converting 24 Hrs time to 12 Hrs time along with PM or AM
+        tym = DateTime.Now.ToString("hh:mm:ss tt", System.Globalization.CultureInfo.InvariantCulture) 'converting 24 Hrs time to 12 Hrs time along with PM or AM
         Dim vchdt As String = "" 'Variable to Store Conversted Date and Time
-        vchdt = dtpDate.Value.ToString("dd-MMM-yyyy") 'Giving Format to Date
-        ' ParseExact uses InvariantCulture, so the joined text has to match the "dd-MMM-yyyy
-        ' hh:mm:ss tt" pattern exactly.
+        vchdt = dtpDate.Value.ToString("dd-MMM-yyyy", System.Globalization.CultureInfo.InvariantCulture) 'Giving Format to Date
+        ' Both parts are written and read back in InvariantCulture, so the machine's month names
+        ' and AM/PM markers do not matter.
         Dim DT As DateTime = DateTime.ParseExact(vchdt + " " + tym, "dd-MMM-yyyy hh:mm:ss tt", System.Globalization.CultureInfo.InvariantCulture) 'converting Date & time 
 
         ' Kitchen order (KOT) branch. The sales branch starts after the matching Else.
@@ -128,8 +128,8 @@ Partial Public Class frmFullPOS
                 Dim strQ As String
                 'updation
                 If EditMode Then
-                    ' On edit, the header update runs at once, on its own. If it fails, the save
-                    ' stops before any detail rows are touched.
+                    ' On edit, the header update is only appended to strKSql, so it runs in the
+                    ' single bulk call with the detail rows and fails or stands with them.
                     vchId = RefId
                     strQ = "UPDATE [tblOrder] SET [OrderDate] ='" & DT & "'," & _
                                                   "[LedgerId] =" & LID & "," & _
@@ -146,12 +146,7 @@ Partial Public Class frmFullPOS
                                                   "[MobileNo]='" & txtMobileNo.Text.Replace("'", "''") & "'," & _
                                                   "[FDS]='" & cboFDS.Text.Replace("'", "''") & "' " & _
                                                   "WHERE [OrderId]=" & vchId
-                    bln = obj.SQLSingleQuery(strQ)
-                    If bln = False Then
-                        Savings = False
-                        Cursor = Cursors.Default
-                        Exit Sub
-                    End If
+                    strKSql += strQ & vbCrLf
                 Else
                     ' A new order gets the next OrderId and the next KOT voucher number. That
                     ' number is written into txtInvNoK first, so OrderNo and AN hold the same
@@ -211,10 +206,10 @@ Partial Public Class frmFullPOS
                 End If
 
                 If EditMode Then
-                    ' On edit, the old detail lines are deleted directly. Every grid row is then
-                    ' inserted again, numbered from 1.
+                    ' On edit, the old detail lines are deleted in the same bulk call. Every grid
+                    ' row is then inserted again, numbered from 1.
                     strQ = "DELETE FROM [tblOrderDetails] WHERE [OrderId]=" & vchId
-                    obj.SQLSingleQuery(strQ)
+                    strKSql += strQ & vbCrLf
                 End If
                 ' Grid columns used: 1 item id, 2 item code, 3 item name, 4 qty, 5 rate, 6 amount,
                 ' 8 description. SlNo is the grid row number.
@@ -243,8 +238,7 @@ Partial Public Class frmFullPOS
 
                     strKSql += strQ & vbCrLf
                 Next
-                ' The header insert, for a new order, and all detail inserts are sent in this one
-                ' call.
+                ' The header insert or update and all detail rows are sent in this one call.
                 bln = obj.SQLBulkQuery(strKSql)
                 If bln = False Then
                     strKSql = ""
@@ -713,13 +707,14 @@ Partial Public Class frmFullPOS
 
                 ' On edit, the deletes are appended before the new inserts, so the old lines,
                 ' stock rows and accounts are removed and rewritten in the same bulk call.
-                ' Accounts are deleted only when the bill is marked closed.
+                ' Accounts are deleted under the same test as they are written below, so an edit
+                ' always replaces them.
                 If EditMode Then
                     strQ = "DELETE FROM [tblSalesDetails] WHERE [InvId]=" & vchId
                     strSql += strQ & vbCrLf
                     strQ = "DELETE FROM [tblStockHistory] WHERE [VchType]='POS' AND [RefId]=" & RefId
                     strSql += strQ & vbCrLf
-                    If chkClosedBill.Checked Then
+                    If chkClosedBill.Checked Or EditMode Then
                         strQ = "DELETE FROM [tblAccounts] WHERE [TrType]='POS' AND [VchId]=" & RefId
                         strSql += strQ & vbCrLf
                     End If

@@ -37,6 +37,11 @@ Public Class frmKOT
 
     Private Sub frmKOT_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         cboPrintScheme.SelectedIndex = 0
+        ' One printer's rows of the order, filled on save when KOTs print by category.
+        dtKOT = New DataTable
+        For Each Column As String In {"SlNo", "ItemId", "ItemCode", "ItemName", "Qty", "Rate", "Amount"}
+            dtKOT.Columns.Add(Column)
+        Next
         Bind()
         SetWindow()
         mdlMain.FillItemData(grdKOT.ComboBox(KICo), "SELECT [ItemID],[ItemCode] FROM [tblItemMaster] WHERE [Active]='True'", True)
@@ -70,7 +75,7 @@ Public Class frmKOT
             cboWaiter.Text = dr("Waiter").ToString
             lblTotal.Text = Val(dr("Total")).ToString("0.00")
         Next
-        strSql = "SELECT [SlNo],[ItemId],[ItemCode],[ItemName],[Qty],[Rate],[Amount] FROM [tblOrderDetails] WHERE [OrderId]=" & ID & " ORDER BY [SlNo]"
+        strSql = "SELECT [tblOrderDetails].[SlNo],[tblOrderDetails].[ItemId],[tblOrderDetails].[ItemCode],[tblOrderDetails].[ItemName],[tblOrderDetails].[Qty],[tblOrderDetails].[Rate],[tblOrderDetails].[Amount],[tblCategories].[Printer] FROM [tblOrderDetails] LEFT JOIN [tblItemMaster] ON [tblItemMaster].[ItemID]=[tblOrderDetails].[ItemId] LEFT JOIN [tblCategories] ON [tblCategories].[CategoryID]=[tblItemMaster].[CategoryID] WHERE [tblOrderDetails].[OrderId]=" & ID & " ORDER BY [tblOrderDetails].[SlNo]"
         ds = obj.ExcuteSelectQuery(strSql)
         Dim rIndex As Integer = 1
         For Each dr As DataRow In ds.Tables(0).Rows
@@ -81,6 +86,7 @@ Public Class frmKOT
                 .Cell(rIndex, KQty).Text = dr("Qty").ToString
                 .Cell(rIndex, KRat).Text = dr("Rate").ToString
                 .Cell(rIndex, KAmt).Text = Math.Round(dr("Amount"), mdlMain.GCurrencyRound)
+                .Cell(rIndex, KPrn).Text = dr("Printer").ToString
                 grdKOT.Rows += 1
                 rIndex += 1
             End With
@@ -105,7 +111,7 @@ Public Class frmKOT
         Try
             Dim strSql As String
             Dim dt As DataTable
-            strSql = "SELECT [ItemCode],[ItemName],[SRate] FROM [tblItemMaster] WHERE [tblItemMaster].[ItemID]=" & ItemID
+            strSql = "SELECT [ItemCode],[ItemName],[SRate],[tblCategories].[Printer] FROM [tblItemMaster] LEFT JOIN [tblCategories] ON [tblCategories].[CategoryID]=[tblItemMaster].[CategoryID] WHERE [tblItemMaster].[ItemID]=" & ItemID
             dt = obj.GetDataTable(strSql)
             For Each dr As DataRow In dt.Rows
                 grdKOT.Cell(grdKOT.ActiveCell.Row, KIId).Text = ItemID.ToString
@@ -114,6 +120,7 @@ Public Class frmKOT
                 End If
                 grdKOT.Cell(grdKOT.ActiveCell.Row, KINa).Text = dr("ItemName").ToString
                 grdKOT.Cell(grdKOT.ActiveCell.Row, KRat).Text = dr("SRate").ToString
+                grdKOT.Cell(grdKOT.ActiveCell.Row, KPrn).Text = dr("Printer").ToString
                 grdKOT.Cell(grdKOT.ActiveCell.Row, KQty).SetFocus()
                 If grdKOT.ActiveCell.Row = grdKOT.Rows - 1 Then
                     grdKOT.Rows += 1

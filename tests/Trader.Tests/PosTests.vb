@@ -1,11 +1,12 @@
 Imports System.IO
 
 Public Class PosTests
-    ' Opens the touch POS as its callers do and waits for its background load (tables, KOTs,
-    ' printers); the bill is closed, on table T1, and nothing prints on save.
-    Private Shared Function OpenPos(Optional ByVal Kot As Boolean = False) As frmFullPOS
+    ' Opens the touch POS as its callers do (on bill Id to edit it) and waits for its
+    ' background load (tables, KOTs, printers); the bill is closed, on table T1, and nothing
+    ' prints on save.
+    Private Shared Function OpenPos(Optional ByVal Kot As Boolean = False, Optional ByVal Id As Integer = 0) As frmFullPOS
         Dim f As New frmFullPOS
-        f.LoadWindow("POS", False, 0, Kot)
+        f.LoadWindow("POS", Id <> 0, Id, Kot)
         f.Show()
         Dim Until As Date = Now.AddSeconds(15)
         While f.bw.IsBusy And Now < Until
@@ -230,6 +231,44 @@ Public Class PosTests
         Assert.Equal(Posted, CDbl(TestApp.Scalar("SELECT SUM([AmountD]) FROM [tblAccounts] WHERE [TrType]='POS' AND [VchId]=" & Id & " AND [DrLID]=" & LI.Cash & " AND [CrLID]=" & LI.Sales)))
     End Sub
 
+    ' An open bill edited twice keeps one set of postings.
+    <Fact>
+    Public Sub EditedOpenBillPostsOnce()
+        TestApp.Login()
+        Dim f = OpenPos()
+        f.chkClosedBill.Checked = False
+        f.ItemLoad(2)
+        Dim Id = SaveBill(f)
+        f.Close()
+        For Edit As Integer = 1 To 2
+            f = OpenPos(False, Id)
+            f.chkClosedBill.Checked = False
+            f.btnSave1.PerformClick()
+            f.Close()
+        Next
+        Assert.Equal(5.0, CDbl(TestApp.Scalar("SELECT SUM([AmountD]) FROM [tblAccounts] WHERE [TrType]='POS' AND [VchId]=" & Id & " AND [DrLID]=" & LI.Cash & " AND [CrLID]=" & LI.Sales)))
+    End Sub
+
+    ' A bill saves on a machine whose culture writes other AM/PM markers.
+    <Fact>
+    Public Sub PosBillSavesUnderOtherTimeMarkers()
+        TestApp.Login()
+        Dim Culture = Threading.Thread.CurrentThread.CurrentCulture
+        Dim Other = CType(Culture.Clone(), Globalization.CultureInfo)
+        Other.DateTimeFormat.AMDesignator = "vorm."
+        Other.DateTimeFormat.PMDesignator = "nachm."
+        Dim f = OpenPos()
+        f.ItemLoad(1)
+        Threading.Thread.CurrentThread.CurrentCulture = Other
+        Try
+            Dim Id = SaveBill(f)
+            Assert.Equal(2.1, CDbl(TestApp.Scalar("SELECT [BillAmt] FROM [tblSales] WHERE [InvId]=" & Id & " AND [VchType]='POS'")))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = Culture
+            f.Close()
+        End Try
+    End Sub
+
     ' The drawer button sends the drawer kick to the receipt printer.
     <Fact>
     Public Sub DrawerKickGoesToThePrinter()
@@ -253,23 +292,36 @@ Public Class PosTests
         Assert.Contains(Kick, Sent)
     End Sub
 
-    ' The KOT entry form saves an order with its lines.
-    <Fact>
-    Public Sub KotEntrySavesOrder()
+    ' The KOT entry form saves an order with its lines; with KOTs printed by category, the
+    ' order goes to the printer of its items' category.
+    <Theory>
+    <InlineData(False, "")>
+    <InlineData(True, "LINE")>
+    Public Sub KotEntrySavesOrder(ByVal ByCategory As Boolean, ByVal Printer As String)
         TestApp.Login()
-        Dim f As New frmKOT
-        f.LoadWindow("KOT", False, 0)
-        f.Show()
-        f.grdKOT.Cell(1, frmKOT.KICo).SetFocus()
-        f.ItemLoad(2)
-        f.grdKOT.Cell(1, frmKOT.KQty).Text = "3"
-        f.Calculation(1)
-        Dim Id As Integer = New clsdbConnect("").GetMaxID("OrderId", "tblOrder")
-        f.SaveToolStripButton.PerformClick()
-        f.Close()
-        Assert.Equal("KOT", TestApp.Scalar("SELECT [VchType] FROM [tblOrder] WHERE [OrderId]=" & Id))
-        Assert.Equal(15.0, CDbl(TestApp.Scalar("SELECT [Total] FROM [tblOrder] WHERE [OrderId]=" & Id)))
-        Assert.Equal(3.0, CDbl(TestApp.Scalar("SELECT [Qty] FROM [tblOrderDetails] WHERE [OrderId]=" & Id & " AND [ItemId]=2")))
+        Dim Db As New clsdbConnect("")
+        mdlMain.GCategoryKOTPrint = ByCategory
+        Db.ExecuteQuery("UPDATE [tblCategories] SET [Printer]='LINE' WHERE [CategoryID]=2")
+        Try
+            Dim f As New frmKOT
+            f.LoadWindow("KOT", False, 0)
+            f.Show()
+            f.chkAutoPrint.Checked = False
+            f.grdKOT.Cell(1, frmKOT.KICo).SetFocus()
+            f.ItemLoad(2)
+            f.grdKOT.Cell(1, frmKOT.KQty).Text = "3"
+            f.Calculation(1)
+            Dim Id As Integer = Db.GetMaxID("OrderId", "tblOrder")
+            f.SaveToolStripButton.PerformClick()
+            f.Close()
+            Assert.Equal("KOT", TestApp.Scalar("SELECT [VchType] FROM [tblOrder] WHERE [OrderId]=" & Id))
+            Assert.Equal(15.0, CDbl(TestApp.Scalar("SELECT [Total] FROM [tblOrder] WHERE [OrderId]=" & Id)))
+            Assert.Equal(3.0, CDbl(TestApp.Scalar("SELECT [Qty] FROM [tblOrderDetails] WHERE [OrderId]=" & Id & " AND [ItemId]=2")))
+            Assert.Equal(Printer, f.Printer & "")
+        Finally
+            mdlMain.GCategoryKOTPrint = False
+            Db.ExecuteQuery("UPDATE [tblCategories] SET [Printer]='NONE' WHERE [CategoryID]=2")
+        End Try
     End Sub
 
     ' The order list shows a pending KOT with its lines, and Ready marks it.
@@ -332,6 +384,12 @@ Public Class PosTests
         Assert.True(New clsdbConnect("").isExist("SELECT [EID] FROM [tblEOD] WHERE [EOD]='True' AND [OpCashAmt]=" & Cash))
         ' Saving again the same day updates that day-end instead of adding a second one.
         Assert.Equal(1, CInt(TestApp.Scalar("SELECT COUNT(*) FROM [tblEOD] WHERE [OpCashAmt]=" & Cash)))
+        ' Opened to edit, the window shows that day-end's opening cash.
+        f = New frmCounterManager
+        f.LoadWindow(True)
+        f.Show()
+        Assert.Equal(Cash, Val(f.txtOpCashAmt.Text))
+        f.Close()
     End Sub
 
     ' The item menu lists the sales items under their category with their price.
