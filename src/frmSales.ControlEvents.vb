@@ -130,16 +130,16 @@ Partial Public Class frmSales
                     WMFlag = True
                     strCode = str.Substring(3, 5)
                     ' A "222" code holds the weight as four digits with two implied decimals. For
-                    ' example, digits "0125" at positions 7 to 10 become "01.25", and Val reads
+                    ' example, digits "0125" at positions 8 to 11 become "01.25", and Val reads
                     ' that as a quantity of 1.25.
-                    Wt = str.Substring(7, 2) & "." & str.Substring(9, 2)
+                    Wt = str.Substring(8, 2) & "." & str.Substring(10, 2)
                 End If
                 If str.Substring(0, 3) = "111" Then
                     WMFlag = True
                     strCode = str.Substring(3, 5)
                     ' A "111" code uses the four digits as they stand, with no decimal point
                     ' inserted.
-                    Wt = str.Substring(7, 4)
+                    Wt = str.Substring(8, 4)
                 End If
             End If
             If WMFlag = True Then str = strCode

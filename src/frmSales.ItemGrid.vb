@@ -148,15 +148,15 @@ Partial Public Class frmSales
         Dim RoundOff As String
         RoundOff = "F" & GBillAmountRound
         lblTotal.Text = Val(lblNetAmt.Text) + Val(txtOtherExpense.Text) - Val(txtDiscount.Text)
+        Dim BillTotal As Double = Val(lblTotal.Text)
         ' A hand-entered round-off is added only when automatic round-off is off. Either way it is
-        ' replaced below by the computed difference.
+        ' replaced below by the computed difference, which then holds it.
         If Not GAutoRoundoff Then
             lblTotal.Text = Val(lblTotal.Text) + Val(txtRoundOff.Text)
         End If
-        Dim BillTotal As Double = Val(lblTotal.Text)
         lblTotal.Text = Math.Round(Val(lblTotal.Text), GBillAmountRound, MidpointRounding.AwayFromZero).ToString
-        ' The round-off is the rounded total minus the unrounded total. For example, 1234.56
-        ' rounded to 0 places gives 1235 and a round-off of 0.44.
+        ' The round-off is the rounded total minus the total before any round-off. For example,
+        ' 1234.56 rounded to 0 places gives 1235 and a round-off of 0.44.
         txtRoundOff.Text = (Val(lblTotal.Text) - BillTotal).ToString("0.00")
 
         ' The label sums build up unrounded through the loop and are rounded to 2 places only

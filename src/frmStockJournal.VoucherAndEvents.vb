@@ -143,14 +143,14 @@ Partial Public Class frmStockJournal
             ' Net amount is total minus tax minus other expense. For example 1180 - 160 - 20 gives
             ' 1000. Val treats an empty label as 0.
             SQL = "INSERT INTO [tblAccounts] ([AccountID],[VchId],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountD],[SalesManID],[Narration],[Set]) " & _
-                      "VALUES(" & MaxID & "," & ID & ",'" & txtVchNo.Text.Replace("'", "''") & "','" & VchType & "','" & dtpDate.Value.Date & "'," & DLID & ",'Dr'," & CLID & ",'" & Particulars & "','" & Naration & "'," & Val(lblTotal.Text) - Val(lblTaxAmt.Text) - Val(txtOtherExpense.Text) & "," & DirectCast(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & txtNarration.Text.Replace("'", "''") & "',1)"
+                      "VALUES(" & MaxID & "," & ID & ",'" & txtVchNo.Text.Replace("'", "''") & "','" & VchType & "','" & dtpDate.Value.Date.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture) & "'," & DLID & ",'Dr'," & CLID & ",'" & Particulars & "','" & Naration & "'," & Val(lblTotal.Text) - Val(lblTaxAmt.Text) - Val(txtOtherExpense.Text) & "," & DirectCast(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & txtNarration.Text.Replace("'", "''") & "',1)"
             If obj.ExecuteQuery(SQL) = 0 Then
                 Result = True
             End If
 
             MaxID = obj.GetMaxID("[AccountID]", "[tblAccounts]")
             SQL = "INSERT INTO [tblAccounts] ([AccountID],[VchId],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountC],[SalesManID],[Narration],[Set]) " & _
-                      "VALUES(" & MaxID & "," & ID & ",'" & txtVchNo.Text.Replace("'", "''") & "','" & VchType & "','" & dtpDate.Value.Date & "'," & CLID & ",'Cr'," & DLID & ",'" & Particulars & "','" & strName.Replace("'", "''") & "'," & Val(lblTotal.Text) - Val(lblTaxAmt.Text) - Val(txtOtherExpense.Text) & "," & DirectCast(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & txtNarration.Text.Replace("'", "''") & "'," & CRSET & ")"
+                      "VALUES(" & MaxID & "," & ID & ",'" & txtVchNo.Text.Replace("'", "''") & "','" & VchType & "','" & dtpDate.Value.Date.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture) & "'," & CLID & ",'Cr'," & DLID & ",'" & Particulars & "','" & strName.Replace("'", "''") & "'," & Val(lblTotal.Text) - Val(lblTaxAmt.Text) - Val(txtOtherExpense.Text) & "," & DirectCast(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & txtNarration.Text.Replace("'", "''") & "'," & CRSET & ")"
             If obj.ExecuteQuery(SQL) = 0 Then
                 Result = True
             End If
@@ -191,14 +191,14 @@ Partial Public Class frmStockJournal
 
                 MaxID = obj.GetMaxID("[AccountID]", "[tblAccounts]")
                 SQL = "INSERT INTO [tblAccounts] ([AccountID],[VchId],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountD],[SalesManID],[Narration],[Set]) " & _
-                          "VALUES(" & MaxID & "," & ID & ",'" & txtVchNo.Text.Replace("'", "''") & "','" & VchType & "','" & dtpDate.Value.Date & "'," & DLID & ",'Dr'," & CLID & ",'" & Particulars & "','" & Naration & "'," & Val(lblTaxAmt.Text) & "," & DirectCast(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & txtNarration.Text.Replace("'", "''") & "',1)"
+                          "VALUES(" & MaxID & "," & ID & ",'" & txtVchNo.Text.Replace("'", "''") & "','" & VchType & "','" & dtpDate.Value.Date.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture) & "'," & DLID & ",'Dr'," & CLID & ",'" & Particulars & "','" & Naration & "'," & Val(lblTaxAmt.Text) & "," & DirectCast(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & txtNarration.Text.Replace("'", "''") & "',1)"
                 If obj.ExecuteQuery(SQL) = 0 Then
                     Result = True
                 End If
 
                 MaxID = obj.GetMaxID("[AccountID]", "[tblAccounts]")
                 SQL = "INSERT INTO [tblAccounts] ([AccountID],[VchId],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountC],[SalesManID],[Narration],[Set]) " & _
-                          "VALUES(" & MaxID & "," & ID & ",'" & txtVchNo.Text.Replace("'", "''") & "','" & VchType & "','" & dtpDate.Value.Date & "'," & CLID & ",'Cr'," & DLID & ",'" & Particulars & "','" & strName.Replace("'", "''") & "'," & Val(lblTaxAmt.Text) & "," & DirectCast(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & txtNarration.Text.Replace("'", "''") & "'," & CRSET & ")"
+                          "VALUES(" & MaxID & "," & ID & ",'" & txtVchNo.Text.Replace("'", "''") & "','" & VchType & "','" & dtpDate.Value.Date.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture) & "'," & CLID & ",'Cr'," & DLID & ",'" & Particulars & "','" & strName.Replace("'", "''") & "'," & Val(lblTaxAmt.Text) & "," & DirectCast(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & txtNarration.Text.Replace("'", "''") & "'," & CRSET & ")"
                 If obj.ExecuteQuery(SQL) = 0 Then
                     Result = True
                 End If
@@ -240,14 +240,14 @@ Partial Public Class frmStockJournal
 
                 MaxID = obj.GetMaxID("[AccountID]", "[tblAccounts]")
                 SQL = "INSERT INTO [tblAccounts] ([AccountID],[VchId],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountD],[SalesManID],[Narration],[Set]) " & _
-                          "VALUES(" & MaxID & "," & ID & ",'" & txtVchNo.Text.Replace("'", "''") & "','" & VchType & "','" & dtpDate.Value.Date & "'," & DLID & ",'Dr'," & CLID & ",'" & Particulars & "','" & Naration & "'," & Val(txtOtherExpense.Text) & "," & DirectCast(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & txtNarration.Text.Replace("'", "''") & "',1)"
+                          "VALUES(" & MaxID & "," & ID & ",'" & txtVchNo.Text.Replace("'", "''") & "','" & VchType & "','" & dtpDate.Value.Date.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture) & "'," & DLID & ",'Dr'," & CLID & ",'" & Particulars & "','" & Naration & "'," & Val(txtOtherExpense.Text) & "," & DirectCast(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & txtNarration.Text.Replace("'", "''") & "',1)"
                 If obj.ExecuteQuery(SQL) = 0 Then
                     Result = True
                 End If
 
                 MaxID = obj.GetMaxID("[AccountID]", "[tblAccounts]")
                 SQL = "INSERT INTO [tblAccounts] ([AccountID],[VchId],[VchNo],[TrType],[TrDate],[DrLID],[DrCr],[CrLID],[Particulars],[Particulars1],[AmountC],[SalesManID],[Narration],[Set]) " & _
-                          "VALUES(" & MaxID & "," & ID & ",'" & txtVchNo.Text.Replace("'", "''") & "','" & VchType & "','" & dtpDate.Value.Date & "'," & CLID & ",'Cr'," & DLID & ",'" & Particulars & "','" & strName.Replace("'", "''") & "'," & Val(txtOtherExpense.Text) & "," & DirectCast(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & txtNarration.Text.Replace("'", "''") & "'," & CRSET & ")"
+                          "VALUES(" & MaxID & "," & ID & ",'" & txtVchNo.Text.Replace("'", "''") & "','" & VchType & "','" & dtpDate.Value.Date.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture) & "'," & CLID & ",'Cr'," & DLID & ",'" & Particulars & "','" & strName.Replace("'", "''") & "'," & Val(txtOtherExpense.Text) & "," & DirectCast(cboSalesMan.SelectedItem, ValueDescriptionPair).Value & ",'" & txtNarration.Text.Replace("'", "''") & "'," & CRSET & ")"
                 If obj.ExecuteQuery(SQL) = 0 Then
                     Result = True
                 End If
@@ -292,16 +292,16 @@ Partial Public Class frmStockJournal
                 If strSearch.Substring(0, 3) = "222" Then
                     Status = True
                     ItemCode = strSearch.Substring(3, 5)
-                    ' Builds a two-decimal quantity from the digits after the item code. For
+                    ' Builds a two-decimal quantity from the four digits after the item code. For
                     ' example "12" and "50" give "12.50", which Val turns into 12.5.
-                    strBatch = strSearch.Substring(7, 2) & "." & strSearch.Substring(9, 2)
+                    strBatch = strSearch.Substring(8, 2) & "." & strSearch.Substring(10, 2)
                 End If
                 If strSearch.Substring(0, 3) = "111" Then
                     Status = True
                     ItemCode = strSearch.Substring(3, 5)
                     ' Takes four digits with no decimal point. For example "0250" becomes quantity
                     ' 250.
-                    strBatch = strSearch.Substring(7, 4)
+                    strBatch = strSearch.Substring(8, 4)
                 End If
             End If
             ' For a parsed code, the lookup uses the extracted item code rather than the scanned

@@ -93,11 +93,13 @@ Public Class SalesTests
         Assert.Contains("Please Enter Items to Save", TestApp.Messages)
     End Sub
 
-    ' A sales return brings stock back; opening stock adds it.
+    ' A sales return brings stock back; opening stock adds it. A save that fails for want
+    ' of a salesman leaves the entry to be saved again.
     <Theory>
-    <InlineData("SalesReturn", 2)>
-    <InlineData("OpeningStock", 7)>
-    Public Sub StockEntriesAddStock(ByVal VchType As String, ByVal Qty As Double)
+    <InlineData("SalesReturn", 2, False)>
+    <InlineData("OpeningStock", 7, False)>
+    <InlineData("SalesReturn", 3, True)>
+    Public Sub StockEntriesAddStock(ByVal VchType As String, ByVal Qty As Double, ByVal FailFirst As Boolean)
         TestApp.Login()
         Dim Before As Double = Stock(2)
         Dim f As New frmStockJournal
@@ -107,9 +109,68 @@ Public Class SalesTests
         f.ItemLoad(2)
         f.grd.Cell(1, frmStockJournal.QtyIn).Text = Qty
         f.Calculation(1)
+        If FailFirst Then
+            Dim Man As Integer = f.cboSalesMan.SelectedIndex
+            f.cboSalesMan.SelectedIndex = -1
+            f.SaveToolStripButton.PerformClick()
+            Assert.Equal(Before, Stock(2))
+            f.cboSalesMan.SelectedIndex = Man
+        End If
         f.SaveToolStripButton.PerformClick()
         f.Close()
         Assert.Equal(Before + Qty, Stock(2))
+    End Sub
+
+    ' A batch of COFFEE under a five-digit code, as a scale's label carries it.
+    Private Shared Function ScaleBatch() As String
+        Dim Db As New clsdbConnect("")
+        Dim Id As Integer = Db.GetMaxID("[BatchId]", "[tblBatch]")
+        Db.ExecuteQuery("INSERT INTO [tblBatch] ([BatchId],[BatchType],[AN],[BatchCode],[ItemID],[PRate],[CRate],[SRate],[MRP],[Active]) VALUES (" & Id & ",'MNF'," & Id & ",'" & (10000 + Id) & "',2,2.5,2.5,5,5,'True')")
+        Return (10000 + Id).ToString
+    End Function
+
+    ' A scale code read into the batch column is its prefix, the batch code and four digits
+    ' of weight: 222 puts two of them after the point, 111 takes them as they stand.
+    <Theory>
+    <InlineData("222", "0125", 1.25)>
+    <InlineData("111", "0250", 250)>
+    Public Sub StockEntryReadsTheScaleCode(ByVal Prefix As String, ByVal Digits As String, ByVal Qty As Double)
+        TestApp.Login()
+        Dim f As New frmStockJournal
+        f.LoadWindow("SalesReturn")
+        f.Show()
+        f.grd.Cell(1, 2).SetFocus()
+        f.grd.Cell(1, 2).Text = Prefix & ScaleBatch() & Digits
+        Assert.Equal("COFFEE", f.grd.Cell(1, 5).Text)
+        Assert.Equal(Qty, Val(f.grd.Cell(1, frmStockJournal.QtyIn).Text))
+        f.Close()
+        Dim s As New frmSales
+        s.LoadWindow("Sales")
+        s.Show()
+        s.grd.Cell(1, 2).SetFocus()
+        s.grd.Cell(1, 2).Text = Prefix & ScaleBatch() & Digits
+        Assert.Equal(Qty, Val(s.grd.Cell(1, frmSales.Qty).Text))
+        s.Close()
+    End Sub
+
+    ' With automatic round-off off, a round-off typed on the bill stays in its total when
+    ' the lines are summed again.
+    <Fact>
+    Public Sub TypedRoundOffStaysInTheTotal()
+        TestApp.Login()
+        Dim Auto As Boolean = mdlMain.GAutoRoundoff
+        mdlMain.GAutoRoundoff = False
+        Try
+            Dim f = NewSale("Sales", 1, 1)
+            Dim Total As Double = Val(f.lblTotal.Text)
+            f.txtRoundOff.Text = "0.50"
+            f.Calculation(1)
+            Assert.Equal(Math.Round(Total + 0.5, 2), Val(f.lblTotal.Text))
+            Assert.Equal(0.5, Val(f.txtRoundOff.Text))
+            f.Close()
+        Finally
+            mdlMain.GAutoRoundoff = Auto
+        End Try
     End Sub
 
     ' Petty sales take the stock out and post like a sale; a delivery note takes
