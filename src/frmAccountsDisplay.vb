@@ -860,9 +860,9 @@ Public Class frmAccountsDisplay
             For Each drL In tblL.Tables(0).Rows
                 Dim Query As String
                 If Party = "Customer" Then
-                    Query = "SELECT [TrDate] AS [Date],[TrType] AS [VchType],[VchNo] AS [VchNo],SUM([AmountC]) AS Amount,SUM([AmountD]) AS Paid,SUM([AmountD])- SUM([AmountC]) AS Balance,[VchID],[Narration] FROM [tblAccounts] WHERE [CrLID]=" & Val(drL("LedgerID")) & " AND [TrType]<>'Purchase' AND [TrType]<>'PurchaseReturn' AND [TrDate] BETWEEN '" & dateFrom & "' AND '" & dateTo & "' GROUP BY [TrDate],[TrType],[VchNo],[VchID],[Narration]"
+                    Query = "SELECT [TrDate] AS [Date],[TrType] AS [VchType],[VchNo] AS [VchNo],SUM([AmountC]) AS Amount,SUM([AmountD]) AS Paid,SUM([AmountD])- SUM([AmountC]) AS Balance,[VchID],[Narration] FROM [tblAccounts] WHERE [CrLID]=" & Val(drL("LedgerID")) & " AND [TrType]<>'Purchase' AND [TrType]<>'PurchaseReturn' AND [TrDate] BETWEEN '" & dateFrom.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "' AND '" & dateTo.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "' GROUP BY [TrDate],[TrType],[VchNo],[VchID],[Narration]"
                 Else
-                    Query = "SELECT [TrDate] AS [Date],[TrType] AS [VchType],[VchNo] AS [VchNo],SUM([AmountC]) AS Amount,SUM([AmountD]) AS Paid,SUM([AmountD])- SUM([AmountC]) AS Balance,[VchID],[Narration] FROM [tblAccounts] WHERE [DrLID]=" & Val(drL("LedgerID")) & " AND [TrType]<>'Sales' AND [TrType]<>'PettySales' AND [TrType]<>'POS' AND [TrType]<>'SalesReturn' AND [TrDate] BETWEEN '" & dateFrom & "' AND '" & dateTo & "' GROUP BY [TrDate],[TrType],[VchNo],[VchID],[Narration]"
+                    Query = "SELECT [TrDate] AS [Date],[TrType] AS [VchType],[VchNo] AS [VchNo],SUM([AmountC]) AS Amount,SUM([AmountD]) AS Paid,SUM([AmountD])- SUM([AmountC]) AS Balance,[VchID],[Narration] FROM [tblAccounts] WHERE [DrLID]=" & Val(drL("LedgerID")) & " AND [TrType]<>'Sales' AND [TrType]<>'PettySales' AND [TrType]<>'POS' AND [TrType]<>'SalesReturn' AND [TrDate] BETWEEN '" & dateFrom.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "' AND '" & dateTo.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "' GROUP BY [TrDate],[TrType],[VchNo],[VchID],[Narration]"
                 End If
 
                 tbl = obj.ExcuteSelectQuery(Query)
@@ -1023,7 +1023,7 @@ Nxt:
 
             Qry = "SELECT [TrDate] as Date,[Particulars],[TrType] as [VchType],[VchNo] as [VchNo]," & _
                             "sum([AmountD]) as Debit,sum([AmountC]) as Credit,sum([AmountD])- sum([AmountC]) as Balance" & _
-                        " FROM [tblAccounts] where [DrLID]=" & Val(dr(0).ToString) & " AND [TrDate] BETWEEN '" & dtFrom & "' AND '" & dtTo & _
+                        " FROM [tblAccounts] where [DrLID]=" & Val(dr(0).ToString) & " AND [TrDate] BETWEEN '" & dtFrom.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "' AND '" & dtTo.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & _
                            "' group by [TrDate],[TrType],[VchNo],[Particulars]"
             Dim tblA As New DataSet
             tblA = obj.ExcuteSelectQuery(Qry)

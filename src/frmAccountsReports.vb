@@ -30,17 +30,17 @@ Public Class frmAccountsReports
                     ' 300.
                     BillQry = "SELECT SUM([AmountD]) AS Debit,SUM([AmountC]) AS Credit,SUM([AmountD])- SUM([AmountC]) AS Balance " _
                     & "FROM [tblAccounts] WHERE [DrLID]=" & CType(cboLedger.SelectedItem, ValueDescriptionPair).Value _
-                    & " AND [TrDate]<'" & FromDate & "'"
+                    & " AND [TrDate]<'" & FromDate.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "'"
                     RefQry = "SELECT [TrDate] AS Date,[Particulars],[TrType] AS [VchType],[VchNo] AS [VchNo],SUM([AmountD]) AS Debit,SUM([AmountC]) AS Credit,SUM([AmountD])- SUM([AmountC]) AS Balance,[VchID],[Narration] " _
                     & "FROM [tblAccounts] WHERE [DrLID]=" & CType(cboLedger.SelectedItem, ValueDescriptionPair).Value _
-                    & " AND [TrDate] BETWEEN '" & FromDate & "' AND '" & ToDate & "'" _
+                    & " AND [TrDate] BETWEEN '" & FromDate.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "' AND '" & ToDate.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "'" _
                     & " GROUP BY [TrDate],[TrType],[VchNo],[Particulars],[VchID],[Narration] ORDER BY [TrDate]"
                     ' Summary drops Particulars from both the SELECT and the GROUP BY. Entries
                     ' that differed only in Particulars then merge into one row per voucher.
                     If rdoSummary.Checked = True Then
                      RefQry = "SELECT [TrDate] AS Date,[TrType] AS [VchType],[VchNo] AS [VchNo],SUM([AmountD]) AS Debit,SUM([AmountC]) AS Credit,SUM([AmountD])- SUM([AmountC]) AS Balance,[VchID],[Narration] " _
                    & "FROM [tblAccounts] WHERE [DrLID]=" & CType(cboLedger.SelectedItem, ValueDescriptionPair).Value _
-                   & " AND [TrDate] BETWEEN '" & FromDate & "' AND '" & ToDate & "'" _
+                   & " AND [TrDate] BETWEEN '" & FromDate.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "' AND '" & ToDate.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "'" _
                    & " GROUP BY [TrDate],[TrType],[VchNo],[VchID],[Narration] ORDER BY [TrDate]"
                     End If
                     frmAccDis.LoadAccounts(RefQry, BillQry, Title, "Ledger", FromDate, ToDate, "2", rdoSummary.Checked)
@@ -65,10 +65,10 @@ Public Class frmAccountsReports
                         ' negative balance.
                         BillQry = "SELECT SUM([AmountC]) AS Amount,SUM([AmountD]) AS Paid,SUM([AmountD])- SUM([AmountC]) AS Balance " _
                         & "FROM [tblAccounts] WHERE [CrLID]=" & CType(cboCustomer.SelectedItem, ValueDescriptionPair).Value _
-                        & " AND [TrType]<>'Purchase' AND [TrType]<>'PurchaseReturn' AND [TrDate]<'" & FromDate & "'"
+                        & " AND [TrType]<>'Purchase' AND [TrType]<>'PurchaseReturn' AND [TrDate]<'" & FromDate.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "'"
                         RefQry = "SELECT [TrDate] AS [Date],[TrType] AS [VchType],[VchNo] AS [VchNo],SUM([AmountC]) AS Amount,SUM([AmountD]) AS Paid,SUM([AmountD])- SUM([AmountC]) AS Balance,[VchID],[Narration] " _
                         & "FROM [tblAccounts] WHERE [CrLID]=" & CType(cboCustomer.SelectedItem, ValueDescriptionPair).Value _
-                        & " AND [TrType]<>'Purchase' AND [TrType]<>'PurchaseReturn' AND [TrDate] BETWEEN '" & FromDate & "' AND '" & ToDate & "'" _
+                        & " AND [TrType]<>'Purchase' AND [TrType]<>'PurchaseReturn' AND [TrDate] BETWEEN '" & FromDate.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "' AND '" & ToDate.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "'" _
                         & " GROUP BY [TrDate],[TrType],[VchNo],[VchID],[Narration] ORDER BY [TrDate]"
                         frmAccDis.LoadAccounts(RefQry, BillQry, Title, "Customer", FromDate, ToDate, "", False)
                     End If
@@ -82,7 +82,7 @@ Public Class frmAccountsReports
                         ' 650 and Balance 350. Invoices with the most receipts come first.
                         RefQry = "SELECT [tblAccountsVoucherDetails].[InvNo],[tblAccountsVoucherDetails].[BillAmt],SUM([tblAccountsVoucherDetails].[Amount]) AS [Paid],([tblAccountsVoucherDetails].[BillAmt]-SUM([tblAccountsVoucherDetails].[Amount])) AS Balance  FROM [tblAccountsVoucher],[tblAccountsVoucherDetails] WHERE [tblAccountsVoucher].[VchId]=[tblAccountsVoucherDetails].[VchId] AND [tblAccountsVoucher].[VchType]='Receipt'" _
                         & " AND [tblAccountsVoucherDetails].[CrLID]=" & CType(cboCustomer.SelectedItem, ValueDescriptionPair).Value _
-                        & " AND [tblAccountsVoucher].[Vchdate] BETWEEN '" & FromDate & "' AND '" & ToDate & "'" _
+                        & " AND [tblAccountsVoucher].[Vchdate] BETWEEN '" & FromDate.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "' AND '" & ToDate.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "'" _
                         & " AND [tblAccountsVoucherDetails].[InvNo]<>'' GROUP BY [tblAccountsVoucherDetails].[InvNo],[tblAccountsVoucherDetails].[BillAmt] ORDER BY COUNT([tblAccountsVoucher].[VchId]) DESC"
                         Title = "Accounts Report - " & "Bill Wise Customer [" & cboCustomer.Text & "] " & "From [" & dtpFrom.Text & "] " & "To [" & dtpTo.Text & "]"
                         frmAccDis.LoadBillWiseAccounts(RefQry, Title, "Customer")
@@ -96,10 +96,10 @@ Public Class frmAccountsReports
                         ' PettySales, POS, SalesReturn) excluded instead.
                         BillQry = "SELECT SUM([AmountC]) AS [Amount],SUM([AmountD]) AS Paid,SUM([AmountD])- SUM([AmountC]) AS Balance " _
                         & "FROM [tblAccounts] WHERE [CrLID]=" & CType(cboSupplier.SelectedItem, ValueDescriptionPair).Value _
-                        & " AND [TrType]<>'Sales' AND [TrType]<>'PettySales' AND [TrType]<>'POS' AND [TrType]<>'SalesReturn' AND [TrDate]<'" & FromDate & "'"
+                        & " AND [TrType]<>'Sales' AND [TrType]<>'PettySales' AND [TrType]<>'POS' AND [TrType]<>'SalesReturn' AND [TrDate]<'" & FromDate.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "'"
                         RefQry = "SELECT [TrDate] AS [Date],[TrType] AS [VchType],[VchNo] AS [VchNo],SUM([AmountC]) AS [Amount],SUM([AmountD]) AS PAID,SUM([AmountD])- SUM([AmountC]) AS Balance,[VchID],[Narration] " _
                         & "FROM [tblAccounts] WHERE [CrLID]=" & CType(cboSupplier.SelectedItem, ValueDescriptionPair).Value _
-                        & " AND [TrType]<>'Sales' AND [TrType]<>'PettySales' AND [TrType]<>'POS' AND [TrType]<>'SalesReturn' AND [TrDate] BETWEEN '" & FromDate & "' AND '" & ToDate & "'" _
+                        & " AND [TrType]<>'Sales' AND [TrType]<>'PettySales' AND [TrType]<>'POS' AND [TrType]<>'SalesReturn' AND [TrDate] BETWEEN '" & FromDate.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "' AND '" & ToDate.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "'" _
                         & " GROUP BY [TrDate],[TrType],[VchNo],[VchID],[Narration] ORDER BY [TrDate]"
                         Title = "Accounts Report - " & "Supplier [" & cboSupplier.Text & "] " & "From [" & dtpFrom.Text & "] " & "To [" & dtpTo.Text & "]"
                         frmAccDis.LoadAccounts(RefQry, BillQry, Title, "Supplier", FromDate, ToDate, "", False)
@@ -113,7 +113,7 @@ Public Class frmAccountsReports
                         RefQry = "SELECT [tblAccountsVoucherDetails].[InvNo],[tblAccountsVoucherDetails].[BillAmt],SUM([tblAccountsVoucherDetails].[Amount]) AS [Paid],([tblAccountsVoucherDetails].[BillAmt]-SUM([tblAccountsVoucherDetails].[Amount])) AS Balance  " _
                         & "FROM [tblAccountsVoucher],[tblAccountsVoucherDetails] WHERE [tblAccountsVoucher].[VchId]=[tblAccountsVoucherDetails].[VchId] AND [tblAccountsVoucher].[VchType]='Payment'" _
                         & " AND [tblAccountsVoucherDetails].[DrLID]=" & CType(cboSupplier.SelectedItem, ValueDescriptionPair).Value _
-                        & " AND [tblAccountsVoucher].[Vchdate] BETWEEN '" & FromDate & "' AND '" & ToDate & "'" _
+                        & " AND [tblAccountsVoucher].[Vchdate] BETWEEN '" & FromDate.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "' AND '" & ToDate.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "'" _
                         & " AND [tblAccountsVoucherDetails].[InvNo]<>''" _
                         & " GROUP BY [tblAccountsVoucherDetails].[InvNo],[tblAccountsVoucherDetails].[BillAmt] ORDER BY COUNT([tblAccountsVoucher].[VchId]) DESC"
                         Title = "Accounts Report - " & "Bill Wise Supplier [" & cboSupplier.Text & "] " & "From [" & dtpFrom.Text & "] " & "To [" & dtpTo.Text & "]"
@@ -125,11 +125,11 @@ Public Class frmAccountsReports
                     BillQry = "SELECT SUM([AmountC]) AS Amount,SUM([AmountD]) AS Paid,SUM([AmountD])- SUM([AmountC]) AS Balance " _
                     & "FROM [tblAccounts],[tblLedger] WHERE [tblAccounts].[CrLID]=[tblLedger].[LedgerID] AND [tblLedger].[AccountGroupID]=10" _
                     & " AND [SalesManID]=" & CType(cboSalesMan.SelectedItem, ValueDescriptionPair).Value _
-                    & " AND  [TrDate]<'" & FromDate & "'"
+                    & " AND  [TrDate]<'" & FromDate.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "'"
                     RefQry = "SELECT [TrDate] AS [Date],[TrType] AS [VchType],[VchNo] AS [VchNo],SUM([AmountC]) AS Amount,SUM([AmountD]) AS Paid,SUM([AmountD])- SUM([AmountC]) AS Balance,[VchID],[Narration] " _
                     & "FROM [tblAccounts],[tblLedger] WHERE [tblAccounts].[CrLID]=[tblLedger].[LedgerID] AND [tblLedger].[AccountGroupID]=10" _
                     & " AND [SalesManID]=" & CType(cboSalesMan.SelectedItem, ValueDescriptionPair).Value _
-                    & " AND  [TrDate] BETWEEN '" & FromDate & "' AND '" & ToDate & "'" _
+                    & " AND  [TrDate] BETWEEN '" & FromDate.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "' AND '" & ToDate.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "'" _
                     & " GROUP BY [TrDate],[TrType],[VchNo],[VchID],[Narration] ORDER BY [TrDate]"
                     Title = "Accounts Report - " & "SalesMan [" & cboSalesMan.Text & "] " & "From [" & dtpFrom.Text & "] " & "To [" & dtpTo.Text & "]"
                     frmAccDis.LoadAccounts(RefQry, BillQry, Title, "SalesMan", FromDate, ToDate, "", False)

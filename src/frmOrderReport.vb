@@ -21,6 +21,9 @@ Public Class frmOrderReport
         dtfLastDate = dtfLastDate.AddHours(23)
         dtfLastDate = dtfLastDate.AddMinutes(59)
         dtfLastDate = dtfLastDate.AddSeconds(59)
+        ' The tax type picked for the Party and SalesMan views; "<ALL>" adds nothing.
+        strCondition3 = ""
+        If cboTaxType.Text <> "<ALL>" Then strCondition3 = " AND [TaxType]='" & cboTaxType.Text & "'"
 
         Try
             frmReports.SetWindow("", "")
@@ -49,12 +52,12 @@ Public Class frmOrderReport
                         ' Both dates are joined into the SQL through VB's implicit Date-to-String
                         ' conversion, which uses the current culture's date format. The database
                         ' must read dates in that same format.
-                        strSql = "SELECT [InvId],[InvDate] AS [Date],[InvNo],[MOP],[Party] AS [Customer],[GrossAmt] AS [Gross Amount],[ItemDiscount] AS [Item Discount],[TaxableAmt] AS [Taxable],[TaxAmt] AS [Tax Amount],[NetAmt] AS [Net Amount],[SalesMan],[Discount],[OtherExpense] AS [Other Expense],[RoundOff],[BillAmt] AS [Bill Amount] " & " FROM  [tblSales] " & "WHERE [Cancelled]='False' AND [InvDate] BETWEEN '" & dtfDate & "' AND '" & dtfLastDate & "' " & strCondition & strCondition2 & " ORDER BY  [InvDate] DESC,[InvNo] DESC"
+                        strSql = "SELECT [InvId],[InvDate] AS [Date],[InvNo],[MOP],[Party] AS [Customer],[GrossAmt] AS [Gross Amount],[ItemDiscount] AS [Item Discount],[TaxableAmt] AS [Taxable],[TaxAmt] AS [Tax Amount],[NetAmt] AS [Net Amount],[SalesMan],[Discount],[OtherExpense] AS [Other Expense],[RoundOff],[BillAmt] AS [Bill Amount] " & " FROM  [tblSales] " & "WHERE [Cancelled]='False' AND [InvDate] BETWEEN '" & dtfDate & "' AND '" & dtfLastDate & "' " & strCondition & strCondition2 & strCondition3 & " ORDER BY  [InvDate] DESC,[InvNo] DESC"
                     Else
                         strCondition2 = " AND [VchType]='" & cboOrderType.Text & "' "
                         ' The purchase query has no Cancelled test and no ORDER BY, so its row
                         ' order is whatever the database returns.
-                        strSql = "SELECT [VchId],[VchDate] AS [Date],[VchNo],[MOP],[Party] AS [Supplier],[TaxType],[GrossAmt] AS [Gross Amount],[ItemDiscount] AS [Item Discount],[TaxableAmt] AS [Taxable],[TaxAmt] as [Tax Amount],[NetAmt] AS [Net Amount],[OtherExp] AS [Other Expense],[Discount],[RoundOff],[BillAmount] AS [Bill Amount] FROM  [tblPurchase] WHERE [VchDate] BETWEEN '" & dtfDate & "' AND '" & dtfLastDate & "'" & strCondition2 & strCondition
+                        strSql = "SELECT [VchId],[VchDate] AS [Date],[VchNo],[MOP],[Party] AS [Supplier],[TaxType],[GrossAmt] AS [Gross Amount],[ItemDiscount] AS [Item Discount],[TaxableAmt] AS [Taxable],[TaxAmt] as [Tax Amount],[NetAmt] AS [Net Amount],[OtherExp] AS [Other Expense],[Discount],[RoundOff],[BillAmount] AS [Bill Amount] FROM  [tblPurchase] WHERE [VchDate] BETWEEN '" & dtfDate & "' AND '" & dtfLastDate & "'" & strCondition2 & strCondition & strCondition3
                     End If
                     ' The grid column is hidden before LoadWindow runs. The first selected column
                     ' is the row id (InvId or VchId).
@@ -72,10 +75,10 @@ Public Class frmOrderReport
                     End If
                     If cboOrderType.Text = "SalesOrder" Then
                         strCondition2 = " AND [VchType]='" & cboOrderType.Text & "' "
-                        strSql = "SELECT [InvId],[InvDate] AS [Date],[InvNo],[MOP],[Party] AS [Customer],[GrossAmt] AS [Gross Amount],[ItemDiscount] AS [Item Discount],[TaxableAmt] AS [Taxable],[TaxAmt],[NetAmt],[SalesMan],[Discount],[OtherExpense],[RoundOff],[BillAmt] AS [Bill Amount] " & " FROM [tblSales] WHERE [Cancelled]='False' AND InvDate between '" & dtfDate & "' and '" & dtfLastDate & "' " & strCondition & strCondition2 & " ORDER BY  [InvDate] DESC,[InvNo] DESC"
+                        strSql = "SELECT [InvId],[InvDate] AS [Date],[InvNo],[MOP],[Party] AS [Customer],[GrossAmt] AS [Gross Amount],[ItemDiscount] AS [Item Discount],[TaxableAmt] AS [Taxable],[TaxAmt],[NetAmt],[SalesMan],[Discount],[OtherExpense],[RoundOff],[BillAmt] AS [Bill Amount] " & " FROM [tblSales] WHERE [Cancelled]='False' AND InvDate between '" & dtfDate & "' and '" & dtfLastDate & "' " & strCondition & strCondition2 & strCondition3 & " ORDER BY  [InvDate] DESC,[InvNo] DESC"
                     Else
                         strCondition2 = " AND [VchType]='" & cboOrderType.Text & "' "
-                        strSql = "SELECT [VchId],[VchDate] AS [Date],[VchNo],[MOP],[Party] AS [Supplier],[TaxType],[GrossAmt] AS [Gross Amount],[ItemDiscount] AS [Item Discount],[TaxableAmt] AS [Taxable],[TaxAmt] AS [Tax Amount],[NetAmt] AS [Net Amount],[OtherExp] as [Other Expense],[Discount],[RoundOff],[BillAmount] as [Bill Amount] FROM  [tblPurchase] WHERE [VchDate] BETWEEN '" & dtfDate & "' AND '" & dtfLastDate & "'" & strCondition2 & strCondition
+                        strSql = "SELECT [VchId],[VchDate] AS [Date],[VchNo],[MOP],[Party] AS [Supplier],[TaxType],[GrossAmt] AS [Gross Amount],[ItemDiscount] AS [Item Discount],[TaxableAmt] AS [Taxable],[TaxAmt] AS [Tax Amount],[NetAmt] AS [Net Amount],[OtherExp] as [Other Expense],[Discount],[RoundOff],[BillAmount] as [Bill Amount] FROM  [tblPurchase] WHERE [VchDate] BETWEEN '" & dtfDate & "' AND '" & dtfLastDate & "'" & strCondition2 & strCondition & strCondition3
                     End If
                     frmReports.grd.Column(1).Visible = False            'Hiding VchId Column
                     frmReports.SetWindow("Order", cboOrderType.Text)

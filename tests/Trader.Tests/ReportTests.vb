@@ -241,6 +241,19 @@ Public Class ReportTests
         Assert.Equal(21.0, Value(g, 1, Order, "Bill Amount"))
         Assert.Equal(-1, RowOf(g, 1, Invoice))
         TestApp.Forms.frmReports.Close()
+        ' Another tax type than the order's leaves it out.
+        Dim Tax As String = TestApp.Scalar("SELECT [TaxType] FROM [tblSales] WHERE [InvId]=" & Order)
+        f = New frmOrderReport
+        f.Show()
+        f.trvMain.SelectedNode = f.trvMain.Nodes(0)
+        f.cboOrderType.SelectedItem = "SalesOrder"
+        f.cboTaxType.SelectedItem = If(Tax = "GST", "<NONE>", "GST")
+        f.dtpFrom.Value = D
+        f.dtpTo.Value = D
+        f.btnShow.PerformClick()
+        f.Close()
+        Assert.Equal(-1, RowOf(TestApp.Forms.frmReports.grd, 1, Order))
+        TestApp.Forms.frmReports.Close()
         ' A cancelled order leaves the item report.
         Dim No As String = TestApp.Scalar("SELECT [InvNo] FROM [tblSales] WHERE [InvId]=" & Order)
         Call New clsdbConnect("").ExecuteQuery("UPDATE [tblSales] SET [Cancelled]='True' WHERE [InvId]=" & Order)
