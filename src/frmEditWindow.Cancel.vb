@@ -27,14 +27,11 @@ Partial Public Class frmEditWindow
                     Dim VchNo As String = grd.Cell(grd.ActiveCell.Row, 2).Text
                     ' Answering No leaves before any database change.
                     If MsgBox("Are you sure want to Cancel the Invoice", MsgBoxStyle.Question + MsgBoxStyle.YesNo) = MsgBoxResult.No Then Exit Sub
-                    ' Any statement that affects zero rows sets chk, including a sale with no
-                    ' stock or account entries; chk only hides the success message, and the
-                    ' remaining statements still run.
-                    If obj.ExecuteQuery("UPDATE [tblSales] SET [Cancelled] = 'True' WHERE [InvId] = " & InvId) = 0 Then chk = True '"tblSales Updation Failed"
-
-                    If obj.ExecuteQuery("DELETE FROM [tblStockHistory] WHERE [VchType]='Sales' AND [RefId]=" & InvId) = 0 Then chk = True 'StockHistory Deletion Failed
-
-                    If obj.ExecuteQuery("DELETE FROM [tblAccounts] WHERE [TrType]='Sales' AND [VchId]=" & InvId) = 0 Then chk = True 'Tr Deletion Failed
+                    ' The flag and the deletes run in one transaction, so a failure in any of them
+                    ' leaves the invoice as it was; chk then hides the success message.
+                    If Not obj.SQLBulkQuery("UPDATE [tblSales] SET [Cancelled] = 'True' WHERE [InvId] = " & InvId & vbCrLf & _
+                                            "DELETE FROM [tblStockHistory] WHERE [VchType]='Sales' AND [RefId]=" & InvId & vbCrLf & _
+                                            "DELETE FROM [tblAccounts] WHERE [TrType]='Sales' AND [VchId]=" & InvId) Then chk = True
                     ' The log entry is written whether or not chk was set.
                     obj.Log("CANCEL", "Sales  VchNo: " & VchNo)
                     If Not chk Then MsgBox("Cancelled your sales Invoice")
@@ -43,11 +40,9 @@ Partial Public Class frmEditWindow
                     Dim VchNo As String = grd.Cell(grd.ActiveCell.Row, 2).Text
                     If MsgBox("Are you sure want to Cancel the Invoice", MsgBoxStyle.Question + MsgBoxStyle.YesNo) = MsgBoxResult.No Then Exit Sub
 
-                    If obj.ExecuteQuery("UPDATE [tblSales] SET [Cancelled] = 'True' WHERE [InvId] = " & InvId) = 0 Then chk = True '"tblSales Updation Failed"
-
-                    If obj.ExecuteQuery("DELETE FROM [tblStockHistory] WHERE [VchType]='PettySales' AND [RefId]=" & InvId) = 0 Then chk = True 'StockHistory Deletion Failed
-
-                    If obj.ExecuteQuery("DELETE FROM [tblAccounts] WHERE [TrType]='PettySales' AND [VchId]=" & InvId) = 0 Then chk = True 'Tr Deletion Failed
+                    If Not obj.SQLBulkQuery("UPDATE [tblSales] SET [Cancelled] = 'True' WHERE [InvId] = " & InvId & vbCrLf & _
+                                            "DELETE FROM [tblStockHistory] WHERE [VchType]='PettySales' AND [RefId]=" & InvId & vbCrLf & _
+                                            "DELETE FROM [tblAccounts] WHERE [TrType]='PettySales' AND [VchId]=" & InvId) Then chk = True
                     obj.Log("CANCEL", "PettySales  VchNo: " & VchNo)
                     If Not chk Then MsgBox("Cancelled your sales Invoice")
                 Case "KOT"
@@ -64,22 +59,18 @@ Partial Public Class frmEditWindow
                     If Not CheckPermission("POS", Permission.Cancel, True) Then Exit Sub
                     Dim VchNo As String = grd.Cell(grd.ActiveCell.Row, 2).Text
                     If MsgBox("Are you sure want to Cancel the Invoice", MsgBoxStyle.Question + MsgBoxStyle.YesNo) = MsgBoxResult.No Then Exit Sub
-                    If obj.ExecuteQuery("UPDATE [tblSales] SET [Cancelled] = 'True' WHERE [InvId] = " & InvId) = 0 Then chk = True '"tblSales Updation Failed"
-
-                    If obj.ExecuteQuery("DELETE FROM [tblStockHistory] WHERE [VchType]='POS' AND [RefId]=" & InvId) = 0 Then chk = True 'StockHistory Deletion Failed
-
-                    If obj.ExecuteQuery("DELETE FROM [tblAccounts] WHERE [TrType]='POS' AND [VchId]=" & InvId) = 0 Then chk = True 'Tr Deletion Failed
+                    If Not obj.SQLBulkQuery("UPDATE [tblSales] SET [Cancelled] = 'True' WHERE [InvId] = " & InvId & vbCrLf & _
+                                            "DELETE FROM [tblStockHistory] WHERE [VchType]='POS' AND [RefId]=" & InvId & vbCrLf & _
+                                            "DELETE FROM [tblAccounts] WHERE [TrType]='POS' AND [VchId]=" & InvId) Then chk = True
                     obj.Log("CANCEL", "POS  VchNo: " & VchNo)
                     If Not chk Then MsgBox("Cancelled your sales Invoice")
                 Case "PettyPOS"
                     If Not CheckPermission("PettyPOS", Permission.Cancel, True) Then Exit Sub
                     Dim VchNo As String = grd.Cell(grd.ActiveCell.Row, 2).Text
                     If MsgBox("Are you sure want to Cancel the Invoice", MsgBoxStyle.Question + MsgBoxStyle.YesNo) = MsgBoxResult.No Then Exit Sub
-                    If obj.ExecuteQuery("UPDATE [tblSales] SET [Cancelled] = 'True' WHERE [InvId] = " & InvId) = 0 Then chk = True '"tblSales Updation Failed"
-
-                    If obj.ExecuteQuery("DELETE FROM [tblStockHistory] WHERE [VchType]='PettyPOS' AND [RefId]=" & InvId) = 0 Then chk = True 'StockHistory Deletion Failed
-
-                    If obj.ExecuteQuery("DELETE FROM [tblAccounts] WHERE [TrType]='PettyPOS' AND [VchId]=" & InvId) = 0 Then chk = True 'Tr Deletion Failed
+                    If Not obj.SQLBulkQuery("UPDATE [tblSales] SET [Cancelled] = 'True' WHERE [InvId] = " & InvId & vbCrLf & _
+                                            "DELETE FROM [tblStockHistory] WHERE [VchType]='PettyPOS' AND [RefId]=" & InvId & vbCrLf & _
+                                            "DELETE FROM [tblAccounts] WHERE [TrType]='PettyPOS' AND [VchId]=" & InvId) Then chk = True
 
                     obj.Log("CANCEL", "PettyPOS  VchNo: " & VchNo)
                     If Not chk Then MsgBox("Cancelled your sales Invoice")
