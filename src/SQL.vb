@@ -188,7 +188,7 @@ End Class
 Public Class clsServerConnect
     Private Connect As SqlClient.SqlConnection
     Sub New()
-        Connect = New SqlClient.SqlConnection("Data Source=" & DataSource & ";User ID=sa;Password=<password>")
+        Connect = New SqlClient.SqlConnection("Data Source=" & DataSource & ";User ID=sa;Password=" & My.Settings.ServerPassword)
         OpenConnection()
     End Sub
 
@@ -259,7 +259,7 @@ Public Class clsServerConnect
     End Sub
 End Class
 Friend NotInheritable Class SQL
-    Private Shared ConnectionString As String = "Data Source=" & DataSource & ";Initial Catalog=" & DataBaseName & ";User ID=sa;Password=<password>"
+    Private Shared ConnectionString As String = "Data Source=" & DataSource & ";Initial Catalog=" & DataBaseName & ";User ID=sa;Password=" & My.Settings.ServerPassword
     Public Shared Function Execute(ByVal Query As String, Optional ByVal ErrMsg As Boolean = True) As Integer
         Try
             Using cnn As New SqlConnection(ConnectionString)

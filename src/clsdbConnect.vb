@@ -12,7 +12,7 @@ Public Class clsdbConnect
 
     Sub New(ByVal DBName As String)
         If DBName = "" Then DBName = DataBaseName
-        Dim NewConnectionString As String = "Data Source=" & DataSource & ";Initial Catalog=" & DBName & ";User ID=sa;Password=<password>"
+        Dim NewConnectionString As String = "Data Source=" & DataSource & ";Initial Catalog=" & DBName & ";User ID=sa;Password=" & My.Settings.ServerPassword
         If cn Is Nothing OrElse ConnectionString <> NewConnectionString Then
             If cn IsNot Nothing Then cn.Close()
             cn = New SqlConnection(NewConnectionString)

@@ -65,6 +65,13 @@ Namespace My
                 Return CType(Me("InternetHost"), String)
             End Get
         End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("<password>")> _
+        Public ReadOnly Property ServerPassword() As String
+            Get
+                Return CType(Me("ServerPassword"), String)
+            End Get
+        End Property
     End Class
 End Namespace
 
