@@ -121,12 +121,15 @@ Public Class SalesTests
         Assert.Equal(Before + Qty, Stock(2))
     End Sub
 
-    ' A batch of COFFEE under a five-digit code, as a scale's label carries it.
+    ' A batch of COFFEE made in the barcode manager under a five-digit code, as a scale's
+    ' label carries it.
     Private Shared Function ScaleBatch() As String
-        Dim Db As New clsdbConnect("")
-        Dim Id As Integer = Db.GetMaxID("[BatchId]", "[tblBatch]")
-        Db.ExecuteQuery("INSERT INTO [tblBatch] ([BatchId],[BatchType],[AN],[BatchCode],[ItemID],[PRate],[CRate],[SRate],[MRP],[Active]) VALUES (" & Id & ",'MNF'," & Id & ",'" & (10000 + Id) & "',2,2.5,2.5,5,5,'True')")
-        Return (10000 + Id).ToString
+        Dim Code As String = (10000 + New clsdbConnect("").GetMaxID("[BatchId]", "[tblBatch]")).ToString
+        Dim f As New frmBarCodeManager
+        f.Show()
+        UtilityTests.NewBatch(f, Code)
+        f.Close()
+        Return Code
     End Function
 
     ' A scale code read into the batch column is its prefix, the batch code and four digits

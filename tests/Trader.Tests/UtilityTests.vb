@@ -65,7 +65,7 @@ Public Class UtilityTests
     End Function
 
     ' A new batch of COFFEE made on the manager's New tab.
-    Private Shared Function NewBatch(ByVal f As frmBarCodeManager, ByVal Code As String) As Integer
+    Friend Shared Function NewBatch(ByVal f As frmBarCodeManager, ByVal Code As String) As Integer
         f.tabMain.SelectedTab = f.tabNew
         Pick(f.cboItemCode, "COFFEE")
         f.txtNewBatchCode.Text = Code
